@@ -1,0 +1,299 @@
+Imports System.Threading
+Imports System.Data.SqlClient
+Imports System.Data.OleDb
+Imports System.Data.Common
+
+
+''' <summary>
+''' Runs a query, formats rows on a worker thread and appends them through a timer. The result state
+''' is Shared, so all open instances use one buffer and counter.
+''' </summary>
+Public Class SQLSelectTXT
+
+    Public ConnectionStr As String = ""
+    Public m_bOle As Boolean = False
+    Shared m_DS As DataSet
+    Public thrFillText As Thread = Nothing
+    Private Shared str As String = ""
+    Private Shared bAllowEnter As Boolean = False
+    Private Shared bAllowFullField As Boolean = False
+    Private Shared bAllowFullLine As Boolean = False
+
+    Public Sub New(ByVal bOle As Boolean)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        ConnectionStr = g_strConnectionString
+        m_bOle = bOle
+
+
+        ' Results appear in 2-second batches. The timer runs for the life of the form, even when
+        ' no query is running.
+        Timer1.Interval = 2000
+        Timer1.Start()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XpButton6.Click
+        Dim sSQL As String = TextBox1.Text
+        Dim DS As New DataSet
+        Dim Cm As New SqlClient.SqlCommand("")
+        iCounter = 0
+
+        Try
+            TextBox2.Text = ""
+
+            If m_DS IsNot Nothing Then
+                m_DS.Clear()
+                m_DS.Dispose()
+            End If
+
+            TextBox2.Refresh()
+            m_DS = New DataSet
+            If GetDS(m_DS) Then
+                thrFillText = New Thread(AddressOf ThreadProc)
+                thrFillText.Start()
+            Else
+                TextBox2.Text = ""
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    Public Shared Sub ThreadProc()
+        Dim sLine As String = ""
+        Dim s As String = ""
+
+        For Each column As DataColumn In m_DS.Tables(0).Columns
+            sLine &= column.ColumnName & vbTab & vbTab
+        Next
+
+        s &= sLine & vbCrLf
+        For Each itemrow As DataRow In m_DS.Tables(0).Rows
+            sLine = ""
+            Dim itemArray As Object() = itemrow.ItemArray
+            For Each obj As Object In itemArray
+                If Not (TypeOf obj Is DBNull) Then
+                    Dim sVal As String = CType(obj, String)
+                    If Not bAllowFullField AndAlso sVal.Length > 250 Then sVal = sVal.Substring(0, 250)
+                    If Not bAllowEnter Then
+                        ' CRLF is replaced first, so one line break becomes one comma rather than
+                        ' two.
+                        sVal = sVal.Replace(vbCrLf, ",")
+                        sVal = sVal.Replace(vbCr, ",")
+                        sVal = sVal.Replace(vbLf, ",")
+                    End If
+                    sLine &= sVal & vbTab & vbTab
+                Else
+                    ' DBNull shows as "(NULL)" and is never truncated.
+                    sLine &= "(NULL)" & vbTab & vbTab
+                End If
+            Next
+            ' Unless "Allow Full Lines" is checked, a row is cut to 1010 characters and the marker
+            ' is added. A 1200-character row becomes 1010 + 10 = 1020 characters.
+            If Not bAllowFullLine AndAlso sLine.Length > 1010 Then sLine = sLine.Substring(0, 1010) & " *TOO LONG"
+            iCounter += 1
+            s &= sLine & vbCrLf
+            ' Rows collect in a local string and move to the shared buffer only after it passes
+            ' 5000 characters. Rows not yet moved when the thread is aborted never reach the
+            ' window, because the final flush below does not run.
+            If s.Length > 5000 Then
+                str &= s
+                s = ""
+            End If
+        Next
+        str &= s
+    End Sub
+
+    Private Sub btn_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cancel.Click
+        Me.Dispose()
+    End Sub
+
+    Public Function FetchDataSet2(ByVal sQuery As String) As DataSet
+        Const TABLE_NAME As String = "OldTable"
+        Dim DS As New DataSet
+        Dim m As DataTableMapping() = _
+                {New DataTableMapping}
+        Dim iX As Integer
+        Dim sQuery1 As String = ""
+        Dim sRaw As String = sQuery.ToUpper.Trim
+        Dim iQ1 As Integer
+        Dim iQ2 As Integer
+        ' Indices come from the uppercase copy and are applied to the original, so the table name
+        ' keeps its case. For "SELECT A FROM T1 WHERE X=1", FROM is at 9 and the table is "T1".
+        Dim iF1 As Integer = sRaw.IndexOf("FROM")
+        Dim sTable As String
+        Dim sFields As String
+        Dim ass() As String
+
+        If sRaw.IndexOf(" ", iF1 + 6) = -1 Then
+            sTable = sQuery.Substring(iF1 + 5)
+        Else
+            iQ1 = sRaw.IndexOf(" ", iF1)
+            iQ2 = sRaw.IndexOf(" ", iF1 + 6)
+            sTable = sQuery.Substring(iQ1 + 1, iQ2 - iF1 - 5).Trim
+        End If
+
+
+        Dim myConnectionOld As _
+            New SqlConnection(ConnectionStr)
+
+        sTable = sTable.Trim
+        ' Takes the field list between the 6-character "SELECT" and FROM.
+        sFields = sRaw.Substring(6, iF1 - 6)
+        sFields = sFields.Trim
+        ass = sFields.Split(",")
+
+
+        m(0).SourceTable = "Table"
+        m(0).DataSetTable = sTable
+        For iX = 0 To ass.Length - 1
+            m(0).ColumnMappings.Add( _
+            New DataColumnMapping(ass(iX), _
+            ass(iX)))
+        Next
+
+        Dim myDataAdapterOld As New SqlDataAdapter()
+        Dim mySelectCommandOld As New SqlCommand()
+        myDataAdapterOld.SelectCommand = mySelectCommandOld
+        myDataAdapterOld.TableMappings.AddRange(m)
+        mySelectCommandOld.CommandText = sQuery
+
+        mySelectCommandOld.Connection = myConnectionOld
+
+        Try
+            myDataAdapterOld.Fill(DS)
+            DS.EnforceConstraints = True
+            Return DS
+        Catch e As Exception
+            MsgBox(e.Message)
+        End Try
+        Return Nothing
+    End Function
+
+    Private Sub TextBox1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyUp
+        If e.KeyCode = Keys.F5 Then
+            Button1_Click(Me, Nothing)
+            e.Handled = True
+        End If
+    End Sub
+
+
+    Friend Function GetDS(ByRef dsList As DataSet) As Boolean
+        ' The options are copied into Shared fields before the worker starts, because ThreadProc
+        ' is Shared and reads these copies instead of the check boxes.
+        bAllowEnter = CheckBox1.Checked
+        bAllowFullField = CheckBox2.Checked
+        bAllowFullLine = CheckBox3.Checked
+
+        If m_bOle Then
+
+            Dim cnList As New OleDbConnection
+            Dim cmList As New OleDbCommand
+            Dim daList As New OleDbDataAdapter
+            Dim bResult As Boolean = True
+            Dim sQuery As String = ""
+
+            ' When text is selected, only the selection runs. The whole box runs otherwise.
+            If TextBox1.SelectionLength > 0 Then
+                sQuery = TextBox1.Text.Substring(TextBox1.SelectionStart, TextBox1.SelectionLength)
+            Else
+                sQuery = TextBox1.Text
+            End If
+
+
+            Try
+                'Get the list 
+                cnList.ConnectionString = ConnectionStr
+                cmList.CommandType = CommandType.Text
+                cmList.CommandText = sQuery
+                cmList.Connection = cnList
+                daList.SelectCommand = cmList
+                ' Only Tables(0) is rendered, so only the first result set is shown. The result is
+                ' True only when Fill produced a table.
+                daList.Fill(dsList, "List")
+                bResult = (dsList.Tables.Count > 0)
+
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                bResult = False
+
+            Finally
+                'Close the resources
+                daList.Dispose()
+                cnList.Close()
+                cnList.Dispose()
+                daList = Nothing
+                cmList = Nothing
+                cnList = Nothing
+            End Try
+
+            Return bResult
+
+        Else
+            Dim cnList As New SqlConnection
+            Dim cmList As New SqlCommand
+            Dim daList As New SqlDataAdapter
+            Dim bResult As Boolean = True
+            Dim sQuery As String = ""
+
+            If TextBox1.SelectionLength > 0 Then
+                sQuery = TextBox1.Text.Substring(TextBox1.SelectionStart, TextBox1.SelectionLength)
+            Else
+                sQuery = TextBox1.Text
+            End If
+
+            Try
+                'Get the list
+                cnList.ConnectionString = ConnectionStr
+                cnList.Open()
+                cmList.CommandType = CommandType.Text
+                cmList.CommandText = sQuery
+                cmList.Connection = cnList
+                daList.SelectCommand = cmList
+                daList.Fill(dsList, "List")
+                bResult = (dsList.Tables.Count > 0)
+
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                bResult = False
+
+            Finally
+                'Close the resources
+                daList.Dispose()
+                cnList.Close()
+                cnList.Dispose()
+                daList = Nothing
+                cmList = Nothing
+                cnList = Nothing
+            End Try
+
+            Return bResult
+        End If
+    End Function
+
+    Private Shared iCounter As Integer
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If thrFillText IsNot Nothing Then
+            thrFillText.Abort()
+            thrFillText = Nothing
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread, so the worker's text reaches TextBox2 only through this tick. Label1
+    ''' shows the rows formatted so far.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If str.Length > 0 Then
+            TextBox2.Text &= str
+            str = ""
+            Label1.Text = iCounter.ToString
+        End If
+    End Sub
+End Class

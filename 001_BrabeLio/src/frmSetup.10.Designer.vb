@@ -1,0 +1,55 @@
+Partial Class frmSetup
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkAllowPickupFromWebsite As System.Windows.Forms.CheckBox
+    Friend WithEvents btnTaxType As System.Windows.Forms.Button
+    Friend WithEvents btnDefaultOrderType As System.Windows.Forms.Button
+    Friend WithEvents btnPaymentTypes As System.Windows.Forms.Button
+    Friend WithEvents chkPOSMode As System.Windows.Forms.CheckBox
+    Friend WithEvents btnMoneyType As System.Windows.Forms.Button
+    Friend WithEvents btnGiftCards As System.Windows.Forms.Button
+    Friend WithEvents btnTable As System.Windows.Forms.Button
+    Friend WithEvents chkPrintReceiptTipLine As System.Windows.Forms.CheckBox
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents chkPrintReceiptDetailTax As System.Windows.Forms.CheckBox
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents btnSupplier As System.Windows.Forms.Button
+    Friend WithEvents txtWebStoreLongitude As System.Windows.Forms.TextBox
+    Friend WithEvents Label100 As System.Windows.Forms.Label
+    Friend WithEvents txtWebStoreLatitude As System.Windows.Forms.TextBox
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+    Friend WithEvents chkWebSmallOrderNumber As System.Windows.Forms.CheckBox
+    Friend WithEvents txtWebOrderNumberStep As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents txtWebOrderNumberLength As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label103 As System.Windows.Forms.Label
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+    Friend WithEvents chkWebCartIsImage As System.Windows.Forms.CheckBox
+    Friend WithEvents Label105 As System.Windows.Forms.Label
+    Friend WithEvents chkWebImagesOnlyOnHomePage As System.Windows.Forms.CheckBox
+    Friend WithEvents Label106 As System.Windows.Forms.Label
+    Friend WithEvents txtsRegisterMachinePrintingFolder As System.Windows.Forms.TextBox
+    Friend WithEvents Label107 As System.Windows.Forms.Label
+    Friend WithEvents chkAcceptPayment_FinalizeOrder As System.Windows.Forms.CheckBox
+    Friend WithEvents btnClearReceipts As System.Windows.Forms.Button
+    Friend WithEvents Label108 As System.Windows.Forms.Label
+    Friend WithEvents chkOnTextBoxesPopKeyboard As System.Windows.Forms.CheckBox
+    Friend WithEvents btnCurrAppAndStore As System.Windows.Forms.Button
+    Friend WithEvents chkAfterOrderAccept_NoEdit As System.Windows.Forms.CheckBox
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents cmbCashRegisterBrand As System.Windows.Forms.ComboBox
+    Friend WithEvents btnFixToppingVariationLinksWizard As System.Windows.Forms.Button
+    Friend WithEvents chkForFoodsWith0Value As System.Windows.Forms.CheckBox
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents chkbSortByFoodGroup As System.Windows.Forms.CheckBox
+    Friend WithEvents lblbSortByFoodHGroup As System.Windows.Forms.Label
+    Friend WithEvents chkAfterOrderAccept_NoEdit_Total As System.Windows.Forms.CheckBox
+    Friend WithEvents Label109 As System.Windows.Forms.Label
+    Friend WithEvents chkWebHideUnavailableFoods As System.Windows.Forms.CheckBox
+    Friend WithEvents txtDefaultPrintLayout As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label110 As System.Windows.Forms.Label
+    Friend WithEvents chkQntyBeforeNameInReceipt As System.Windows.Forms.CheckBox
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+End Class

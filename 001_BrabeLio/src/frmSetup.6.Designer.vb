@@ -1,0 +1,55 @@
+Partial Class frmSetup
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkReceiptLineBold3 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbReceiptLine6 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbReceiptLine4 As System.Windows.Forms.ComboBox
+    Friend WithEvents chkReceiptLineBold1 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbReceiptLine5 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbReceiptLine3 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbReceiptLine2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbReceiptLine1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txtReceiptLine6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceiptLine5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceiptLine4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceiptLine3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceiptLine2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceiptLine1 As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents btnArea As System.Windows.Forms.Button
+    Friend WithEvents btnStreet As System.Windows.Forms.Button
+    Friend WithEvents btnDeliveryFee As System.Windows.Forms.Button
+    Friend WithEvents btnVariation As System.Windows.Forms.Button
+    Friend WithEvents btnMetric As System.Windows.Forms.Button
+    Friend WithEvents btnMaterial As System.Windows.Forms.Button
+    Friend WithEvents btnOrders As System.Windows.Forms.Button
+    Friend WithEvents btnCloseTheDay As System.Windows.Forms.Button
+    Friend WithEvents txtPOSNumber As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents chkPrintAfterOutForDelivery As System.Windows.Forms.CheckBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents txtPrinter1CommPort As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents chkAskVerificationToDeleteFood As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPrintOrderCopies As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtPrintReceiptCopies As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkSelectedOrderFontBold As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAllOrderFontBold As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbSelectedOrderFontSize As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbAllOrderFontSize As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSelectedOrderFont As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbAllOrderFont As System.Windows.Forms.ComboBox
+    Friend WithEvents btnApplyOrderFont As System.Windows.Forms.Button
+End Class

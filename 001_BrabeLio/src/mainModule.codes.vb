@@ -1,0 +1,31 @@
+Imports System.Data.SqlClient
+Imports XTools
+Imports System.IO.FileInfo
+Imports System.IO.FileSystemWatcher
+
+Partial Public Module mainModule
+
+    Public g_ForFoodsWith0Value As Boolean = False
+    Public g_iCashRegisterBrand As Integer = 0
+    Public g_bSortByFoodGroup As Boolean = False
+    Public g_bQntyBeforeNameInReceipt As Boolean = False
+    Public g_bReprintTheOldFood As Boolean = False
+    Public g_sRegisterMachinePrintingFolder As String = ""
+
+    ''' <summary>
+    ''' The members are numbered 0 to 2 in the order written, so reordering them changes their
+    ''' values. The default focus below is Phone.
+    ''' </summary>
+    Enum enumUCCustomerControlFirstFocus
+        FirstName
+        LastName
+        Phone
+    End Enum
+
+    Public g_UCCustomerControlFirstFocus As enumUCCustomerControlFirstFocus = enumUCCustomerControlFirstFocus.Phone
+
+
+    Public g_cLanguage As clsLanguage
+    Public g_sWebOrderString As String
+
+End Module

@@ -1,0 +1,55 @@
+Partial Class ucCustomerOrder
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents VScrollBar1 As System.Windows.Forms.VScrollBar
+    Friend WithEvents lblsAddress2 As System.Windows.Forms.Label
+    Friend WithEvents txtsAddress2 As System.Windows.Forms.TextBox
+    Friend WithEvents cmbsFloor As System.Windows.Forms.ComboBox
+    Friend WithEvents lstPostCodeID As System.Windows.Forms.ListBox
+    Friend WithEvents lstsPhone As System.Windows.Forms.ListBox
+    Friend WithEvents txtsComments As System.Windows.Forms.TextBox
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents txtsPhone As System.Windows.Forms.TextBox
+    Friend WithEvents btnPrev As System.Windows.Forms.Button
+    Friend WithEvents txtFullName As System.Windows.Forms.TextBox
+    Friend WithEvents btnRemove As System.Windows.Forms.Button
+    Friend WithEvents txtsHouseNumber As System.Windows.Forms.TextBox
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents txtPostCodeID As System.Windows.Forms.TextBox
+    Friend WithEvents btnClear As System.Windows.Forms.Button
+    Friend WithEvents txtsBell As System.Windows.Forms.TextBox
+    Friend WithEvents btnSetAsDefault As System.Windows.Forms.Button
+    Friend WithEvents txtAreaID As System.Windows.Forms.TextBox
+    Friend WithEvents btnSwap As System.Windows.Forms.Button
+    Friend WithEvents txtsLastName As System.Windows.Forms.TextBox
+    Friend WithEvents lblsName As System.Windows.Forms.Label
+    Friend WithEvents txtsName As System.Windows.Forms.TextBox
+    Friend WithEvents lblsLastName As System.Windows.Forms.Label
+    Friend WithEvents lblAreaID As System.Windows.Forms.Label
+    Friend WithEvents lblsComments As System.Windows.Forms.Label
+    Friend WithEvents lblsFloor As System.Windows.Forms.Label
+    Friend WithEvents lblsBell As System.Windows.Forms.Label
+    Friend WithEvents lblPostCode As System.Windows.Forms.Label
+    Friend WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents btnClearFullName As System.Windows.Forms.Button
+    Friend WithEvents txtStreetID As System.Windows.Forms.TextBox
+    Friend WithEvents lstStreetID As System.Windows.Forms.ListBox
+    Friend WithEvents AutocompleteTimer As System.Windows.Forms.Timer
+    Friend WithEvents btnClearDescr As System.Windows.Forms.Button
+    Friend WithEvents btnClearPhone As System.Windows.Forms.Button
+    Friend WithEvents chkSearching As System.Windows.Forms.CheckBox
+    Friend WithEvents lstAreaID As System.Windows.Forms.ListBox
+    Friend WithEvents lstFullName As System.Windows.Forms.ListBox
+    Friend WithEvents btnDeliveryFees As System.Windows.Forms.Button
+    Friend WithEvents grbAddress1 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnClearStreet As System.Windows.Forms.Button
+    Friend WithEvents grbFullName As System.Windows.Forms.GroupBox
+    Friend WithEvents grbsPhone As System.Windows.Forms.GroupBox
+    Friend WithEvents btnOrderStatus As System.Windows.Forms.Button
+    Friend WithEvents AntiAutocompleteTimer As System.Windows.Forms.Timer
+    Friend WithEvents btnCustomerDetail As System.Windows.Forms.Button
+    Friend WithEvents grbCustomer As System.Windows.Forms.GroupBox
+    Friend WithEvents txtDescr As System.Windows.Forms.TextBox
+    Friend WithEvents btnUpdateMainDescr As System.Windows.Forms.Button
+    Friend WithEvents btnSelectContact As System.Windows.Forms.Button
+End Class

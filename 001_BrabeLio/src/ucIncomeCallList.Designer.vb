@@ -1,0 +1,49 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ucIncomeCallList
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.scrlMain = New System.Windows.Forms.VScrollBar()
+        Me.SuspendLayout()
+        '
+        'scrlMain
+        '
+        Me.scrlMain.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.scrlMain.Location = New System.Drawing.Point(351, 0)
+        Me.scrlMain.Name = "scrlMain"
+        Me.scrlMain.Size = New System.Drawing.Size(37, 453)
+        Me.scrlMain.TabIndex = 1
+        '
+        'ucIncomeCallList
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.scrlMain)
+        Me.Name = "ucIncomeCallList"
+        Me.Size = New System.Drawing.Size(388, 453)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents scrlMain As System.Windows.Forms.VScrollBar
+
+End Class
