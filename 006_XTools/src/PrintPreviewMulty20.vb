@@ -212,7 +212,7 @@ Public Class PrintPreviewMulty20
 
     ''' <summary>
     ''' Adds the Excel button and the page-list text box to the first ToolStrip among the form's
-    ''' controls; without a ToolStrip neither is created.
+    ''' controls; a dialog whose tool bar is not a ToolStrip (Mono's is a ToolBar) gets a ToolStrip of its own.
     ''' </summary>
     Private Sub AddAditionalControls()
         Dim i As Integer
@@ -222,6 +222,10 @@ Public Class PrintPreviewMulty20
             If TypeOf (Me.Controls(i)) Is ToolStrip Then ToolStripX = Me.Controls(i)
             i += 1
         End While
+        If ToolStripX Is Nothing Then
+            ToolStripX = New ToolStrip()
+            Me.Controls.Add(ToolStripX)
+        End If
         If ToolStripX IsNot Nothing Then
             Dim toolStripSeparator As New ToolStripSeparator()
             toolStripSeparator.Name = "splt1"
@@ -1760,9 +1764,9 @@ ExitF:
         iItemWith = Math.Ceiling(dblTextWidth)
         If iPrintingWidth > iItemWith Then
             Select Case iJustify
-                Case TextAlignment.AlignLeft : res = 0
-                Case TextAlignment.AlignCenter : res = (iPrintingWidth - iItemWith) / 2
-                Case TextAlignment.AlignRight : res = iPrintingWidth - iItemWith
+                Case TextAlignment.Left : res = 0
+                Case TextAlignment.Middle : res = (iPrintingWidth - iItemWith) / 2
+                Case TextAlignment.Right : res = iPrintingWidth - iItemWith
             End Select
         End If
         Return res
