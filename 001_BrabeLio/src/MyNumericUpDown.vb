@@ -1,0 +1,40 @@
+''' <summary>
+''' A NumericUpDown whose caret and selection can be read and set, so that the on-screen keyboard
+''' (frmFloatKeyboard) can type into it at the caret or over the selected text.
+''' </summary>
+Public Class MyNumericUpDown
+    Inherits NumericUpDown
+
+    ''' <summary>
+    ''' The text box inside the spin control, which holds the caret and the selection.
+    ''' </summary>
+    Private ReadOnly Property m_TextBox() As TextBox
+        Get
+            For Each c As Control In Me.Controls
+                If TypeOf c Is TextBox Then Return CType(c, TextBox)
+            Next
+            Return Nothing
+        End Get
+    End Property
+
+    Public Property _SelectionStart() As Integer
+        Get
+            If m_TextBox Is Nothing Then Return 0
+            Return m_TextBox.SelectionStart
+        End Get
+        Set(ByVal value As Integer)
+            If m_TextBox IsNot Nothing Then m_TextBox.SelectionStart = value
+        End Set
+    End Property
+
+    Public Property _SelectionLength() As Integer
+        Get
+            If m_TextBox Is Nothing Then Return 0
+            Return m_TextBox.SelectionLength
+        End Get
+        Set(ByVal value As Integer)
+            If m_TextBox IsNot Nothing Then m_TextBox.SelectionLength = value
+        End Set
+    End Property
+
+End Class
