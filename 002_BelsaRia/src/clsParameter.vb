@@ -1,7 +1,9 @@
 Imports System.Data.SqlClient
 Public Class clsParameter
     Public _dblUserID As Decimal = 0
-    Public Sub New(ByVal sConnectionString As String, ByVal dblUserID As Decimal)
+    Private _sConnectionString As String
+    Public Sub New(ByVal sConnectionString As String, Optional ByVal dblUserID As Decimal = 0)
+        _sConnectionString = sConnectionString
         _dblUserID = dblUserID
     End Sub
 
@@ -11,7 +13,7 @@ Public Class clsParameter
     ''' converted to the stored type. On False, objReturnValue is left as passed, except for a date
     ''' that fails to parse.
     ''' </summary>
-    Public Function GetDBParameter(ByVal strParamName As String, ByRef objReturnValue As Object, ByVal defaultValue As Object, ByVal bUseUserName As Boolean, ByVal bUseWindowsUserName As Boolean) As Boolean
+    Public Function GetDBParameter(ByVal strParamName As String, ByRef objReturnValue As Object, ByVal defaultValue As Object, Optional ByVal bUseUserName As Boolean = False, Optional ByVal bUseWindowsUserName As Boolean = False) As Boolean
         Dim sValue As String = ""
         Dim enmValueType As DBParameterTypeEnumeration
         Dim bReturnValue As Boolean = False
@@ -119,7 +121,7 @@ Public Class clsParameter
             sqlCmd.Parameters.AddWithValue("@ParamName", If(strParamName, ""))
 
 
-            sqlConn.ConnectionString = g_strConnectionString
+            sqlConn.ConnectionString = _sConnectionString
             sqlConn.Open()
 
             sqlCmd.CommandType = CommandType.Text
@@ -206,7 +208,7 @@ Public Class clsParameter
 
 
         Try
-            sqlConn.ConnectionString = g_strConnectionString
+            sqlConn.ConnectionString = _sConnectionString
             sqlConn.Open()
 
             sqlCmd.CommandType = CommandType.Text

@@ -302,10 +302,10 @@ Public Class Form1
                 i = sCurentQuery.IndexOf(sDelimiter)
                 If i >= 0 Then
                     sPart = sCurentQuery.Substring(0, i)
-                    If sCurentQuery.Length < i + 5 Then
+                    If sCurentQuery.Length < i + sDelimiter.Length Then
                         sCurentQuery = ""
                     Else
-                        sCurentQuery = sCurentQuery.Substring(i + 5)
+                        sCurentQuery = sCurentQuery.Substring(i + sDelimiter.Length)
                     End If
                 Else
                     sPart = sCurentQuery
