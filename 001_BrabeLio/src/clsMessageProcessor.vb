@@ -23,6 +23,10 @@ Public Class clsMessageProcessor
         CurrentOrder_RefreshForSwappingMaterial
         CurrentOrder_RefreshForCreditCardFee
         CurrentOrder_DuplicateOrderLine
+        ''' <summary>
+        ''' A food variation picked for a catalogue food (frmSelectVariation).
+        ''' </summary>
+        Food
         'warning Shift sequence for enumType!!!
         Focus_MainWindow = 100
     End Enum

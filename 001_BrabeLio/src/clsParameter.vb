@@ -24,7 +24,7 @@ Public Class clsParameter
     ''' If no row exists and defaultValue is Nothing, the type stays 0, no case matches, False is
     ''' returned and objReturnValue is left unchanged.
     ''' </summary>
-    Public Function GetDBParameter(ByVal strParamName As String, ByRef objReturnValue As Object, ByVal defaultValue As Object, ByVal bUseUserName As Boolean, ByVal bUseWindowsUserName As Boolean) As Boolean
+    Public Function GetDBParameter(ByVal strParamName As String, ByRef objReturnValue As Object, Optional ByVal defaultValue As Object = Nothing, Optional ByVal bUseUserName As Boolean = False, Optional ByVal bUseWindowsUserName As Boolean = False) As Boolean
 
         Dim strReturnValueAsAString As String = ""
         Dim enmType As DBParameterTypeEnumeration

@@ -240,6 +240,8 @@ Partial Public Class tFoodAvailableFreq
     
     Private _dtDate As System.Nullable(Of Date)
     
+    Private _bActive As Boolean
+    
     Private _tFood As EntityRef(Of tFood)
     
 #Region "Extensibility Method Definitions"
@@ -352,6 +354,21 @@ Partial Public Class tFoodAvailableFreq
                 Me.SendPropertyChanging
                 Me._dtDate = value
                 Me.SendPropertyChanged("dtDate")
+            End If
+        End Set
+    End Property
+    
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_bActive", DbType:="Bit NOT NULL")>  _
+    Public Property bActive() As Boolean
+        Get
+            Return Me._bActive
+        End Get
+        Set
+            If ((Me._bActive = value)  _
+                        = false) Then
+                Me.SendPropertyChanging
+                Me._bActive = value
+                Me.SendPropertyChanged("bActive")
             End If
         End Set
     End Property

@@ -263,7 +263,7 @@ Public Class frmFoodGroup
                             Where t.ID = FoodID).FirstOrDefault
 
                     If obj IsNot Nothing Then
-                        EditFoodItem(obj.ID, obj.iType = eFoodType.FoodTypeBundle)
+                        EditFoodItem(obj.ID, obj.iType = ucItemFood.enumFoodType.Bundle)
                         InitTableFood()
                     End If
                 End If
@@ -853,11 +853,11 @@ Public Class frmFoodGroup
         If bIsBundle Then
             objFood.Descr = "New Bundle"
             objFood.bBundle = True
-            objFood.iType = eFoodType.FoodTypeBundle
+            objFood.iType = ucItemFood.enumFoodType.Bundle
         Else
             objFood.Descr = "New Food"
             objFood.bBundle = False
-            objFood.iType = eFoodType.FoodTypeStandard
+            objFood.iType = ucItemFood.enumFoodType.Simple
         End If
 
         objFood.sNo = ""

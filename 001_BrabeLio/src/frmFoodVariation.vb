@@ -243,7 +243,7 @@ Public Class frmFoodVariation
 
                             Dim DB As New BrabeLioDataContext(g_strConnectionString)
 
-                            FoodVariations = DB.tFoodVariations.Where(Of tFoodVariation)(Function(t) t.ID = FoodVariationId).FirstOrDefault
+                            FoodVariations = DB.tFoodVariations.Where(Function(t) t.ID = FoodVariationId).FirstOrDefault
 
                             If FoodVariations Is Nothing = False Then
 
@@ -334,7 +334,7 @@ Public Class frmFoodVariation
                 If ValidateForDelete(FoodVariationId) Then
                     Dim FoodVariations As tFoodVariation
 
-                    FoodVariations = DB.tFoodVariations.Where(Of tFoodVariation)(Function(t) t.ID = FoodVariationId).FirstOrDefault
+                    FoodVariations = DB.tFoodVariations.Where(Function(t) t.ID = FoodVariationId).FirstOrDefault
 
                     If FoodVariations Is Nothing = False Then
                         ' The last remaining row is never flagged deleted; it loses its variation
@@ -389,7 +389,7 @@ Public Class frmFoodVariation
 
                 ' mark the FOOD is dirty
                 Dim FoodObject As tFood
-                FoodObject = DB.tFoods.Where(Of tFood)(Function(t) t.ID = _FoodID).FirstOrDefault
+                FoodObject = DB.tFoods.Where(Function(t) t.ID = _FoodID).FirstOrDefault
 
                 If FoodObject Is Nothing = False Then
                     FoodObject.IsDirty = True
@@ -401,7 +401,7 @@ Public Class frmFoodVariation
 
                     FoodVariationId = g_GetFieldDecimal(row.Cells("ID").Value)
                     Dim FoodVariations As tFoodVariation
-                    FoodVariations = DB.tFoodVariations.Where(Of tFoodVariation)(Function(t) t.ID = FoodVariationId).FirstOrDefault
+                    FoodVariations = DB.tFoodVariations.Where(Function(t) t.ID = FoodVariationId).FirstOrDefault
 
                     If FoodVariations Is Nothing = False Then
 

@@ -16,7 +16,7 @@ Partial Public Class frmSetup
             frmPW.ShowDialog()
 
             If frmPW._OK Then
-                Dim frmSql As New SQL(False)
+                Dim frmSql As New SQLSelectTXT(False)
                 frmSql.ShowDialog()
             End If
         Catch ex As Exception
@@ -540,6 +540,22 @@ Partial Public Class frmSetup
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Stores the nine web keys (txtsecure_str1 to 9) as the parameters secure_str1 to 9, which
+    ''' clsSynch._GetVerificationString signs the web calls with. e is not read.
+    ''' </summary>
+    Private Sub txtsecure_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsecure_str1.Validated, txtsecure_str2.Validated, txtsecure_str3.Validated,
+                                                                                                txtsecure_str4.Validated, txtsecure_str5.Validated, txtsecure_str6.Validated,
+                                                                                                txtsecure_str7.Validated, txtsecure_str8.Validated, txtsecure_str9.Validated
+        Dim ctrl As Control
+        For iCount As Integer = 1 To 9
+            ctrl = tbWebPage.Controls("txtsecure_str" & iCount.ToString)
+            If ctrl IsNot Nothing Then
+                g_DBParameter.SetDBParameter("secure_str" & iCount.ToString, ctrl.Text.Trim, False, False)
+            End If
+        Next
     End Sub
 
     Private Sub btnWebOrderViewer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnWebOrderViewer.Click

@@ -232,7 +232,7 @@ Partial Public Module mainModule
             CheckIfDBParameterExists("bAutoCreateNewStreet", "1", False, False, l_Params, g_bAutoCreateNewStreet)
 
             CheckIfDBParameterExists("bAfterOrderAccept_NoEdit", "1", False, False, l_Params, g_bAfterOrderAccept_NoEdit)
-            CheckIfDBParameterExists("bAfterOrderAccept_NoEdit_Total", "0", False, False, l_Params, g_bAfterOrderAccept_NoEdit)
+            CheckIfDBParameterExists("bAfterOrderAccept_NoEdit_Total", "0", False, False, l_Params, g_bAfterOrderAccept_NoEdit_Total)
             CheckIfDBParameterExists("bAcceptPayment_FinalizeOrder", "1", False, False, l_Params, g_bAcceptPayment_FinalizeOrder)
             CheckIfDBParameterExists("OnTextBoxesPopKeyboard", "0", False, False, l_Params, g_OnTextBoxesPopKeyboard)
 

@@ -98,6 +98,7 @@ Partial Public Module mainModule
         DoNothing
         AutoApplyFees
         StopProcess
+        None = DoNothing
     End Enum
 
     Public Enum enumLinkDeliveryFeeType
@@ -130,7 +131,7 @@ Partial Public Module mainModule
     Public Enum enumOrderStatus
         ''' <summary>
         ''' The numbers are set explicitly, so adding a member does not shift the others. The gaps
-        ''' at 6, 7 and 11 to 17 carry no member.
+        ''' at 11 to 17 carry no member.
         ''' </summary>
         Unknown = -1
 
@@ -148,6 +149,26 @@ Partial Public Module mainModule
 
         TheVoided = 18  ' DeadOrder
 
+        ''' <summary>
+        ''' The names the order screens also use. Those that mean a status above are that status:
+        ''' an order just entered, still open at the cash desk, not yet placed or given no status
+        ''' is a new order; accepted on the phone it is being prepared; ready is processed; ready
+        ''' and paid is completed (delivered); cancelled is voided. Printed and Paid, steps the
+        ''' delivery status list shows between those, take two of the free numbers.
+        ''' </summary>
+        JustEntered = NewOrder
+        Incomplete = NewOrder
+        None = NewOrder
+        Open = NewOrder
+        Cash = NewOrder
+        NemRagzott = NewOrder
+        AcceptedOnPhone = Preparing
+        Ready = Processed
+        ReadyAndPaid = Delivered
+        Cancelled = Voided
+        Printed = 6
+        Paid = 7
+
     End Enum
 
     Public Enum enumOrderTypeFieldStatus
@@ -161,6 +182,10 @@ Partial Public Module mainModule
         Delivery
         TakeAway
         SittingIn
+        ''' <summary>
+        ''' No order type chosen yet; never stored.
+        ''' </summary>
+        None = -1
     End Enum
 #End Region
 

@@ -12,16 +12,6 @@ Partial Public Module mainModule
     Public g_bReprintTheOldFood As Boolean = False
     Public g_sRegisterMachinePrintingFolder As String = ""
 
-    ''' <summary>
-    ''' The members are numbered 0 to 2 in the order written, so reordering them changes their
-    ''' values. The default focus below is Phone.
-    ''' </summary>
-    Enum enumUCCustomerControlFirstFocus
-        FirstName
-        LastName
-        Phone
-    End Enum
-
     Public g_UCCustomerControlFirstFocus As enumUCCustomerControlFirstFocus = enumUCCustomerControlFirstFocus.Phone
 
 

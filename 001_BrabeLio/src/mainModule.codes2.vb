@@ -34,14 +34,6 @@ Partial Public Module mainModule
     Public g_ForbitOrderEditingMinutes As Integer = -1
 
     ''' <summary>
-    ''' The implicit values are 0 and 1. g_ColorMode defaults to the first member.
-    ''' </summary>
-    Enum enumPaintMode
-        LightSlateGray
-        Thistle
-    End Enum
-
-    ''' <summary>
     ''' Builds both lists by deleting filler markers from the source strings. Each call appends
     ''' three more entries, so a second call makes each list six long with duplicates. The entry
     ''' order sets the indexes: 0, 1 and 2 come from aa5, aa6 and aa7, and from aa12, aa13 and aa14.
@@ -68,10 +60,10 @@ Partial Public Module mainModule
     ''' </summary>
     Private g_sLogFileName As String = ""
     Private g_LogFileLocation As String = "c:\tmp"
-    Private g_LogFile As FileStream = Nothing
+    Private g_LogFile As System.IO.FileStream = Nothing
 
     Private g_sLogFileNameWeb As String = ""
     Private g_LogFileLocationWeb As String = "c:\bak\log"
-    Private g_LogFileWeb As FileStream = Nothing
+    Private g_LogFileWeb As System.IO.FileStream = Nothing
 
 End Module

@@ -132,17 +132,6 @@ Partial Public Module mainModule
     Public g_iUserPasswordLength As Integer = 3
     Public g_iAdminPasswordLength As Integer = 4
 
-    ''' <summary>
-    ''' The members take the implicit values 0 and 1. Inserting a member before USA would renumber
-    ''' it.
-    ''' </summary>
-    Enum enumPostCodeCountry
-        UK
-        USA
-
-
-    End Enum
-
     Public g_bNextButtonClickQuestion As Boolean = False
 
     Public g_bAcceptPayment_FinalizeOrder As Boolean = True

@@ -4,27 +4,6 @@ Partial Public Class ucCustomerOrder
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
-    ''' An ID of zero means no record is selected.
-    ''' </summary>
-    Public _CustomerID As Decimal
-    Public _CurrentCustomerContactID As Decimal
-    Public _AreaID As Decimal
-    Public _AreaDescr As String
-    Public _AreaFee As Decimal
-    Public _AreadMinOrderTotal As Decimal
-
-    Public _PostCodeID As Decimal
-    Public _PostCodeDescr As String
-    Public _PostCodeFee As Decimal
-    Public _PostCodedMinOrderTotal As Decimal
-
-    Public _StreetID As Decimal
-    Public _StreetDescr As String
-    Public _bToSave As Boolean
-
-    Public _CustomerDiscountID As Decimal
-
-    ''' <summary>
     ''' Shared fields are common to every instance of this control.
     ''' </summary>
     Public Shared s_bPostCodeRecompute As Boolean
@@ -55,8 +34,6 @@ Partial Public Class ucCustomerOrder
 
     Public Shared s_FullNameFiltered As List(Of clsFullNameItem)
     Public Shared s_FullNameAbord As Boolean
-
-    Public Property _DeliveryFee As Decimal
 
     Private Sub lstStreet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstStreetID.Click
 

@@ -1,15 +1,6 @@
 Partial Public Class ucCustomerOrder
     Inherits System.Windows.Forms.UserControl
 
-    Public Property _DeliveryFee As Decimal
-    Public _OrderDetailDeliveryFeeID As Decimal
-    Public Property _OrderDestination As mainModule.enumOrderDestination
-    Public Property _OrderTypeID As Decimal
-    Public _OrderNo As Decimal
-    Public Property _OrderTypeDescription As String
-    Public Property _TableID As Decimal
-    Public Property _TableDescr As String
-
     ''' <summary>
     ''' Shows the discount choice dialog. The order is changed only when the user confirms with OK.
     ''' </summary>

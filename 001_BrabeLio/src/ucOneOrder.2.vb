@@ -73,7 +73,7 @@ Partial Public Class ucOneOrder
                     oOrderLine.dTotal = CDec(oOrderLine.dTotal * (dQuantity - Math.Floor(dQuantity / dFreeEvery)))
                 End If
 
-                oOrderLine.dTotal = Math.Round(oOrderLine.dTotal, 2)
+                oOrderLine.dTotal = Math.Round(oOrderLine.dTotal.GetValueOrDefault(), 2)
             End If
 
             db.tOrderLines.InsertOnSubmit(oOrderLine)
@@ -164,11 +164,11 @@ Partial Public Class ucOneOrder
             ' The discount suffix, such as "25.50 -10%", is written only when the label is wider
             ' than 60. Otherwise the label text is left as it was.
             If lblTotal.Width > 60 Then
-                lblTotal.Text = _ItemPurchasedList._Total().ToString("0.00") & " -" & _dDiscount.ToString("##0") & "%"
+                lblTotal.Text = _ItemPurchasedList._Total.ToString("0.00") & " -" & _dDiscount.ToString("##0") & "%"
             End If
 
         Else
-            lblTotal.Text = _ItemPurchasedList._Total().ToString("0.00")
+            lblTotal.Text = _ItemPurchasedList._Total.ToString("0.00")
             lblTotal.ForeColor = Nothing
 
         End If

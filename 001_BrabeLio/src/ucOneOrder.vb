@@ -178,7 +178,7 @@ Partial Public Class ucOneOrder
             Try
                 If _ItemPurchasedList IsNot Nothing Then
                     If _ItemPurchasedList._Data._DataSet.Tables.Count > 0 Then
-                        Return _ItemPurchasedList._Total()
+                        Return _ItemPurchasedList._Total
                     End If
                 End If
             Catch ex As Exception

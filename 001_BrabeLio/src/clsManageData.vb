@@ -1,0 +1,231 @@
+''' <summary>
+''' The column layout of a grid that shows one table of a DataSet: the caller binds the grid to
+''' p_DataSet's table, lists the columns with AddColumn, then SetGridVisuals applies header, width,
+''' visibility, format, order and alignment to the grid's columns.
+''' </summary>
+Public Class clsManageData
+
+#Region " Names the forms use for the column type "
+    ' Each form names the column type in its own words. Every name stands for one value of
+    ' enumDataType (clsReporting.vb): 0 text, 1 decimal, 2 boolean, 3 date, 4 integer, 5 image.
+
+    Public Enum enumTypeOfColumn
+        StringType = 0
+        SystemType = 1
+        NumericType = 1
+        DateTypeWithFullDateTime = 3
+    End Enum
+
+    Public Enum enumDataType
+        eText = 0
+        [String] = 0
+        eDecimal = 1
+        eBoolean = 2
+        eNumber = 4
+        Int32 = 4
+    End Enum
+
+    Public Enum enumFieldType
+        StringType = 0
+        DecimalType = 1
+        BoolType = 2
+        IntType = 4
+    End Enum
+
+    Public Enum m_enumDataType
+        typeCharacter = 0
+        typeNumber = 1
+        typeBoolean = 2
+    End Enum
+
+    Public Enum enumColTypes
+        FType_string = 0
+        FType_Money = 1
+        FType_Date = 3
+    End Enum
+
+    Public Enum enumColumnType
+        cTypeText = 0
+        cTypeDecimal = 1
+        cTypeInteger = 4
+    End Enum
+
+    Public Enum enumColumnTypes
+        _String = 0
+        _Decimal = 1
+    End Enum
+
+    Public Enum enuDataType
+        _Text = 0
+        _Decimal = 1
+    End Enum
+
+    Public Enum eColumnDataType
+        eVARCHAR = 0
+        eLongint = 4
+    End Enum
+
+    Public Enum g_FIELD_TYPE
+        _TEXT = 0
+        _DECIMAL_NUMBER = 1
+    End Enum
+
+    Public Enum enumDataTypes
+        CLMN_TEXT = 0
+        CLMN_DOCID = 1
+    End Enum
+
+    Public Enum eColTypes
+        _String = 0
+        _ID = 1
+    End Enum
+
+    ''' <summary>
+    ''' Display order given as a name (argument 7 of AddColumn): -1 hides the column.
+    ''' </summary>
+    Public Enum enuVisible
+        _Invisible = -1
+        _Visible = 0
+        _AlwaysVisible = 1
+    End Enum
+
+    Public Enum eTextAligns
+        _Default = -1
+        _Left = 0
+    End Enum
+#End Region
+
+    ''' <summary>
+    ''' One column as AddColumn defined it.
+    ''' </summary>
+    Private Class clsColumnDef
+        Public _sField As String
+        Public _eType As Global.BrabeLio.enumDataType
+        Public _sHeader As String
+        Public _bVisible As Boolean
+        Public _iWidth As Integer
+        Public _sFormat As String
+        Public _iDisplayIndex As Integer
+        Public _eAlign As DataGridViewContentAlignment
+    End Class
+
+    Public p_DataSet As DataSet
+    Private m_sTableName As String
+    Private m_Columns As New List(Of clsColumnDef)
+
+    Public Sub New(ByVal sTableName As String)
+        m_sTableName = sTableName
+    End Sub
+
+    Public Shared Function GetNewManager(ByVal sTableName As String) As clsManageData
+        Return New clsManageData(sTableName)
+    End Function
+
+    ''' <summary>
+    ''' iWidth 0 keeps the grid's width; iDisplayIndex -1 keeps the column where it is (callers
+    ''' pass it for hidden columns), any other value is its place among the columns.
+    ''' </summary>
+    Public Sub AddColumn(ByVal sField As String, ByVal eType As Global.BrabeLio.enumDataType, ByVal sHeader As String, ByVal bVisible As Boolean,
+                         ByVal iWidth As Integer, Optional ByVal sFormat As String = "", Optional ByVal iDisplayIndex As Integer = -1,
+                         Optional ByVal eAlign As DataGridViewContentAlignment = DataGridViewContentAlignment.MiddleLeft)
+        Dim oCol As New clsColumnDef
+        oCol._sField = sField
+        oCol._eType = eType
+        oCol._sHeader = sHeader
+        oCol._bVisible = bVisible
+        oCol._iWidth = iWidth
+        oCol._sFormat = sFormat
+        oCol._iDisplayIndex = iDisplayIndex
+        oCol._eAlign = eAlign
+        m_Columns.Add(oCol)
+    End Sub
+
+    ''' <summary>
+    ''' Applies the defined columns to the grid. A defined column the grid lacks (the grid is not
+    ''' bound to p_DataSet's table, or does not generate its columns) is added, bound to the field,
+    ''' as a check box, image or text column after its type. Columns the grid has but that were not
+    ''' defined stay as they are.
+    ''' </summary>
+    Public Sub SetGridVisuals(ByVal grid As DataGridView)
+        For Each oCol As clsColumnDef In m_Columns
+            Dim gridCol As DataGridViewColumn = grid.Columns(oCol._sField)
+            If gridCol Is Nothing Then
+                Select Case oCol._eType
+                    Case Global.BrabeLio.enumDataType.BooleanType
+                        gridCol = New DataGridViewCheckBoxColumn
+                    Case Global.BrabeLio.enumDataType.ImageType
+                        gridCol = New DataGridViewImageColumn
+                    Case Else
+                        gridCol = New DataGridViewTextBoxColumn
+                End Select
+                gridCol.Name = oCol._sField
+                gridCol.DataPropertyName = oCol._sField
+                grid.Columns.Add(gridCol)
+            End If
+
+            gridCol.HeaderText = oCol._sHeader
+            gridCol.Visible = oCol._bVisible
+            If oCol._iWidth > 0 Then gridCol.Width = oCol._iWidth
+            If oCol._sFormat.Length > 0 Then gridCol.DefaultCellStyle.Format = oCol._sFormat
+            gridCol.DefaultCellStyle.Alignment = oCol._eAlign
+        Next
+
+        ' Placed in rising order, so each column lands where it was asked to be.
+        For Each oCol As clsColumnDef In m_Columns.Where(Function(c) c._iDisplayIndex >= 0).OrderBy(Function(c) c._iDisplayIndex)
+            If oCol._iDisplayIndex < grid.Columns.Count Then grid.Columns(oCol._sField).DisplayIndex = oCol._iDisplayIndex
+        Next
+    End Sub
+
+    Public Sub Dispose()
+        m_Columns.Clear()
+        p_DataSet = Nothing
+    End Sub
+
+End Class
+
+#Region " Column type names used outside clsManageData "
+' The same column-type values (clsReporting.vb enumDataType), under the names some forms use
+' without the class name.
+
+Public Enum DataGridViewColumnTypeENUM
+    TextBoxTextColType = 0
+    CheckBoxColType = 2
+    IntegerColType = 4
+    ComboBoxColType = 4
+End Enum
+
+Public Enum _GridColumnStyle
+    clsTextBox = 0
+    clsNumericBox = 1
+End Enum
+
+Public Enum enumColumnType
+    colTypeString = 0
+    colTypeNumeric = 1
+    colTypeDateTime = 3
+End Enum
+
+Public Enum DataType
+    gFTDecimal = 1
+    gFTInteger = 4
+End Enum
+
+''' <summary>
+''' Column width in pixels (argument 5 of AddColumn).
+''' </summary>
+Public Enum enumControlWidthStandards
+    Width0 = 0
+    Width80 = 80
+    Width200 = 200
+End Enum
+
+''' <summary>
+''' Display order given as a name (argument 7 of AddColumn): -1 hides the column, the editable
+''' price column comes after the shown text.
+''' </summary>
+Public Enum enumHideShow
+    Hide = -1
+    Show = 0
+    ShowEditable = 1
+End Enum
+#End Region
