@@ -54,8 +54,10 @@ Public Class clsSerialPortItem
                 _objRunningProccess.Abort()
             Catch ex As Exception
 
+            Finally
+                ' Cleared here too when the read thread aborts itself, as Abort then re-raises.
+                _objRunningProccess = Nothing
             End Try
-            _objRunningProccess = Nothing
         End If
     End Sub
 End Class

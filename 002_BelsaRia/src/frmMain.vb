@@ -105,6 +105,9 @@ Public Class frmMain
                     Application.DoEvents()
                 End While
                 If objPortItem._objRunningProccess Is Nothing Then
+                    ' tmrPortCleaner resets a port whose read is still running after 20 seconds.
+                    objPortItem._dtStartProccess = Now
+                    objPortItem._bModemIsReading = True
                     objPortItem._objRunningProccess = New Thread(AddressOf ProccessPort)
                     objPortItem._objRunningProccess.IsBackground = True
                     objPortItem._objRunningProccess.Start(objPortItem)
@@ -267,7 +270,11 @@ Public Class frmMain
     End Sub
 
 
+    ''' <summary>
+    ''' Shows a logged message at the top of the window's log, as StripPhoneNumber does.
+    ''' </summary>
     Public Sub _Debug(ByVal sTmp As String)
+        TextBox1.Text = sTmp & vbCrLf & TextBox1.Text
     End Sub
 
     ''' <summary>
