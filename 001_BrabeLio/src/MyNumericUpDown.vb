@@ -17,6 +17,29 @@ Public Class MyNumericUpDown
         End Get
     End Property
 
+    ''' <summary>
+    ''' Text the keypad types into the shown box is taken as the user's entry at once, so Value
+    ''' follows it (Mono's spin box otherwise keeps the old value and writes it back over the text).
+    ''' </summary>
+    Public Overrides Property Text() As String
+        Get
+            Return MyBase.Text
+        End Get
+        Set(ByVal value As String)
+            MyBase.Text = value
+            If IsHandleCreated AndAlso Not m_bValidating Then
+                m_bValidating = True
+                Try
+                    UserEdit = True
+                    ValidateEditText()
+                Finally
+                    m_bValidating = False
+                End Try
+            End If
+        End Set
+    End Property
+    Private m_bValidating As Boolean = False
+
     Public Property _SelectionStart() As Integer
         Get
             If m_TextBox Is Nothing Then Return 0

@@ -58,9 +58,6 @@ Public Class frmSelectOrderType
     Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim clsOrderType As clsSelectOrderTypeItem = sender
-        ' Clicking an item whose _ID is 8 is ignored, so the dialog stays open and no result field
-        ' changes.
-        If clsOrderType._ID = CDec(8) Then Return
         _OK = True
         _OrderTypeID = clsOrderType._ID
         _OrderTypeDescr = clsOrderType._Descr

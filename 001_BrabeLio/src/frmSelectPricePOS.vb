@@ -62,6 +62,7 @@ Public Class frmSelectPricePOS
             m_Keyboard.Close()
             m_Keyboard.Dispose()
         End If
+        If m_frm IsNot Nothing Then m_frm.Close()
 
     End Sub
 
@@ -80,25 +81,39 @@ Public Class frmSelectPricePOS
 
         g_SetIcon(Me)
 
-        m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
+        ' The Windows touch keyboard opens when the setting OnTextBoxesPopKeyboard asks for it (as
+        ' in frmChangeOrderPrice); otherwise the program's own keypad (frmFloatKeyboard) types into
+        ' the price box, beside this form. A missing Windows keyboard does not stop the form.
+        If Not g_OnTextBoxesPopKeyboard Then
+            m_frm = New frmFloatKeyboard
+            m_frm.txtdPrice = txtdPrice
+            m_frm.StartPosition = FormStartPosition.Manual
+            m_frm.Location = New Point(Me.Right, Me.Top)
+            m_frm.Show(Me)
+        Else
+            Try
+                m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
 
 
-        ' This blocks the load until the started TabTip process exits.
-        m_Keyboard.WaitForExit()
+                ' This blocks the load until the started TabTip process exits.
+                m_Keyboard.WaitForExit()
 
-        Dim bFound As Boolean = False
+                Dim bFound As Boolean = False
 
-        ' This polls every 100 ms until a process whose name contains TABTIP is running; the form
-        ' does not finish loading until one is found.
-        While Not bFound
-            For Each proc As Process In Process.GetProcesses
-                If UCase(proc.ProcessName).IndexOf("TABTIP") >= 0 Then
-                    bFound = True
-                    Exit For
-                End If
-            Next
-            System.Threading.Thread.Sleep(100)
-        End While
+                ' This polls every 100 ms until a process whose name contains TABTIP is running; the form
+                ' does not finish loading until one is found.
+                While Not bFound
+                    For Each proc As Process In Process.GetProcesses
+                        If UCase(proc.ProcessName).IndexOf("TABTIP") >= 0 Then
+                            bFound = True
+                            Exit For
+                        End If
+                    Next
+                    System.Threading.Thread.Sleep(100)
+                End While
+            Catch ex As Exception
+            End Try
+        End If
 
         Me.Focus()
         txtdPrice.Focus()

@@ -48,6 +48,7 @@ Public Class frmKitchenQueue
         m_Height = Me.Height
 
         FixPosition(m_PosCursor)
+        EnableControls()
         g_SetIcon(Me)
     End Sub
     Private Sub frmKitchenQueue_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
@@ -68,6 +69,7 @@ Public Class frmKitchenQueue
         ' Starting also clears dtPrepared, so restarting a completed item removes its completion
         ' time and puts it back to status 0.
         g_DoUpdateRow(" ID = " & _KitchenQueueID.ToString, "iStatus = 0, dtStart = GETDATE(), dtPrepared = NULL ", "tKitchenQueue")
+        _iStatus = 0
         _Started = True
         EnableControls()
 

@@ -183,9 +183,9 @@ Partial Public Module mainModule
         TakeAway
         SittingIn
         ''' <summary>
-        ''' No order type chosen yet; never stored.
+        ''' No order type chosen yet: the field's default, 0.
         ''' </summary>
-        None = -1
+        None = Delivery
     End Enum
 #End Region
 
