@@ -148,6 +148,7 @@ Public Class frmSelectDeliveryFee
                     Else
                         oItem = _AddItem(Amount, Amount.ToString("####0.00"))
                     End If
+                    oItem._ID = oDeliveryFee.ID
 
                     AddHandler oItem.Click, AddressOf UcItem1_Click
                 Next

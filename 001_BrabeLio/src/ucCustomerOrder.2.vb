@@ -265,9 +265,9 @@ Partial Public Class ucCustomerOrder
                             sFirstName = sWord
                         Else
                             ' Every word after the first goes to the last name with a trailing
-                            ' space. Example: "John Paul Smith" gives first name "John" and last
-                            ' name "Paul Smith ". Runs of spaces produce empty pieces, which the
-                            ' check above skips.
+                            ' space, cut below. Example: "John Paul Smith" gives first name "John"
+                            ' and last name "Paul Smith". Runs of spaces produce empty pieces, which
+                            ' the check above skips.
                             sLastName &= sWord & " "
                         End If
                     End If
@@ -275,7 +275,7 @@ Partial Public Class ucCustomerOrder
 
                 If sLastName.Length > 0 Then
                     txtsName.Text = sFirstName
-                    txtsLastName.Text = sLastName
+                    txtsLastName.Text = sLastName.TrimEnd
                 Else
                     txtsLastName.Text = sFirstName
                 End If
@@ -393,7 +393,7 @@ Partial Public Class ucCustomerOrder
         sName = txtsName.Text
         ' Puts the last name first and reruns the split, so the first word becomes the first name
         ' and the rest becomes the last name. Example: name "Jan" and last name "Van Dam" give
-        ' "Van Dam Jan", which splits into name "Van" and last name "Dam Jan ". With an empty name
+        ' "Van Dam Jan", which splits into name "Van" and last name "Dam Jan". With an empty name
         ' box only the last name remains.
         txtFullName.Text = txtsLastName.Text & " " & txtsName.Text
         txtFullName_Validated(Me, Nothing)

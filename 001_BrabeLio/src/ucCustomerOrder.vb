@@ -426,7 +426,7 @@ Partial Public Class ucCustomerOrder
             ' Option Compare Text makes this comparison case-insensitive. The row is updated after
             ' the event so the same text does not raise it again. With no selected row the event
             ' is always raised.
-            If m_SelectedCustomerContactDataRow("sPhone") <> txtsPhone.Text Then
+            If g_GetFieldText(m_SelectedCustomerContactDataRow("sPhone"), "") <> txtsPhone.Text Then
                 RaiseEvent _Value_Changed("sPhone", txtsPhone.Text)
 
                 m_SelectedCustomerContactDataRow("sPhone") = txtsPhone.Text
