@@ -131,7 +131,7 @@ Public Class clsPrintDirect
                         siz = e.Graphics.MeasureString(strBoldLine, font_new)
                         ' Centered on the printable width, not the margin box. Width 300 and text
                         ' 120 give x = 90.
-                        e.Graphics.DrawString(strBoldLine, font_new, Brushes.Black, Me.DefaultPageSettings.PrintableArea.Width / 2 - siz.Width / 2, Me.m_yCurr)
+                        e.Graphics.DrawString(strBoldLine, font_new, Brushes.Black, GetPrintWidth(e) / 2 - siz.Width / 2, Me.m_yCurr)
                         m_yCurr += siz.Height + 2
                     End If
                 Next
@@ -164,10 +164,10 @@ Public Class clsPrintDirect
             ' and text 100 give x = 198.
             If obj._AlignType = 1 Then
                 'print centered
-                iCalcX = CInt(Me.DefaultPageSettings.PrintableArea.Width / 2 - siz.Width / 2)
+                iCalcX = CInt(GetPrintWidth(e) / 2 - siz.Width / 2)
             ElseIf obj._AlignType = 2 Then
                 'print right aligned
-                iCalcX = CInt(Me.DefaultPageSettings.PrintableArea.Width - (siz.Width + 2))
+                iCalcX = CInt(GetPrintWidth(e) - (siz.Width + 2))
             End If
             ' Space before a line is added before drawing, and its height plus the space after is
             ' added once it is drawn.
@@ -180,6 +180,15 @@ Public Class clsPrintDirect
         e.HasMorePages = False
         gy = 0
     End Sub
+
+    ''' <summary>
+    ''' The width lines are centred and right-aligned in: the printable area, or the page where the
+    ''' printer reports no printable area (0 x 0), which would put those lines off the page.
+    ''' </summary>
+    Private Function GetPrintWidth(ByVal e As PrintPageEventArgs) As Single
+        If Me.DefaultPageSettings.PrintableArea.Width > 0 Then Return Me.DefaultPageSettings.PrintableArea.Width
+        Return e.PageBounds.Width
+    End Function
 
     ''' <summary>
     ''' Returns 1 in place of a zero value, otherwise the value itself

@@ -300,9 +300,10 @@ Partial Public Class frmDayClose
                         Dim sMail As String = ""
 
                         ' The FTP host is "ftp." followed by the text after the first "@" in the
-                        ' user name. The folder comes from "OneFolder".
-                        g_DBParameter.GetDBParameter("AnEmail", sh_sWebStore_FTPUserName, "ftp://ftp.domain.example", False, False)
-                        g_DBParameter.GetDBParameter("OneFolder", sOneFolder, "user@domain.example", False, False)
+                        ' user name. The folder comes from "OneFolder". The defaults are those
+                        ' frmWebFTP seeds and shows.
+                        g_DBParameter.GetDBParameter("AnEmail", sh_sWebStore_FTPUserName, "user@mail.example", False, False)
+                        g_DBParameter.GetDBParameter("OneFolder", sOneFolder, "station1", False, False)
                         sMail = "ftp://ftp." & sh_sWebStore_FTPUserName.Substring(sh_sWebStore_FTPUserName.IndexOf("@") + 1) & "/" & sOneFolder & "/"
 
                         g_DBParameter.GetDBParameter("UserPwd", sh_sWebStore_FTPPassword, "", False, False)
@@ -523,9 +524,12 @@ Partial Public Class frmDayClose
             Dim dir As String = Windows.Forms.Application.StartupPath & "\tmp\"
             Dim di As New IO.DirectoryInfo(dir)
 
-            For Each fi As FileInfo In di.GetFiles
-                File.Delete(fi.FullName)
-            Next
+            ' The folder exists only once a backup has been taken.
+            If di.Exists Then
+                For Each fi As FileInfo In di.GetFiles
+                    File.Delete(fi.FullName)
+                Next
+            End If
 
             Me.Close()
         End If

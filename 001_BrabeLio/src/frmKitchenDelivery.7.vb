@@ -556,8 +556,8 @@ Partial Public Class frmKitchenDelivery
                                 End If
                             End If
                             ' This also runs when printing was declined, if the order already had
-                            ' iGRec = 1 from an earlier print.
-                            If theOrderControl._iGRec = 1 AndAlso _CurrentOrderItem._iStatus = 0 Then
+                            ' iGRec = 1 from an earlier print. A finalized order has left the list.
+                            If theOrderControl._iGRec = 1 AndAlso _CurrentOrderItem IsNot Nothing AndAlso _CurrentOrderItem._iStatus = 0 Then
                                 ExecuteButtonCommand(enumExecuteButtonCommand.Button1)
                             End If
                         Else

@@ -134,11 +134,20 @@ Public Class frmPayment
                     txtsCreditCardNo.Visible = g_bPaymentDebitCardAskNumber
                     txtsCreditCardNo.Text = ""
 
-                ' Check only records the selection; no entry panel is shown.
+                ' A cheque takes its amount on the card panel, without a number.
                 Case mainModule.enumPaymentType.Check
                     UcPaymentConsole1.Height = (Me.Height - lblMessage.Height) * 0.2
                     UcPaymentConsole1._Arrange()
                     _iSelectedType = iType
+                    pnlCreditCard.Left = Me.Width * 0.1
+                    pnlCreditCard.Top = UcPaymentConsole1.Bottom + 4
+                    pnlCreditCard.Visible = True
+                    txtRemainAmountCreditCard.Value = _RemainingAmount
+                    txtAmountToCharge.Value = _RemainingAmount
+                    txtAmountToCharge.Maximum = _RemainingAmount
+                    Label5.Visible = False
+                    txtsCreditCardNo.Visible = False
+                    txtsCreditCardNo.Text = ""
 
                 Case mainModule.enumPaymentType.GiftCard
                     UcPaymentConsole1.Height = (Me.Height - lblMessage.Height) * 0.2
@@ -299,10 +308,12 @@ Public Class frmPayment
     End Sub
     Private Sub btnFinalizeCreditCard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinalizeCreditCard.Click
         Try
-            ' Credit and debit cards share this panel, and _iSelectedType says which one is
-            ' recorded. The card number is required only when the matching ask-number setting is
-            ' on.
-            If _iSelectedType = mainModule.enumPaymentType.CreditCard Then
+            ' Credit and debit cards and cheques share this panel, and _iSelectedType says which
+            ' one is recorded. The card number is required only when the matching ask-number
+            ' setting is on.
+            If _iSelectedType = mainModule.enumPaymentType.Check Then
+                AddMoneyMove(mainModule.enumPaymentType.Check, txtAmountToCharge.Value, 0, "", Nothing)
+            ElseIf _iSelectedType = mainModule.enumPaymentType.CreditCard Then
                 If g_bPaymentCreditCardAskNumber = True AndAlso txtsCreditCardNo.Text.Length = 0 Then
                     MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Please, provide the card number."))
                 Else
