@@ -193,8 +193,8 @@ Public Class clsParameter
     End Function
 
     ''' <summary>
-    ''' Only updates existing rows and never inserts. When no row matches, nothing is written and
-    ''' True is still returned.
+    ''' Updates the rows of the name; when none matches, a row is inserted (as a string setting), so
+    ''' a new setting is kept.
     ''' </summary>
     Public Function SetDBParameter(ByVal strParamName As String, ByRef strValue As String, ByVal bUseUserName As Boolean, ByVal bUseWindowsUserName As Boolean) As Boolean
 
@@ -240,7 +240,17 @@ Public Class clsParameter
             ADOSQLClComm.Parameters.AddWithValue("@ParamValue", strValue)
             ADOSQLClComm.Parameters.AddWithValue("@ParamName", If(strParamName, ""))
 
-            ADOSQLClComm.ExecuteNonQuery()
+            If ADOSQLClComm.ExecuteNonQuery() = 0 Then
+                ' No row of this name yet: it is inserted, for the same user or Windows account.
+                If bUseUserName Then
+                    ADOSQLClComm.CommandText = " INSERT INTO tParameter (ParamName, ParamValue, ValueType, UserID) VALUES (@ParamName, @ParamValue, " & DBParameterTypeEnumeration.StringType.GetHashCode.ToString & ", @UserID)"
+                ElseIf bUseWindowsUserName Then
+                    ADOSQLClComm.CommandText = " INSERT INTO tParameter (ParamName, ParamValue, ValueType, WinUser) VALUES (@ParamName, @ParamValue, " & DBParameterTypeEnumeration.StringType.GetHashCode.ToString & ", @WinUser)"
+                Else
+                    ADOSQLClComm.CommandText = " INSERT INTO tParameter (ParamName, ParamValue, ValueType) VALUES (@ParamName, @ParamValue, " & DBParameterTypeEnumeration.StringType.GetHashCode.ToString & ")"
+                End If
+                ADOSQLClComm.ExecuteNonQuery()
+            End If
 
             bReturnValue = True
 

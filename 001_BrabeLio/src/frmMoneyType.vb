@@ -181,6 +181,8 @@ Public Class frmMoneyType
         txtDescr.Enabled = True
         txtdAmount.Enabled = True
         m_bInsertMode = True
+        ' A new row has no ID yet, so Save's duplicate check compares it with every money type.
+        m_SelectedID = 0
         txtDescr.Text = ""
         txtdAmount.Value = 0
         txtDescr.Focus()

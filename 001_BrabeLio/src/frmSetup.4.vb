@@ -9,7 +9,7 @@ Partial Public Class frmSetup
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub btnSQL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSQL.Click
+    Private Sub btnSQL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSQL.Click, btnSQLSelect.Click
         Try
             Dim frmPW As New frmPasswordSelectUser
             frmPW._PreselectPassword = "013579"
@@ -24,7 +24,7 @@ Partial Public Class frmSetup
         End Try
     End Sub
 
-    Private Sub btnNewCatalogeGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNewCatalogeGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCatalogeGroup.Click
         If MessageBox.Show("Are you sure you want to create a new group?", "Create New Group", MessageBoxButtons.YesNo) = DialogResult.Yes Then
             Try
                 Dim dtb As New BrabeLioDataContext(g_strConnectionString)
@@ -56,7 +56,7 @@ Partial Public Class frmSetup
         End If
     End Sub
 
-    Private Sub txtBackupPath_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtBackupPath_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtBackupPath.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left Then
             m_bLeftMouseDown = False
         Else
@@ -662,20 +662,20 @@ Partial Public Class frmSetup
             MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 25, "Please, specify a valid backup path."), _
                             "Attention", MessageBoxButtons.OK)
         Else
-            ' The name starts as yyyy_MM_dd. If that .dat file exists, the loop tries
-            ' yyyy_MM_dd_1, then _2 and so on, until it finds a free .dat name.
-            FileFile = New IO.FileInfo(sBackupPath & "\" & sFilename & ".dat")
+            ' The name starts as yyyy_MM_dd. If that .bak file exists, the loop tries
+            ' yyyy_MM_dd_1, then _2 and so on, until it finds a free .bak name.
+            FileFile = New IO.FileInfo(sBackupPath & "\" & sFilename & ".bak")
 
             Do While FileFile.Exists
                 sFilename = Now.ToString("yyyy_MM_dd_" & iCounter.ToString)
-                FileFile = New IO.FileInfo(sBackupPath & "\" & sFilename & ".dat")
+                FileFile = New IO.FileInfo(sBackupPath & "\" & sFilename & ".bak")
 
                 iCounter += 1
             Loop
 
             If FileFile.Exists Then
                 MsgBox("The process failed." & vbNewLine &
-                       "The file (" & sBackupPath & "\" & sFilename & ".dat) already exists.",
+                       "The file (" & sBackupPath & "\" & sFilename & ".bak) already exists.",
                        MsgBoxStyle.Critical + MsgBoxStyle.OkOnly,
                        "Backup")
             Else

@@ -185,6 +185,7 @@ Partial Public Class frmSetup
         cmbPostCodeCountry.Items.Add("Unknown")
         cmbPostCodeCountry.Items.Add("UK")
         cmbPostCodeCountry.Items.Add("Greece")
+        cmbPostCodeCountry.Items.Add("USA")
 
         cmbUCCustomerControlFirstFocus.Items.Add("Phone")
         cmbUCCustomerControlFirstFocus.Items.Add("Full Name")
@@ -280,11 +281,12 @@ Partial Public Class frmSetup
     Private Sub EnableControls()
 
         ' The tip line, detailed tax and supplier options are enabled only for USA. In every other
-        ' country they are disabled, and the supplier button is also hidden.
+        ' country they are disabled, and the supplier button is also hidden (shown again for USA).
         If g_iPostCodeCountry = enumPostCodeCountry.USA Then
             chkPrintReceiptTipLine.Enabled = True
             chkPrintReceiptDetailTax.Enabled = True
             btnSupplier.Enabled = True
+            btnSupplier.Visible = True
             btnPaymentTypes.Enabled = True
             btnMoneyType.Enabled = True
         Else

@@ -119,7 +119,7 @@ Public Class frmTable
                                  t.IsDeleted = 0 AndAlso t.ID <> m_SelectedID
                                  Select t).FirstOrDefault
             If Not tTableAreaObj Is Nothing Then
-                MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Tax Table Already Exists in Database"))
+                MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Area Already Exists in Database"))
                 ' On a duplicate name the form reverts to the selected area, and any unsaved table
                 ' edits are lost.
                 btnCancel_Click(Me, Nothing)

@@ -23,7 +23,10 @@ Public Class frmUtil
         m_Height = Me.Height
 
         FixPosition(m_PosCursor)
-        btnMoneyMove.Visible = False
+        ' Refunds and money moves belong to POS mode outside Greece; in Greece the fiscal
+        ' register's receipt-folder button takes the same place.
+        btnMoneyMove.Visible = g_bPOSMode AndAlso g_iPostCodeCountry <> enumPostCodeCountry.Greece
+        btnClearReceiptFolder.Visible = Not btnMoneyMove.Visible
 
         ' Buttons are anchored right inside a panel anchored on all sides. Dropping from 700 to
         ' 610 shifts them 90 pixels left, which puts btnClearReceiptFolder at 7 - 90 = -83, off
@@ -99,7 +102,7 @@ Public Class frmUtil
         End If
     End Sub
 
-    Private Sub btnClearReceiptFolder_Click(sender As Object, e As EventArgs) Handles btnClearReceiptFolder.Click
+    Friend Sub btnClearReceiptFolder_Click(sender As Object, e As EventArgs) Handles btnClearReceiptFolder.Click
         Me.Hide()
         Try
             Dim receiptText As String
@@ -116,18 +119,18 @@ Public Class frmUtil
                     If Directory.Exists(printingFolder) = True Then
                         ' This keeps exactly one separator before binfolder: "C:\Print\" and
                         ' "C:\Print" both give "C:\Print\binfolder".
-                        If g_sRegisterMachinePrintingFolder.Last = "\" Then
-                            receiptText = g_sRegisterMachinePrintingFolder & "binfolder"
-                            receiptDir = g_sRegisterMachinePrintingFolder
+                        If printingFolder.Last = "\" Then
+                            receiptText = printingFolder & "binfolder"
+                            receiptDir = printingFolder
                         Else
-                            receiptText = g_sRegisterMachinePrintingFolder & "\binfolder"
-                            receiptDir = g_sRegisterMachinePrintingFolder & "\"
+                            receiptText = printingFolder & "\binfolder"
+                            receiptDir = printingFolder & "\"
                         End If
                         If Not Directory.Exists(receiptText) Then
                             Directory.CreateDirectory(receiptText)
                         End If
                         If Directory.Exists(receiptText) = True Then
-                            sourceFolder = g_sRegisterMachinePrintingFolder
+                            sourceFolder = printingFolder
                             ' Only the top level is searched, so files already in binfolder are
                             ' not picked up again. If a file with the same name is already
                             ' archived, MoveFile throws. The Catch reports it and the remaining

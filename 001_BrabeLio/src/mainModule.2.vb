@@ -201,6 +201,18 @@ Partial Public Module mainModule
                         g_bQntyBeforeNameInReceipt = (l_sValue = "1")
                     Case "ReprintTheOldFood"
                         g_bReprintTheOldFood = (l_sValue = "1")
+                    Case "ForbitOrderEditingMinutes"
+                        Try
+                            ' A value that is not an integer turns the time limit off (-1).
+                            g_ForbitOrderEditingMinutes = Integer.Parse(l_sValue)
+                        Catch ex As Exception
+                            g_ForbitOrderEditingMinutes = -1
+                        End Try
+                    ' The order button sizes, saved by Setup's Size Settings from its number boxes.
+                    Case "OrderItemPurchasedButtonWidth" : Decimal.TryParse(l_sValue, g_OrderItemPurchasedButtonWidth)
+                    Case "OrderItemPurchasedButtonHeight" : Decimal.TryParse(l_sValue, g_OrderItemPurchasedButtonHeight)
+                    Case "AllOrderItemPurchasedButtonHeight" : Decimal.TryParse(l_sValue, g_AllOrderItemPurchasedButtonHeight)
+                    Case "AllOrderItemPurchasedButtonWeightPercent" : Decimal.TryParse(l_sValue, g_AllOrderItemPurchasedButtonWeightPercent)
 
                 End Select
             Next

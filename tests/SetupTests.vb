@@ -1,0 +1,588 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports BrabeLio
+
+''' <summary>
+''' 001_BrabeLio's Setup and administration (issue 7): the option pages, the language, backup, the
+''' ad-hoc select, the receipt folder, and the admin forms Setup opens.
+''' </summary>
+<Collection("Forms")>
+Public Class SetupTests
+
+    ''' <summary>
+    ''' Setup shown modeless, as the utility bar's Setup shows it, with its Load run.
+    ''' </summary>
+    Private Shared Function OpenSetup(ByVal s As BrabeLioSession) As frmSetup
+        Dim frm As New frmSetup(s.Main)
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' Raises Validated, as leaving the box does.
+    ''' </summary>
+    Private Shared Sub Leave(ByVal ctl As Control)
+        GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a Setup button the way the user does: its page is brought to the front first.
+    ''' </summary>
+    Private Shared Sub Click(ByVal btn As Button)
+        Dim ctl As Control = btn.Parent
+        Do Until TypeOf ctl Is TabPage OrElse ctl Is Nothing
+            ctl = ctl.Parent
+        Loop
+        If ctl IsNot Nothing Then CType(ctl.Parent, TabControl).SelectedTab = CType(ctl, TabPage)
+        Application.DoEvents()
+        btn.PerformClick()
+    End Sub
+
+    Private Shared Sub SelectRow(ByVal grd As DataGridView, ByVal sColumn As String, ByVal oValue As Object)
+        For Each r As DataGridViewRow In grd.Rows
+            If CStr(r.Cells(sColumn).Value) = CStr(oValue) Then
+                grd.ClearSelection()
+                r.Selected = True
+                grd.CurrentCell = r.Cells(grd.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible).Index)
+                Return
+            End If
+        Next
+        Throw New ArgumentException(sColumn & " = " & CStr(oValue) & " not in " & grd.Name)
+    End Sub
+
+    Private Shared Function FindText(ByVal parent As Control, ByVal sText As String) As Control
+        For Each c As Control In parent.Controls
+            If c.Text = sText Then Return c
+            Dim found As Control = FindText(c, sText)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Runs the action once on the next open form of type T, from a timer of its own: a timer does not
+    ''' tick again inside its own Tick, so dialogs opened from inside an answer need their own.
+    ''' </summary>
+    Private Shared Sub AnswerNested(Of T As Form)(ByVal action As Action(Of T))
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 Dim frm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                 If frm Is Nothing Then Return
+                                 tmr.Dispose()
+                                 action(frm)
+                             End Sub
+        tmr.Start()
+    End Sub
+
+    Private Shared Function Param(ByVal s As BrabeLioSession, ByVal sName As String) As String
+        Return CStr(s.Scalar("SELECT ParamValue FROM tParameter WHERE ParamName = @p0", sName))
+    End Function
+
+    ''' <summary>
+    ''' Pumps messages until the condition holds (at most dSeconds).
+    ''' </summary>
+    Private Shared Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal dSeconds As Double = 10)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until cond() OrElse sw.Elapsed.TotalSeconds > dSeconds
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Util → Setup opens it filled from the settings; options of the General, Printing, Size and
+    ''' Modem pages are stored (new ones too), and g_Init reads them back at the next start.
+    ''' </summary>
+    <Fact>
+    Public Sub Options_AreStoredAndReadBackAtTheNextStart()
+        Using s As New BrabeLioSession()
+            Dim bLoaded As Boolean = False
+            s.Main.btnUtil.PerformClick()
+            Application.DoEvents()
+            s.Answer(Of frmSetup)(Sub(frm)
+                                      bLoaded = (frm.chkGroupItems.Checked = g_bAutoGroupItemPurchased) AndAlso frm.cmbPostCodeCountry.Text = "UK"
+                                      frm.btnClose.PerformClick()
+                                  End Sub)
+            s.Main._UtilForm.btnSetup.PerformClick()
+            Assert.True(bLoaded)
+
+            Dim frm1 As frmSetup = OpenSetup(s)
+            frm1.chkPOSMode.Checked = True
+            frm1.chkPreventDuplicatePhones.Checked = False
+            frm1.chkPrintAfterOutForDelivery.Checked = False
+            frm1.txtReceiptLine1.Text = "Pizza Roma"
+            Leave(frm1.txtReceiptLine1)
+            frm1.cmbReceiptLine1.SelectedItem = "14"
+            s.Answer(Of frmPasswordSelectUser)(Sub(frm) BrabeLioSession.TypeCode(frm, "0000"))
+            frm1.txtForbitOrderEditingMinutes.Value = 30
+            Leave(frm1.txtForbitOrderEditingMinutes)
+            frm1.txtParWidth.Value = 120
+            Click(frm1.btnApply)
+            frm1.txtOrderButtonWidth.Value = 150
+            Click(frm1.btnOrderButtonApplySize)
+            frm1.txtModemCommand1.Text = "ATZ"
+            Click(frm1.Button2)
+            frm1.chkCatalogEditMode.Checked = True
+            Assert.True(g_bEditCatalogMode)
+            frm1.chkCatalogEditMode.Checked = False
+            frm1.Close()
+            Assert.Equal(enumPaintMode.DarkSeaGreen, g_ColorMode)
+            Assert.Equal("1", CStr(s.Scalar("SELECT ParamValue FROM tParameter WHERE ParamName = 'BackColorMode' AND UserID = 1")))
+
+            Assert.Equal(120, s.Main._ParentButtonWidth)
+            Assert.Equal("1", Param(s, "POSMode"))
+            Assert.Equal("30", Param(s, "ForbitOrderEditingMinutes"))
+            Assert.Equal("Pizza Roma", Param(s, "ReceiptHeaderTextLine1"))
+            Assert.Equal("0", Param(s, "PrintAfterOutForDelivery"))
+            ' No row before: SetDBParameter inserts it.
+            Assert.Equal("150", Param(s, "OrderItemPurchasedButtonWidth"))
+
+            g_bPOSMode = False
+            g_bPreventDuplicatePhones = True
+            g_ForbitOrderEditingMinutes = -1
+            g_OrderItemPurchasedButtonWidth = 100
+            g_sModemInitCommand1 = ""
+            g_Init()
+            Assert.True(g_bPOSMode)
+            Assert.False(g_bPreventDuplicatePhones)
+            Assert.Equal(30, g_ForbitOrderEditingMinutes)
+            Assert.Equal(150D, g_OrderItemPurchasedButtonWidth)
+            Assert.Equal("ATZ", g_sModemInitCommand1)
+
+            Dim frm2 As frmSetup = OpenSetup(s)
+            Assert.Equal("Pizza Roma", frm2.txtReceiptLine1.Text)
+            Assert.Equal("14", frm2.cmbReceiptLine1.Text)
+            Assert.False(frm2.chkPrintAfterOutForDelivery.Checked)
+            Assert.Equal(30D, frm2.txtForbitOrderEditingMinutes.Value)
+            Assert.Equal(150D, frm2.txtOrderButtonWidth.Value)
+            frm2.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The edit-time limit needs the admin password: refused, the box goes back and nothing is
+    ''' stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ForbitOrderEditingMinutes_PasswordRefused_IsNotStored()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            s.Answer(Of frmPasswordSelectUser)(Sub(p) p.btnCancel.PerformClick())
+            frm.txtForbitOrderEditingMinutes.Value = 30
+            Leave(frm.txtForbitOrderEditingMinutes)
+            frm.Close()
+            Assert.Equal(-1D, frm.txtForbitOrderEditingMinutes.Value)
+            Assert.Equal("-1", Param(s, "ForbitOrderEditingMinutes"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The post-code country sets the language of the next start: Greece Greek, USA US English, UK
+    ''' English.
+    ''' </summary>
+    <Fact>
+    Public Sub Language_FollowsThePostCodeCountry()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            frm.cmbPostCodeCountry.SelectedItem = "Greece"
+            frm.Close()
+            Assert.Equal("2", Param(s, "PostCodeCountry"))
+            g_Init()
+            Assert.Equal(clsLanguage.enumLanguageMode.el, g_cLanguage._iLanguageMode)
+            frm = OpenSetup(s)
+            Assert.Equal("Εκτυπώσεις", frm.TabPage2.Text)
+
+            frm.cmbPostCodeCountry.SelectedItem = "USA"
+            frm.Close()
+            g_Init()
+            Assert.Equal(clsLanguage.enumLanguageMode.us, g_cLanguage._iLanguageMode)
+            frm = OpenSetup(s)
+            Assert.Equal("City", frm.btnArea.Text)
+
+            frm.cmbPostCodeCountry.SelectedItem = "UK"
+            frm.Close()
+            g_Init()
+            Assert.Equal(clsLanguage.enumLanguageMode.en, g_cLanguage._iLanguageMode)
+            frm = OpenSetup(s)
+            Assert.Equal("Areas", frm.btnArea.Text)
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Backup writes yyyy_MM_dd.bak into the backup path, a second one the same day _1; a path that
+    ''' does not exist is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Backup_WritesTheDatabaseToTheBackupPath()
+        Dim sFolder As String = Path.Combine(Path.GetTempPath(), "setupbackup" & Guid.NewGuid().ToString("N"))
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            frm.txtBackupPath.Text = sFolder
+            Leave(frm.txtBackupPath)
+            Click(frm.btnBackup)
+            Assert.Equal("Please, specify a valid backup path.", s.Messages.Last())
+
+            Directory.CreateDirectory(sFolder)
+            Click(frm.btnBackup)
+            Click(frm.btnBackup)
+            frm.Close()
+            Assert.Equal(sFolder, Param(s, "BackupPath"))
+            Assert.Equal("Success.", s.Messages.Last())
+            Dim sDay As String = Now.ToString("yyyy_MM_dd")
+            Assert.Contains("CREATE TABLE", File.ReadAllText(Path.Combine(sFolder, sDay & ".bak")))
+            Assert.True(File.Exists(Path.Combine(sFolder, sDay & "_1.bak")))
+        End Using
+        Directory.Delete(sFolder, True)
+    End Sub
+
+    ''' <summary>
+    ''' SQL Select asks its password and runs the select; a wrong password opens nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub SqlSelect_RunsTheSelectBehindItsPassword()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            Dim sResult As String = Nothing
+            s.Answer(Of frmPasswordSelectUser)(Sub(p) BrabeLioSession.TypeCode(p, "013579"))
+            s.Answer(Of SQLSelectTXT)(Sub(q)
+                                          q.TextBox1.Text = "SELECT UserName FROM tUser"
+                                          q.XpButton6.PerformClick()
+                                          WaitFor(Function() q.TextBox2.Text.Contains("Admin"))
+                                          sResult = q.TextBox2.Text
+                                          q.btn_Cancel.PerformClick()
+                                      End Sub)
+            Click(frm.btnSQLSelect)
+            Assert.Contains("Admin", sResult)
+
+            Dim bOpened As Boolean = False
+            s.Answer(Of frmPasswordSelectUser)(Sub(p)
+                                                   BrabeLioSession.TypeCode(p, "111111")
+                                                   p.btnCancel.PerformClick()
+                                               End Sub)
+            s.Answer(Of SQLSelectTXT)(Sub(q) bOpened = True)
+            Click(frm.btnSQLSelect)
+            frm.Close()
+            Assert.False(bOpened)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Clear Receipt Folder moves the register's .txt and .log files into binfolder of the folder
+    ''' the setting names, also when the global was never filled.
+    ''' </summary>
+    <Fact>
+    Public Sub ClearReceiptFolder_MovesTheFilesIntoBinfolder()
+        Dim sFolder As String = Path.Combine(Path.GetTempPath(), "receipts" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(sFolder)
+        File.WriteAllText(Path.Combine(sFolder, "a.txt"), "a")
+        File.WriteAllText(Path.Combine(sFolder, "b.log"), "b")
+        File.WriteAllText(Path.Combine(sFolder, "c.dat"), "c")
+        Using s As New BrabeLioSession()
+            s.Execute("UPDATE tParameter SET ParamValue = @p0 WHERE ParamName = 'sRegisterMachinePrintingFolder'", sFolder)
+            g_sRegisterMachinePrintingFolder = ""
+            s.Main.btnUtil.PerformClick()
+            Application.DoEvents()
+            s.Main._UtilForm.btnClearReceiptFolder.PerformClick()
+            Assert.Empty(s.Messages)
+        End Using
+        Assert.True(File.Exists(Path.Combine(sFolder, "binfolder", "a.txt")))
+        Assert.True(File.Exists(Path.Combine(sFolder, "binfolder", "b.log")))
+        Assert.True(File.Exists(Path.Combine(sFolder, "c.dat")))
+        Directory.Delete(sFolder, True)
+    End Sub
+
+    ''' <summary>
+    ''' Tax Types and Tax Tables: a type with its value, a table holding it; a second type of the
+    ''' same name is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub TaxTypesAndTables_AreStored_ADuplicateIsRefused()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmTaxType)(Sub(t)
+                                        t.btnAdd.PerformClick()
+                                        t.txtDescr.Text = "VAT 24"
+                                        t.txtdValue.Value = 24
+                                        t.btnSave.PerformClick()
+                                        t.btnClose.PerformClick()
+                                    End Sub)
+            Click(frm.btnTaxType)
+            Dim TypeID As Decimal = CDec(s.Scalar("SELECT ID FROM tTaxType WHERE Descr = 'VAT 24' AND dValue = 24"))
+
+            AnswerNested(Of frmTaxTable)(Sub(t)
+                                         t.btnAdd.PerformClick()
+                                         t.txtDescr.Text = "Food"
+                                         AnswerNested(Of frmTaxTableDetail)(Sub(d)
+                                                                            d.cmbTaxTypeID.SelectedIndex = 1
+                                                                            d.btnReturnSelected.PerformClick()
+                                                                        End Sub)
+                                         t.btnAddDetail.PerformClick()
+                                         t.btnSave.PerformClick()
+                                         t.btnClose.PerformClick()
+                                     End Sub)
+            Click(frm.btnTaxTable)
+            Assert.Equal(TypeID, CDec(s.Scalar("SELECT d.TaxTypeID FROM tTaxTableDetail d JOIN tTaxTable t ON t.ID = d.TaxTableID WHERE t.Descr = 'Food'")))
+
+            AnswerNested(Of frmTaxType)(Sub(t)
+                                            t.btnAdd.PerformClick()
+                                            t.txtDescr.Text = "VAT 24"
+                                            t.btnSave.PerformClick()
+                                            t.btnClose.PerformClick()
+                                        End Sub)
+            Click(frm.btnTaxType)
+            frm.Close()
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tTaxType WHERE Descr = 'VAT 24'")))
+            Assert.Equal("Tax Type Already Exists in Database", s.Messages.LastOrDefault())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Order Types: a type with a mandatory customer field, made the default type; a second type of
+    ''' the same name is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderTypes_ForcedFieldsAndTheDefault_ADuplicateIsRefused()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            For i As Integer = 1 To 2
+                AnswerNested(Of frmOrderType)(Sub(t)
+                                              t.btnAdd.PerformClick()
+                                              t.txtDescr.Text = "Catering"
+                                              t.cmbiOrderDestination.SelectedIndex = 1
+                                              AnswerNested(Of frmOrderTypeForceField)(Sub(f)
+                                                                                      f.cmbiCustomerField.SelectedIndex = 0
+                                                                                      f.cmbiFieldStatus.SelectedIndex = 1
+                                                                                      f.btnReturnSelected.PerformClick()
+                                                                                  End Sub)
+                                              t.btnAddDetail.PerformClick()
+                                              t.btnSave.PerformClick()
+                                              t.btnClose.PerformClick()
+                                          End Sub)
+                Click(frm.btnOrderType)
+            Next
+            Assert.Equal("Order Type Already Exists in Database", s.Messages.Last())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tOrderType WHERE Descr = 'Catering' AND iOrderDestination = 1")))
+            Dim TypeID As Decimal = CDec(s.Scalar("SELECT ID FROM tOrderType WHERE Descr = 'Catering'"))
+            Assert.Equal(1, CInt(s.Scalar("SELECT iFieldStatus FROM tOrderTypeForceField WHERE OrderTypeID = @p0 AND iCustomerField = 0", TypeID)))
+
+            AnswerNested(Of frmSelectOrderType)(Sub(d) CType(FindText(d, "Catering"), Button).PerformClick())
+            Click(frm.btnDefaultOrderType)
+            frm.Close()
+            Assert.Equal(TypeID.ToString(), CStr(s.Scalar("SELECT ParamValue FROM tParameter WHERE ParamName = 'DefaultOrderTypeID' AND UserID = 1")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Money Types, Accepted Payment Types and Gift Cards: a money type; card payments allowed;
+    ''' gift-card points; g_Init reads the last two back. A second money type of the same name is
+    ''' refused.
+    ''' </summary>
+    <Fact>
+    Public Sub MoneyPaymentAndGiftCardSettings_AreStored()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            For i As Integer = 1 To 2
+                AnswerNested(Of frmMoneyType)(Sub(t)
+                                              t.btnAdd.PerformClick()
+                                              t.txtDescr.Text = "Note 20"
+                                              t.txtdAmount.Value = 20
+                                              t.btnSave.PerformClick()
+                                              t.btnClose.PerformClick()
+                                          End Sub)
+                Click(frm.btnMoneyType)
+            Next
+            Assert.Equal(20D, CDec(s.Scalar("SELECT dAmount FROM tMoneyType WHERE Descr = 'Note 20'")))
+            Assert.Equal("Money Type Already Exists in Database", s.Messages.LastOrDefault())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tMoneyType WHERE Descr = 'Note 20'")))
+
+            AnswerNested(Of frmPaymentTypes)(Sub(t)
+                                             t.chkCreditCard.Checked = True
+                                             t.btnClose.PerformClick()
+                                         End Sub)
+            Click(frm.btnPaymentTypes)
+            AnswerNested(Of frmGiftCard)(Sub(t)
+                                         t.txtGiftCardOnePointEveryX.Value = 50
+                                         Leave(t.txtGiftCardOnePointEveryX)
+                                         t.btnClose.PerformClick()
+                                     End Sub)
+            Click(frm.btnGiftCards)
+            frm.Close()
+            g_bPaymentAllowCreditCard = False
+            g_GiftCardOnePointEveryX = 0
+            g_Init()
+            Assert.True(g_bPaymentAllowCreditCard)
+            Assert.Equal(50D, g_GiftCardOnePointEveryX)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Suppliers (a USA option): a supplier is stored; the same name again is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Suppliers_AreStored_ADuplicateIsRefused()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            frm.cmbPostCodeCountry.SelectedItem = "USA"
+            Assert.True(frm.btnSupplier.Enabled)
+            For i As Integer = 1 To 2
+                AnswerNested(Of frmPersonSupplier)(Sub(t)
+                                                   t.btnAdd.PerformClick()
+                                                   t.txtsName.Text = "Flour Mill"
+                                                   t.btnSave.PerformClick()
+                                                   t.btnClose.PerformClick()
+                                               End Sub)
+                Click(frm.btnSupplier)
+            Next
+            frm.Close()
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tPersonSupplier WHERE sName = 'Flour Mill' AND IsDeleted = 0")))
+            Assert.Equal("Supplier Already Exists in Database", s.Messages.Last())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Tables: an area with its tables and seats; a second area of the same name is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub TableAreas_HoldTheirTables_ADuplicateIsRefused()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmTable)(Sub(t)
+                                      t.btnAdd.PerformClick()
+                                      t.txtDescr.Text = "Garden"
+                                      AnswerNested(Of frmTableDetail)(Sub(d)
+                                                                      d.txtDescr.Text = "G1"
+                                                                      d.txtdSeatNo.Value = 4
+                                                                      d.btnReturnSelected.PerformClick()
+                                                                  End Sub)
+                                      t.btnAddDetail.PerformClick()
+                                      t.btnSave.PerformClick()
+                                      t.btnClose.PerformClick()
+                                  End Sub)
+            Click(frm.btnTable)
+            AnswerNested(Of frmTable)(Sub(t)
+                                          t.btnAdd.PerformClick()
+                                          t.txtDescr.Text = "garden "
+                                          t.btnSave.PerformClick()
+                                          t.btnClose.PerformClick()
+                                      End Sub)
+            Click(frm.btnTable)
+            frm.Close()
+            Assert.Equal("Area Already Exists in Database", s.Messages.LastOrDefault())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tTableArea WHERE IsDeleted = 0")))
+            Assert.Equal(4D, CDec(s.Scalar("SELECT t.dSeatNo FROM tTable t JOIN tTableArea a ON a.ID = t.TableAreaID WHERE a.Descr = 'Garden' AND t.Descr = 'G1'")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Users (the admin's button): a new user with its log-on code gets the admin's catalogue
+    ''' layout and the setup right; the same name again is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Users_NewUserGetsTheAdminLayoutAndRights()
+        Using s As New BrabeLioSession()
+            Dim GroupID As Decimal = CDec(s.Scalar("INSERT INTO tFoodGroup (Descr, bActive) VALUES ('Pizzas', 1); SELECT SCOPE_IDENTITY()"))
+            s.Execute("INSERT INTO tFoodGroupUser (FoodGroupID, UserID, iOrder, iColumn, iColor, iCatalogStyle) VALUES (@p0, 1, 3, 2, 255, 3)", GroupID)
+            Dim frm As frmSetup = OpenSetup(s)
+            For i As Integer = 1 To 2
+                AnswerNested(Of frmUser)(Sub(t)
+                                         t.btnAdd.PerformClick()
+                                         t.txtUserName.Text = "Maria"
+                                         t.txtsIDPassword.Text = "123"
+                                         t.btnSave.PerformClick()
+                                         t.btnClose.PerformClick()
+                                     End Sub)
+                Click(frm.btnUser)
+            Next
+            Assert.Equal("User Already Exists in Database", s.Messages.Last())
+            Dim UserID As Decimal = CDec(s.Scalar("SELECT ID FROM tUser WHERE UserName = 'Maria' AND sIDPassword = '123'"))
+            Assert.Equal(2, CInt(s.Scalar("SELECT iColumn FROM tFoodGroupUser WHERE UserID = @p0 AND FoodGroupID = @p1", UserID, GroupID)))
+
+            AnswerNested(Of frmUser)(Sub(t)
+                                     SelectRow(t.grdUser, "ID", UserID)
+                                     AnswerNested(Of frmUserRight)(Sub(r)
+                                                                   r.chkAllowSetupAccess.Checked = True
+                                                                   r.btnSave.PerformClick()
+                                                               End Sub)
+                                     t.btnUserRights.PerformClick()
+                                     t.btnClose.PerformClick()
+                                 End Sub)
+            Click(frm.btnUser)
+            frm.Close()
+            Assert.Equal(1, CInt(s.Scalar("SELECT iLevel FROM tUserRight WHERE UserID = @p0 AND iRightType = 1", UserID)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Wizard Customer Duplication: two customers with one phone are found, the second is merged
+    ''' into the first (its address moves over, it is marked deleted); Next with one customer left
+    ''' in the group is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub DuplicateCustomers_AreMergedByTheWizard()
+        Using s As New BrabeLioSession()
+            Dim KeepID As Decimal = CDec(s.Scalar("INSERT INTO tCustomer (Descr, sEmail) VALUES ('Nick', ''); SELECT SCOPE_IDENTITY()"))
+            Dim DropID As Decimal = CDec(s.Scalar("INSERT INTO tCustomer (Descr, sEmail) VALUES ('Nikos', ''); SELECT SCOPE_IDENTITY()"))
+            s.Execute("INSERT INTO tCustomerContact (CustomerID, sName, sPhone, IsDefault) VALUES (@p0, 'Nick', '2101234567', 1)", KeepID)
+            Dim ContactID As Decimal = CDec(s.Scalar("INSERT INTO tCustomerContact (CustomerID, sName, sPhone, IsDefault) VALUES (@p0, 'Nikos', '2101234567', 1); SELECT SCOPE_IDENTITY()", DropID))
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmDuplicateCustWiz1)(Sub(w)
+                                                      w.btnStart.PerformClick()
+                                                      WaitFor(Function() w.btnNext.Enabled AndAlso w.gridDuplicates.Rows.Count > 0)
+                                                      SelectRow(w.gridDuplicates, "CustomerID", KeepID)
+                                                      w.btnNext.PerformClick()
+                                                  End Sub)
+            AnswerNested(Of frmDuplicateCustWiz2)(Sub(w)
+                                                      SelectRow(w.gridDuplicates, "ID", DropID)
+                                                      w.btnRemove.PerformClick()
+                                                      w.btnNext.PerformClick()
+                                                      SelectRow(w.gridCustomers, "ID", DropID)
+                                                      w.btnAdd.PerformClick()
+                                                      w.btnNext.PerformClick()
+                                                  End Sub)
+            AnswerNested(Of frmDuplicateCustWiz3)(Sub(w)
+                                                      SelectRow(w.gridDuplicates, "ID", KeepID)
+                                                      w.btnNext.PerformClick()
+                                                  End Sub)
+            AnswerNested(Of frmDuplicateCustWiz4)(Sub(w) w.btnFinish.PerformClick())
+            Click(frm.btnDuplicateCustomers)
+            frm.Close()
+            Assert.Contains("You need to select at least 2 rows to continue.", s.Messages)
+            Assert.True(CBool(s.Scalar("SELECT isdeleted FROM tCustomer WHERE ID = @p0", DropID)))
+            Assert.False(CBool(s.Scalar("SELECT isdeleted FROM tCustomer WHERE ID = @p0", KeepID)))
+            Assert.Equal(KeepID, CDec(s.Scalar("SELECT CustomerID FROM tCustomerContact WHERE ID = @p0", ContactID)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The day close's hidden FTP settings: a press on the backup path held over 5 s asks the admin
+    ''' password and opens them; a press let go sooner opens nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub DayCloseFtpSettings_OpenOnlyAfterALongPressOnTheBackupPath()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            frm.TabControl1.SelectedTab = frm.TabPage5
+            Dim Mouse As Action(Of String) = Sub(sEvent) GetType(Control).GetMethod(sEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.txtBackupPath, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            s.Answer(Of frmPasswordSelectUser)(Sub(p) BrabeLioSession.TypeCode(p, "0000"))
+            s.Answer(Of frmWebFTP)(Sub(f)
+                                       f.txtAnEmail.Text = "shop@mail.example"
+                                       Leave(f.txtAnEmail)
+                                       f.btnClose.PerformClick()
+                                   End Sub)
+            Mouse("OnMouseDown")
+            WaitFor(Function() False, 2)
+            Mouse("OnMouseUp")
+            WaitFor(Function() False, 5)
+            Assert.Equal(2, s.PendingAnswers)
+
+            Mouse("OnMouseDown")
+            WaitFor(Function() s.PendingAnswers = 0, 10)
+            frm.Close()
+            Assert.Equal("shop@mail.example", Param(s, "AnEmail"))
+        End Using
+    End Sub
+
+End Class
