@@ -1024,9 +1024,8 @@ Public Class frmBundle
 
             Dim ms As New System.IO.MemoryStream(sData)
 
-            ' Image.FromFile keeps the file open until the image is disposed. That is why the old
-            ' image is disposed before the old temp file is deleted above.
-            pbFoodPicture.Image = Image.FromFile(sFileName)
+            ' Shown from the bytes: a path with backslashes cannot be opened by Mono's GDI+.
+            pbFoodPicture.Image = Image.FromStream(ms)
 
             m_FoodPictureFileName = sFileName
 

@@ -1029,8 +1029,8 @@ Public Class frmFood
 
     ''' <summary>
     ''' Writes the picture bytes to a file under the startup img folder and shows the picture from
-    ''' that file. Image.FromFile keeps the file open for as long as the image lives. The name is
-    ''' therefore stored in m_FoodPictureFileName, and the next call or frmFood_Disposed deletes the
+    ''' the picture bytes (a path with backslashes cannot be opened by Mono's GDI+). The file's name is
+    ''' stored in m_FoodPictureFileName, and the next call or frmFood_Disposed deletes the
     ''' file.
     ''' </summary>
     Private Sub ShowPic(ByVal sFileName As String, ByVal sData As Byte())
@@ -1065,7 +1065,7 @@ Public Class frmFood
             Writer.Close()
 
             Dim mstrmWriter As New System.IO.MemoryStream(sData)
-            pbFoodPicture.Image = System.Drawing.Image.FromFile(sFileName)
+            pbFoodPicture.Image = System.Drawing.Image.FromStream(mstrmWriter)
             m_FoodPictureFileName = sFileName
         Catch ex As Exception
             ' Any failure here, such as a missing img folder, leaves the picture box empty,

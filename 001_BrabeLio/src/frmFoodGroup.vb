@@ -12,7 +12,7 @@ Public Class frmFoodGroup
     Public Sub New(ByVal FoodGroupID As Decimal, ByVal UserID As Decimal)
         InitializeComponent()
         _FoodGroupID = FoodGroupID
-        m_UserID = g_AdminUserID
+        m_UserID = UserID
     End Sub
 
     Private Sub frmFood_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -732,7 +732,7 @@ Public Class frmFoodGroup
         sSQL = " SELECT tFoodGroup.ID, tFoodGroup.Descr, tFoodGroup.bActive, " & _
                "        tFoodGroupUser.iColor " + _
                "          FROM tFoodGroup " & _
-               " LEFT JOIN tFoodGroupUser on tFoodGroupUser.FoodGroupID = tFoodGroup.ID and tFoodGroupUser.UserID = " & g_AdminUserID & _
+               " LEFT JOIN tFoodGroupUser on tFoodGroupUser.FoodGroupID = tFoodGroup.ID and tFoodGroupUser.UserID = " & m_UserID.ToString & " and tFoodGroupUser.iCatalogStyle = " & CInt(g_eRunningStyle).ToString & _
                " WHERE tFoodGroup.ID=" & _FoodGroupID
         m_Data._AddTable(sSQL, "tFoodGroup", "ID")
         InitControls()

@@ -23,6 +23,10 @@ Public Class frmFoodPicture
             System.IO.Directory.CreateDirectory(sCurDir)
         End If
 
+        ' The designer hides the camera button; the program has its camera (frmWebcam), so it is
+        ' offered beside the file.
+        btnWebcam.Visible = True
+
         pbBox.Width = pnlImage.Width - 2
         pbBox.Height = pnlImage.Height - 2
         pbBox.Left = 0
@@ -195,7 +199,10 @@ Public Class frmFoodPicture
             _ReturnFullPathName = Application.StartupPath & "\img\ret_img_" & Now.ToString("yy_MM_dd_HH_mm_sss") & ".jpg"
 
             dstGraphics.DrawImage(pbBox.Image, New Rectangle(0, 0, pnlImage.Width, pnlImage.Height), SourceSelectRectangle, GraphicsUnit.Pixel)
-            dstBitmap.Save(_ReturnFullPathName)
+            ' Written through a stream: Mono's GDI+ cannot open a path with backslashes.
+            Using fs As New IO.FileStream(_ReturnFullPathName, IO.FileMode.Create)
+                dstBitmap.Save(fs, System.Drawing.Imaging.ImageFormat.Jpeg)
+            End Using
 
             dstBitmap.Dispose()
             dstGraphics.Dispose()

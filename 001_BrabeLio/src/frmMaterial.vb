@@ -93,7 +93,7 @@ Public Class frmMaterial
             'only check existence
             Dim item As tMaterial = (From t In db.tMaterials Where t.Descr.Trim().ToUpper() = Me.txtDescr.Text.Trim().ToUpper() _
                            And t.IsDeleted = 0 _
-                           And t.ID <> m_SelectedID).FirstOrDefault()
+                           And (m_bInsertMode OrElse t.ID <> m_SelectedID)).FirstOrDefault()
 
             If Not item Is Nothing Then 'same description item already exists
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Material Already Exists in Database"))

@@ -47,11 +47,11 @@ Public Class frmMetric
         Try
             Dim dc As New BrabeLioDataContext(g_strConnectionString)
             ' Names are compared trimmed and case-insensitive, so " kg" and "KG" clash. Deleted
-            ' units are ignored, and the selected unit is excluded so it can be saved under its
+            ' units are ignored, and an edited unit is excluded so it can be saved under its
             ' own name.
             Dim res = (From t In dc.tMetrics Where _
                                    (t.Descr.Trim.ToUpper = CType(txtDescr.Text, String).Trim.ToUpper) _
-                                   AndAlso (t.IsDeleted = 0) AndAlso (t.ID <> m_SelectedID) Select t).FirstOrDefault
+                                   AndAlso (t.IsDeleted = 0) AndAlso (m_bInsertMode OrElse t.ID <> m_SelectedID) Select t).FirstOrDefault
 
             If (res IsNot Nothing) Then 'is it already there?
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Metric Already Exists in Database"))

@@ -61,7 +61,7 @@ Public Class frmVariation
             tstain = (From t In mdc.tVariations
                     Where t.Descr.Trim.ToUpper = txtDescr.Text.Trim.ToUpper AndAlso
                             t.IsDeleted = 0 AndAlso
-                            t.ID <> m_SelectedID
+                            (m_bInsertMode OrElse t.ID <> m_SelectedID)
                     Select t
                     ).FirstOrDefault
 

@@ -37,7 +37,10 @@ Public Class frmWebcam
             Dim sDir As String = Application.StartupPath & "\img\"
             If Not System.IO.Directory.Exists(sDir) Then System.IO.Directory.CreateDirectory(sDir)
             _ImgFullPathName = sDir & "webcam_" & Now.ToString("yy_MM_dd_HH_mm_sss") & ".jpg"
-            pbPreview.Image.Save(_ImgFullPathName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            ' Written through a stream: Mono's GDI+ cannot open a path with backslashes.
+            Using fs As New System.IO.FileStream(_ImgFullPathName, System.IO.FileMode.Create)
+                pbPreview.Image.Save(fs, System.Drawing.Imaging.ImageFormat.Jpeg)
+            End Using
             _OK = True
             Me.Close()
         Catch ex As Exception
