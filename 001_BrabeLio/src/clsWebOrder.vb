@@ -78,6 +78,10 @@ Public Class clsWebOrderCustomerContact
         _sPostCode = sValue.Trim
         sRemainder = clsWebOrder.ExtractString(sRemainder, 10, sValue)
         _IsDefault = g_GetFieldBoolean(Integer.Parse(sValue.Trim))
+        ' The text sent beside each ID is the name of that street, area and postcode.
+        _StreetID_Descr = _sStreet
+        _AreaID_Descr = _sArea
+        _PostCodeID_Descr = _sPostCode
         ' The last four fields are optional. Each is read only when enough characters remain, so
         ' shorter records still parse and leave these members at their defaults.
         If (sRemainder.Length >= 100) Then

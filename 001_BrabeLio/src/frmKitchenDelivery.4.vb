@@ -358,6 +358,7 @@ Partial Public Class frmKitchenDelivery
                                             oPostCode.Fee = 0
                                             oPostCode.wID = objWebOrderCustomerContact._PostCodeWID
                                             db.tPostCodes.InsertOnSubmit(oPostCode)
+                                            db.SubmitChanges()
                                             objWebOrderCustomerContact._PostCodeID = oPostCode.ID
                                             Dim sServerVerificationID As String = clsSynch._GetVerificationString()
                                             km.set_postcode(objWebOrderCustomerContact._PostCodeID.ToString(), objWebOrderCustomerContact._PostCodeWID, objWebOrderCustomerContact._PostCodeID_Descr, 0, 0, 0, sServerVerificationID)

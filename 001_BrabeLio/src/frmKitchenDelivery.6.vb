@@ -426,10 +426,15 @@ Partial Public Class frmKitchenDelivery
         processes = Process.GetProcesses
 
         For Each pProcess In processes
-            If UCase(pProcess.ProcessName) = "BRABELIO" Then
-                AppActivate(pProcess.Id)
-                Exit For
-            End If
+            ' A process that ended since the list was taken has no name any more (Mono reads it
+            ' only now); it is skipped.
+            Try
+                If UCase(pProcess.ProcessName) = "BRABELIO" Then
+                    AppActivate(pProcess.Id)
+                    Exit For
+                End If
+            Catch ex As InvalidOperationException
+            End Try
         Next
 
     End Sub
@@ -603,7 +608,7 @@ Partial Public Class frmKitchenDelivery
             If _CurrentOrderItem IsNot Nothing AndAlso g_GetFieldDecimal(_CurrentOrderItem._wID) > 0 Then
                 Dim Server As KitchenWS.km_server = clsSynch._GetWebServer
 
-                Call Server.flag_order_log("0", _CurrentOrderItem._wID.ToString, sStatus, sMinutes, clsSynch._GetVerificationString())
+                Call Server.flag_order_log(_CurrentOrderItem._wID.ToString, "0", sStatus, sMinutes, clsSynch._GetVerificationString())
 
             End If
         Catch ex As Exception

@@ -145,6 +145,7 @@ Public Class frmSetupWebStore
     Private Sub txtCurrentApp_StoreNumber_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentApp_StoreNumber.Validated
         If Not m_InitControls Then
             g_DBParameter.SetDBParameter("CurrentApp_StoreNumber", txtCurrentApp_StoreNumber.Value.ToString(), False, False)
+            g_iCurrentApp_StoreNumber = txtCurrentApp_StoreNumber.Value
         End If
     End Sub
 

@@ -19,11 +19,13 @@
 '   OR the order (clsWebOrderOrder, 165 + optional 97)
 '   OL an order line (clsWebOrderOrderLine), followed by its own records:
 '   OV variations, OT toppings, OF ingredients, OB bundle items
-' order_last_log(store, verification): the web IDs of the store's orders waiting for the shop, one per
-'   line (LF), oldest first, "" when none; store "0" or "" means every store.
+' order_last_log(store, verification): the web IDs of the store's orders waiting for the shop (not yet
+'   answered by flag_order_log), one per line (LF), oldest first, "" when none; store "0" or "" means
+'   every store. order_log(web ID, verification) gives one order's records and changes nothing, so
+'   the shop's timer asks for the waiting ones again until it answers them.
 ' order_last_log_v2(store, verification): the same orders with their records: for each order a line
 '   "WO<web ID>" and then its records as order_log gives them.
-' Orders start waiting (status 0); order_log or order_last_log_v2 hands them to the shop (status 1);
+' Orders start waiting (status 0); order_last_log_v2 hands them to the shop (status 1);
 ' flag_order_log sets the status the shop sends (2 accepted with minutes, 7 out for delivery, 8 voided,
 ' 9 delivered); move_order_log hands an order to another store, waiting again.
 Imports System.IO

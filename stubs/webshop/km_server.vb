@@ -87,7 +87,6 @@ Module KmServer
             Case "order_log"
                 Dim xOrder As XElement = m_Row("order", "key", p("lng1"))
                 If xOrder Is Nothing Then Return ""
-                If xOrder.@status = "0" Then xOrder.@status = "1"
                 Return m_Records(xOrder)
             Case "order_last_log", "order_last_log_v2"
                 Dim sStore As String = CLng(Val(p("str1"))).ToString
@@ -98,8 +97,8 @@ Module KmServer
                 Next
                 Return String.Join(vbLf, From o In lWaiting Select "WO" & o.@key & vbLf & m_Records(o))
             Case "flag_order_log"
-                ' The order's web ID is str1, or str5 when str1 is "0"; str2 the status, str4 the minutes.
-                Dim xOrder As XElement = m_Row("order", "key", If(p("str1") <> "0" AndAlso p("str1") <> "", p("str1"), p("str5")))
+                ' str1 the order's web ID, str2 the status, str4 the minutes.
+                Dim xOrder As XElement = m_Row("order", "key", p("str1"))
                 If xOrder Is Nothing Then Return "0"
                 xOrder.@status = p("str2")
                 xOrder.@minutes = p("str4")
