@@ -370,7 +370,8 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
-    ''' A metric translated for the web (Metrics, Translate) is kept changed and Synch sends it.
+    ''' A metric translated for the web (Metrics, Translate; materials and variations use the same
+    ''' form, frmWebLang) is kept changed and Synch sends it.
     ''' </summary>
     <Fact>
     Public Sub Translation_OfAMetric_SynchSendsIt()
@@ -397,13 +398,97 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
-    ''' An accepted web order moved to another store (Move Order To Store): the shop hands it to that
-    ''' store and the order leaves this one.
+    ''' A food translated for the web (its own form, with short and long detail) is kept changed and
+    ''' Synch sends it.
+    ''' </summary>
+    <Fact>
+    Public Sub Translation_OfAFood_SynchSendsIt()
+        Using s As BrabeLioSession = StartWeb("WebLanguage1", "de")
+            Dim dFood As Decimal = AddFood(s, "Lang Pizza")
+            Dim sWord As String = "Pizza " & s_Random.Next(1, 999999).ToString
+            s.Answer(Of frmFoodWebLang)(Sub(w)
+                                            w.txtDescr.Text = sWord
+                                            w.txtShortDetail.Text = "Kurz"
+                                            w.txtLongDetail.Text = "Lang"
+                                            w.btnSave.PerformClick()
+                                            w.btnClose.PerformClick()
+                                        End Sub)
+            Using frm As New frmFood(dFood, 0, Nothing)
+                frm.Show()
+                Press(frm.btnTranslate)
+            End Using
+            ClickInSetup(s, Sub(frmS) Press(frmS.btnSynch))
+
+            Dim dRow As Decimal = CDec(s.Scalar("SELECT ID FROM tFoodWebLang WHERE FoodID = @p0 AND LangCode = 'de' AND Descr = @p1 AND IsDirty = 0", dFood, sWord))
+            Dim xRow As XElement = ShopRow("foodweblang", dRow.ToString("0"))
+            Assert.Equal({sWord, "Kurz", "Lang"}, {xRow.@str4, xRow.@str5, xRow.@str6})
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Sync All (after the admin's code) sends every row, also those unchanged since the last Synch,
+    ''' down to its last step, the variations' translations.
+    ''' </summary>
+    <Fact>
+    Public Sub SynchAll_SendsTheUnchangedRowsToo()
+        Using s As BrabeLioSession = StartWeb()
+            Dim sStreet As String = "All Street " & s_Random.Next(1, 999999).ToString
+            Dim dStreet As Decimal = CDec(s.Scalar("INSERT INTO tStreet (Descr, Fee, IsForWeb, IsDirty) VALUES (@p0, 1, 1, 0); SELECT SCOPE_IDENTITY()", sStreet))
+            Dim dVariation As Decimal = CDec(s.Scalar("INSERT INTO tVariation (Descr) VALUES ('Large'); SELECT SCOPE_IDENTITY()"))
+            Dim dLang As Decimal = CDec(s.Scalar("INSERT INTO tVariationWebLang (VariationID, LangCode, Descr, IsDirty) VALUES (@p0, 'de', @p1, 0); SELECT SCOPE_IDENTITY()", dVariation, sStreet))
+            s.Answer(Of frmPasswordSelectUser)(Sub(frm) BrabeLioSession.TypeCode(frm, frm._PreselectPassword))
+            ClickInSetup(s, Sub(frmS) Press(frmS.btnSynchAll))
+
+            Assert.Equal(dStreet.ToString("0"), ShopStore.Elements("street").Last(Function(r) r.@str2 = sStreet).@str1)
+            Assert.Equal(sStreet, ShopRow("variationweblang", dLang.ToString("0")).@str4)
+            Assert.Equal({"Success"}, s.Messages.ToArray)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A footer item of type Image given its picture (Footer Lines, Data) reaches the shop with
+    ''' Synch, byte for byte.
+    ''' </summary>
+    <Fact>
+    Public Sub FooterImage_SynchSendsThePicture()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "footer" & s_Random.Next().ToString & ".jpg")
+        Using bmp As New Drawing.Bitmap(8, 8)
+            bmp.Save(sFile, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Try
+            Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
+                Dim dItem As Decimal = CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 3, 1, 1, 0, 0, 0); SELECT SCOPE_IDENTITY()"))
+                s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
+                                                                                        frm.grdWebFooterItem.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("ID").Value) = dItem).Selected = True
+                                                                                        s.Answer(Of frmWebFooterImage)(Sub(i) i.BeginInvoke(New Action(Sub()
+                                                                                                                                                             i.btnPicture.PerformClick()
+                                                                                                                                                             i.btnClose.PerformClick()
+                                                                                                                                                         End Sub)))
+                                                                                        frm.btnsData.PerformClick()
+                                                                                        frm.btnSave.PerformClick()
+                                                                                        frm.btnClose.PerformClick()
+                                                                                    End Sub)))
+                ClickInSetup(s, Sub(frmS)
+                                    Press(frmS.btnFooterLines)
+                                    Press(frmS.btnSynch)
+                                End Sub)
+
+                Assert.Equal(Convert.ToBase64String(IO.File.ReadAllBytes(sFile)), ShopRow("footeritem", dItem.ToString("0")).@pic1)
+                Assert.False(CBool(s.Scalar("SELECT IsDirty FROM tWebFooterItem WHERE ID = @p0", dItem)))
+            End Using
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An accepted web order moved to another store (Move Order To Store), store number 8, which the
+    ''' picker once ignored: the shop hands it to that store and the order leaves this one.
     ''' </summary>
     <Fact>
     Public Sub WebOrder_MovedToAnotherStore()
         Using s As BrabeLioSession = StartWeb()
-            Dim iOther As Integer = s_Random.Next(60001, 90000)
+            Dim iOther As Integer = 8
             clsSynch._GetWebServer().set_store(iOther, "Other " & iOther.ToString, "")
             Dim wOrder As Long = AcceptWebOrder(s, 20)
             s.Answer(Of frmSelectWebStore)(Sub(frm) GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.Controls.OfType(Of frmSelectWebStore.clsSelectWebStoreItem)().First(Function(c) c._WebStoreNo = iOther), {EventArgs.Empty}))

@@ -56,15 +56,12 @@ Public Class frmSelectWebStore
 
         Dim cItem As clsSelectWebStoreItem = CType(sender, clsSelectWebStoreItem)
 
-        If cItem._ID = 8 Then
-        Else
-            ' _OK is set only here, so _WebStoreNo and _WebStoreDescr are meaningful only when _OK
-            ' is True.
-            _OK = True
-            _WebStoreNo = cItem._WebStoreNo
-            _WebStoreDescr = cItem._Descr
-            Me.Close()
-        End If
+        ' _OK is set only here, so _WebStoreNo and _WebStoreDescr are meaningful only when _OK is
+        ' True.
+        _OK = True
+        _WebStoreNo = cItem._WebStoreNo
+        _WebStoreDescr = cItem._Descr
+        Me.Close()
 
     End Sub
 

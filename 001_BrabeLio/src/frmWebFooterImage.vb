@@ -104,7 +104,7 @@ Public Class frmWebFooterImage
             Dim oitem = (From t In dcDataContext.tWebFooterItems Where t.ID = _FooterItemID Select t).FirstOrDefault
             If sFileName.Length > 0 Then
                 stream = New IO.StreamReader(sFileName)
-                ReDim binaryData(CInt(stream.BaseStream.Length))
+                ReDim binaryData(CInt(stream.BaseStream.Length) - 1)
                 stream.BaseStream.Seek(0, IO.SeekOrigin.Begin)
                 Bytes = stream.BaseStream.Read(binaryData, 0, CInt(stream.BaseStream.Length))
             End If
