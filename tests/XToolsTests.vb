@@ -1,8 +1,10 @@
 Imports System.IO
 Imports System.Linq
+Imports System.Text.RegularExpressions
 Imports System.Xml.Linq
 Imports Xunit
 Imports XTools
+Imports XToolsExample
 
 ''' <summary>
 ''' The shared settings file: what one program saves, the next one reads.
@@ -31,19 +33,89 @@ Public Class AppSettingsTests
 End Class
 
 ''' <summary>
-''' The print preview: a report stream shown and exported to Excel through the form's own button.
+''' The print preview through the example program's report (006_XTools/example): a header, three food
+''' groups as sub-headers (the second and third open new pages), detail lines and their sub-totals.
+''' Prints go to the CUPS PDF queue and are read back with pdftotext and pdfinfo.
 ''' </summary>
 <Collection("Forms")>
 Public Class PrintPreviewMulty20Tests
 
     <Fact>
+    Public Sub Preview_ShowsTheReportOnThreePages()
+        Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", False, 969, 710)
+            Assert.Equal(3, ShowRendered(frm))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Print_LandscapeOnACustomPaper_ReachesThePdfQueue()
+        Dim dtStart As Date = Now
+        Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", True, 800, 600)
+            ShowRendered(frm)
+            PrintNow(frm)
+        End Using
+        Dim sPdf As String = PrintedPdf(dtStart)
+        Try
+            ' 6 x 8 inches turned: 576 x 432 points on each page.
+            Assert.Equal({"576 x 432", "576 x 432", "576 x 432"}, PageSizes(sPdf))
+            Dim sText As String = Regex.Replace(PdfText(sPdf), " +", " ")
+            For Each sLine As String In {"Pizzas", "Margherita", "Salads", "Caesar salad", "Drinks", "Water", "Total : 370.00"}
+                Assert.Contains(sLine, sText)
+            Next
+        Finally
+            File.Delete(sPdf)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PageList_PrintsOnlyTheListedPages()
+        Dim dtStart As Date = Now
+        Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", False, 969, 710)
+            ShowRendered(frm)
+            frm.Controls.OfType(Of ToolStrip)().First().Items("txtPrintedPages").Text = "1,3"
+            PrintNow(frm)
+        End Using
+        Dim sPdf As String = PrintedPdf(dtStart)
+        Try
+            Assert.Equal(2, PageSizes(sPdf).Count)
+            Dim sText As String = PdfText(sPdf)
+            Assert.Contains("Pizzas", sText)
+            Assert.Contains("Drinks", sText)
+            Assert.DoesNotContain("Salads", sText)
+        Finally
+            File.Delete(sPdf)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PagePicture_IsSavedAsAJpegForEachPage()
+        Dim sBase As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & "img")
+        Try
+            Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", False, 969, 710)
+                frm._bCreateImageOfPrintRender = True
+                frm._sFullPathOfCreatedImage_NoExtention = sBase
+                ShowRendered(frm)
+                ' Each file is named for the page after it (the last one for page 1 again).
+                For Each i As Integer In {1, 2, 3}
+                    Using img As Image = Image.FromFile(sBase & i & ".jpg")
+                        Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, img.RawFormat.Guid)
+                        Assert.Equal(frm.PrintPreviewControl.ClientSize, img.Size)
+                    End Using
+                Next
+            End Using
+        Finally
+            For Each i As Integer In {1, 2, 3}
+                File.Delete(sBase & i & ".jpg")
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ExcelButton_WritesTheReportCellsToTheChosenFile()
         Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
-        Dim sStream As String = "!HEADER,Item,W0200,Qty,W0060~@ZPizzas~Margherita|2~Salami|3~"
         Try
-            Using frm As New PrintPreviewMulty20(sStream, "", "", 600, "", "Custom", False, 969, 710)
-                frm.Show()
-                Application.DoEvents()
+            Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", False, 969, 710)
+                ShowRendered(frm)
                 Dim btnExcel As ToolStripItem = frm.Controls.OfType(Of ToolStrip)().First().Items("btnExcel")
 
                 ' The save dialog is answered from a timer that runs inside its modal loop.
@@ -62,10 +134,76 @@ Public Class PrintPreviewMulty20Tests
 
             Dim ns As XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
             Dim rows = XDocument.Load(sFile).Descendants(ns + "Row").Select(Function(r) String.Join("|", r.Descendants(ns + "Data").Select(Function(d) d.Value))).ToList()
-            Assert.Equal({" Pizzas", "Item|Qty", "Margherita|2", "Salami|3"}, rows)
+            Assert.Equal({" Pizzas", "Item|Qty|Amount", "Margherita|12|96.00", "Salami|8|76.00", "Four cheeses|5|52.50", "25|224.50",
+                          " Salads", "Item|Qty|Amount", "Greek salad|7|45.50", "Caesar salad|4|30.00", "11|75.50",
+                          " Drinks", "Item|Qty|Amount", "Cola|20|40.00", "Orange juice|6|15.00", "Water|15|15.00", "41|70.00"}, rows)
         Finally
             File.Delete(sFile)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Shows the preview and lets it work until it has laid out the report; returns the number of
+    ''' pages it laid out.
+    ''' </summary>
+    Private Shared Function ShowRendered(ByVal frm As PrintPreviewMulty20) As Integer
+        Dim bRendered As Boolean = False
+        Dim iPages As Integer = 0
+        AddHandler frm.Document.PrintPage, Sub() iPages += 1
+        AddHandler frm.Document.EndPrint, Sub() bRendered = True
+        frm.Show()
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While Not bRendered AndAlso sw.Elapsed.TotalSeconds < 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.True(bRendered)
+        Return iPages
+    End Function
+
+    ''' <summary>
+    ''' Prints the document as the dialog's Print button does (Mono's button prints nothing): the
+    ''' preview control left its own preview controller on the document, so a standard one goes back.
+    ''' </summary>
+    Private Shared Sub PrintNow(ByVal frm As PrintPreviewMulty20)
+        frm.Document.PrintController = New Printing.StandardPrintController()
+        frm.Document.Print()
+    End Sub
+
+    ''' <summary>
+    ''' The PDF of the example report that the CUPS PDF queue wrote since dtStart (waits up to 60 s).
+    ''' </summary>
+    Private Shared Function PrintedPdf(ByVal dtStart As Date) As String
+        Dim aFolders() As String = {Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do
+            For Each sFolder As String In aFolders.Where(Function(f) Directory.Exists(f))
+                For Each sPdf As String In Directory.GetFiles(sFolder, "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= dtStart.AddSeconds(-1))
+                    If PdfText(sPdf).Contains("Sales by food group") Then Return sPdf
+                Next
+            Next
+            Assert.True(sw.Elapsed.TotalSeconds < 60, "no PDF of the report")
+            Threading.Thread.Sleep(500)
+        Loop
+    End Function
+
+    Private Shared Function PdfText(ByVal sPdf As String) As String
+        Return Run("pdftotext", "-layout """ & sPdf & """ -")
+    End Function
+
+    ''' <summary>
+    ''' Each page's size in points, as pdfinfo gives it ("576 x 432").
+    ''' </summary>
+    Private Shared Function PageSizes(ByVal sPdf As String) As List(Of String)
+        Return Regex.Matches(Run("pdfinfo", "-f 1 -l 99 """ & sPdf & """"), "Page +\d+ size: +(\S+ x \S+) pts").Cast(Of Match)().Select(Function(m) m.Groups(1).Value).ToList()
+    End Function
+
+    Private Shared Function Run(ByVal sProgram As String, ByVal sArguments As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo(sProgram, sArguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim sOut As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return sOut
+        End Using
+    End Function
 
 End Class

@@ -351,6 +351,8 @@ Public Class PrintPreviewMulty20
                 ' "@@" title is stored, later pages reapply the paper size captured here. In
                 ' landscape the paper width is used as the usable height.
                 If Me.m_HeaderTitleString.Length = 0 Then
+                    If Me.m_LeftMargin = 0 Then Me.m_LeftMargin = m_MargBounds.Left
+                    If Me.m_TopMargin = 0 Then Me.m_TopMargin = m_MargBounds.Top
                     If Me.Document.DefaultPageSettings.Landscape Then
                         m_heightMargin = Me.Document.DefaultPageSettings.PaperSize.Width - Me.m_TopMargin - Me.m_TopMargin
                         widthMargin = m_MargBounds.Width
@@ -362,8 +364,6 @@ Public Class PrintPreviewMulty20
                     m_MargRect = ev.PageSettings.PaperSize
                     m_MargSize = m_MargBounds.Size
 
-                    If Me.m_LeftMargin = 0 Then Me.m_LeftMargin = m_MargBounds.Left
-                    If Me.m_TopMargin = 0 Then Me.m_TopMargin = m_MargBounds.Top
                 Else
                     ev.PageSettings.PaperSize = m_MargRect
                 End If
@@ -1903,7 +1903,7 @@ ExitF:
                     strAllReportToExport = m_StreamToPrint(i)
                     ' Export stops at the first empty entry, as the page layout does for a page.
                     If strAllReportToExport Is Nothing OrElse strAllReportToExport.Length = 0 Then GoTo ExitExcepting
-                    If strAllReportToExport.Length > 2 AndAlso strAllReportToExport.Substring(0, 2) = "@Z" Then
+                    If strAllReportToExport.Length > 2 AndAlso (strAllReportToExport.Substring(0, 2) = "@Z" OrElse strAllReportToExport.Substring(0, 2) = "@X" OrElse strAllReportToExport.Substring(0, 2) = "@V") Then
                         If Me.m_bPrintSummaryPerSubHeader AndAlso Not Me.m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, fInd)
                         m_CurrSubHeaderString = strAllReportToExport.Substring(2)
                         Me.PrintSubHeaderX_Excel(NewSheet, fInd, m_CurrSubHeaderString)
