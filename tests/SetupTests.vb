@@ -123,6 +123,8 @@ Public Class SetupTests
             frm1.txtOrderButtonWidth.Value = 150
             Click(frm1.btnOrderButtonApplySize)
             frm1.txtModemCommand1.Text = "ATZ"
+            s.Answer(Of frmPasswordSelectUser)(Sub(frm) BrabeLioSession.TypeCode(frm, "0000"))
+            frm1.chkKeepHistoricalData.Checked = True
             Click(frm1.Button2)
             frm1.chkCatalogEditMode.Checked = True
             Assert.True(g_bEditCatalogMode)
@@ -144,7 +146,9 @@ Public Class SetupTests
             g_ForbitOrderEditingMinutes = -1
             g_OrderItemPurchasedButtonWidth = 100
             g_sModemInitCommand1 = ""
+            g_bKeepHistoricalData = False
             g_Init()
+            Assert.True(g_bKeepHistoricalData)
             Assert.True(g_bPOSMode)
             Assert.False(g_bPreventDuplicatePhones)
             Assert.Equal(30, g_ForbitOrderEditingMinutes)
@@ -368,10 +372,87 @@ Public Class SetupTests
             Dim TypeID As Decimal = CDec(s.Scalar("SELECT ID FROM tOrderType WHERE Descr = 'Catering'"))
             Assert.Equal(1, CInt(s.Scalar("SELECT iFieldStatus FROM tOrderTypeForceField WHERE OrderTypeID = @p0 AND iCustomerField = 0", TypeID)))
 
+            ' Not set to ask and no default yet: the type picked for a new order becomes the default.
+            s.Answer(Of frmSelectOrderType)(Sub(d) CType(FindText(d, "Catering"), Button).PerformClick())
+            s.Main.btnNewOrder.PerformClick()
+            Assert.Equal(TypeID.ToString(), CStr(s.Scalar("SELECT ParamValue FROM tParameter WHERE ParamName = 'DefaultOrderTypeID' AND UserID = 1")))
+            s.Execute("UPDATE tParameter SET ParamValue = '0' WHERE ParamName = 'DefaultOrderTypeID'")
+
             AnswerNested(Of frmSelectOrderType)(Sub(d) CType(FindText(d, "Catering"), Button).PerformClick())
             Click(frm.btnDefaultOrderType)
             frm.Close()
             Assert.Equal(TypeID.ToString(), CStr(s.Scalar("SELECT ParamValue FROM tParameter WHERE ParamName = 'DefaultOrderTypeID' AND UserID = 1")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Delivery Fees: a fee is stored; the same amount again is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub DeliveryFees_AreStored_ADuplicateIsRefused()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            For i As Integer = 1 To 2
+                AnswerNested(Of frmDeliveryFee)(Sub(t)
+                                                    t.btnAdd.PerformClick()
+                                                    t.txtAmount.Value = 3.5D
+                                                    t.btnSave.PerformClick()
+                                                    t.btnClose.PerformClick()
+                                                End Sub)
+                Click(frm.btnDeliveryFee)
+            Next
+            frm.Close()
+            Assert.Equal("This Delivery Fee Already Exists in Database", s.Messages.LastOrDefault())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tDeliveryFee WHERE Amount = 3.5")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Streets: a street with its fee is stored for the web; the same name again is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Streets_AreStored_ADuplicateIsRefused()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            For Each sName As String In {"High Street", "High Street "}
+                AnswerNested(Of frmStreet)(Sub(t)
+                                               t.btnAdd.PerformClick()
+                                               t.txtDescr.Text = sName
+                                               t.txtFee.Value = 2
+                                               t.btnSave.PerformClick()
+                                               t.btnClose.PerformClick()
+                                           End Sub)
+                Click(frm.btnStreet)
+            Next
+            frm.Close()
+            Assert.Equal("Street Already Exists in Database", s.Messages.LastOrDefault())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tStreet WHERE Descr = 'High Street' AND Fee = 2 AND IsForWeb = 1 AND IsDirty = 1")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Areas: an area with its fee and minimum order is stored; while a customer's address is in it,
+    ''' it is not deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Areas_AreStored_NotDeletedWhileInUse()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmArea)(Sub(t)
+                                         t.btnAdd.PerformClick()
+                                         t.txtDescr.Text = "Centre"
+                                         t.txtFee.Value = 2
+                                         t.txtMinOrder.Value = 10
+                                         t.btnSave.PerformClick()
+                                         s.Execute("INSERT INTO tCustomerContact (sName, sPhone, AreaID) SELECT 'Nick', '5551234', ID FROM tArea WHERE Descr = 'Centre'")
+                                         SelectRow(t.grdArea, "Descr", "Centre")
+                                         t.btnDelete.PerformClick()
+                                         t.btnClose.PerformClick()
+                                     End Sub)
+            Click(frm.btnArea)
+            frm.Close()
+            Assert.Equal("This item is been used by one or more customer contacts.", s.Messages.LastOrDefault())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tArea WHERE Descr = 'Centre' AND Fee = 2 AND dMinOrderTotal = 10 AND IsDeleted = 0")))
         End Using
     End Sub
 

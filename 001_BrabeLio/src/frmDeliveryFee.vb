@@ -80,7 +80,9 @@ Public Class frmDeliveryFee
         Try
             Dim dbApp As New BrabeLioDataContext(g_strConnectionString)
             Dim dp As tDeliveryFee
-            dp = (From t In dbApp.tDeliveryFees Where t.Amount = txtAmount.Value AndAlso t.ID <> m_SelectedID Select t).FirstOrDefault
+            ' A new fee has no row of its own yet: the selected row is not left out of the check.
+            Dim SelectedID As Decimal = If(m_bInsertMode, 0, m_SelectedID)
+            dp = (From t In dbApp.tDeliveryFees Where t.Amount = txtAmount.Value AndAlso t.ID <> SelectedID Select t).FirstOrDefault
             If dp IsNot Nothing Then
                 MsgBox("This Delivery Fee Already Exists in Database", MsgBoxStyle.OkOnly)
                 btnCancel_Click(Me, Nothing)

@@ -300,7 +300,8 @@ Partial Public Class frmKitchenDelivery
                 If f._OK Then
                     OrderTypeID = f._OrderTypeID
                     bAutoCustomer = f._bPreselectGeneralCustomer
-                    If OrderTypeID = 0 Then
+                    ' Not set to ask, the user was asked for want of a default: the type picked becomes it.
+                    If Not g_bOnNewOrderAskForType Then
                         g_DBParameter.SetDBParameter("DefaultOrderTypeID", OrderTypeID.ToString, True, False)
                     End If
                 Else
