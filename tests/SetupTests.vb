@@ -457,6 +457,31 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
+    ''' Post Code: a postcode with its fee and minimum order is stored for the web (the columns the
+    ''' customer panel reads); the same postcode again is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub PostCodes_AreStored_ADuplicateIsRefused()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            For Each sName As String In {"NW1 6XE", "NW1 6XE "}
+                AnswerNested(Of frmPostCode)(Sub(t)
+                                                 t.btnAdd.PerformClick()
+                                                 t.txtDescr.Text = sName
+                                                 t.txtFee.Value = 3
+                                                 t.txtMinOrder.Value = 12
+                                                 t.btnSave.PerformClick()
+                                                 t.btnClose.PerformClick()
+                                             End Sub)
+                Click(frm.btnPostCode)
+            Next
+            frm.Close()
+            Assert.Equal("Postcode Already Exists in Database.", s.Messages.LastOrDefault())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tPostCode WHERE Descr = 'NW1 6XE' AND Fee = 3 AND dMinOrderTotal = 12 AND IsForWeb = 1 AND IsDirty = 1")))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Money Types, Accepted Payment Types and Gift Cards: a money type; card payments allowed;
     ''' gift-card points; g_Init reads the last two back. A second money type of the same name is
     ''' refused.

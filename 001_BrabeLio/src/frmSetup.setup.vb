@@ -525,6 +525,11 @@ Partial Public Class frmSetup
         frm.ShowDialog()
     End Sub
 
+    Private Sub btnPostCode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPostCode.Click
+        Dim frm As New frmPostCode
+        frm.ShowDialog()
+    End Sub
+
     Private Sub btnFixToppingVariationLinks_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFixToppingVariationLinks.Click
         Dim frm As New frmCrossCheckToppingVariation
         frm.ShowDialog()
