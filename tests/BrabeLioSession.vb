@@ -13,7 +13,7 @@ Imports BrabeLio
 ''' app.config.
 ''' While the session lives, a timer inside the modal loops answers the dialogs queued with Answer
 ''' (by form type, in order) and message boxes (their texts are kept in Messages; the button is the
-''' next of MessageAnswers, else the box's default).
+''' next of MessageAnswers, else the box's default). Dialogs opened inside an answer are answered too.
 ''' </summary>
 Friend Class BrabeLioSession
     Implements IDisposable
@@ -36,6 +36,10 @@ Friend Class BrabeLioSession
     Public ReadOnly Unanswered As New List(Of String)
     Private ReadOnly m_Waiting As New Dictionary(Of Form, Date)
     Private ReadOnly m_Answers As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    ''' <summary>
+    ''' The forms whose answer is running: the timers inside it leave them alone.
+    ''' </summary>
+    Private ReadOnly m_Answering As New List(Of Form)
     Private ReadOnly m_Lock As FileStream
     Private ReadOnly m_sSavedConfig As String
     Private ReadOnly m_sSavedFolder As String = Directory.GetCurrentDirectory()
@@ -163,13 +167,14 @@ Friend Class BrabeLioSession
 
     Private Sub m_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_Timer.Tick
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If frm.IsDisposed OrElse Not frm.Visible Then Continue For
+            If frm.IsDisposed OrElse Not frm.Visible OrElse m_Answering.Contains(frm) Then Continue For
             Dim t As Type = frm.GetType()
             If t.Name = "MessageBoxForm" Then
                 Messages.Add(CStr(t.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
                 If MessageAnswers.Count > 0 Then
                     Dim r As DialogResult = MessageAnswers.Dequeue()
-                    frm.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = r).PerformClick()
+                    ' Mono's message box buttons carry no DialogResult: the button is found by its text.
+                    frm.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = r OrElse b.Text = r.ToString()).PerformClick()
                 Else
                     frm.AcceptButton.PerformClick()
                 End If
@@ -180,7 +185,18 @@ Friend Class BrabeLioSession
                 Dim action As Action(Of Form) = m_Answers(i).Value
                 m_Answers.RemoveAt(i)
                 m_Waiting.Remove(frm)
-                action(frm)
+                ' A timer does not tick again while its Tick runs (Mono): the dialogs the answer
+                ' opens are answered by a timer of its own.
+                m_Answering.Add(frm)
+                Using tmrNested As New Timer With {.Interval = m_Timer.Interval}
+                    AddHandler tmrNested.Tick, AddressOf m_Timer_Tick
+                    tmrNested.Start()
+                    Try
+                        action(frm)
+                    Finally
+                        m_Answering.Remove(frm)
+                    End Try
+                End Using
                 Return
             End If
             If frm.Modal Then

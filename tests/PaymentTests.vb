@@ -36,7 +36,7 @@ Public Class PaymentTests
         End Using
     End Sub
 
-    <Fact(Skip:="Hangs: the card-number message box opens inside an answered dialog, which the session does not answer.")>
+    <Fact>
     Public Sub Payment_SplitOverCardAndCheque_AsksTheCardNumber()
         Using s As BrabeLioSession = StartShop("PaymentAllowCreditCard", "1", "PaymentCreditCardAskNumber", "1", "PaymentAllowCheck", "1")
             Dim OrderID As Decimal = AddOrder(s, "Gyros", 30D)
@@ -194,12 +194,49 @@ Public Class PaymentTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Adjustment_WithASupplier_IsListedWithItsMemoAndAmount()
+        Using s As BrabeLioSession = StartShop()
+            s.Execute("INSERT INTO tPersonSupplier (sName, IsDeleted) VALUES ('Fish Market', 0)")
+
+            ' No adjustment without a memo; the supplier comes from the search window.
+            s.Answer(Of frmMoneyMoveStandAlone)(Sub(frm)
+                                                    frm.txtdAmount.Value = 42.5D
+                                                    frm.btnReturnSelected.PerformClick()
+                                                    frm.txtsNote.Text = "Fish for the weekend"
+                                                    frm.btnSearchSupplier.PerformClick()
+                                                    Assert.Equal("Fish Market", frm.txtPersonSupplierID.Text)
+                                                    frm.btnReturnSelected.PerformClick()
+                                                End Sub)
+            s.Answer(Of frmSelectPersonSupplier)(Sub(frm)
+                                                     frm.grdPersonSupplier.Rows(0).Selected = True
+                                                     frm.btnReturnSelected.PerformClick()
+                                                 End Sub)
+            s.Answer(Of frmSelectUser)(Sub(frm) TypeUserCode(frm, BrabeLioSession.s_sAdminCode))
+            Dim lListed As New List(Of String)
+            s.Answer(Of frmMoneyMove)(Sub(frm)
+                                          frm.TabControl1.SelectedTab = frm.tpCashDrawerAdjustment
+                                          frm.btnAddAdjustment.PerformClick()
+                                          For Each row As DataGridViewRow In frm.grdMoneyMove.Rows
+                                              lListed.Add(row.Cells("sNote").Value & "|" & CDec(row.Cells("dAmount").Value).ToString("0.00") & "|" & row.Cells("UserName").Value)
+                                          Next
+                                          frm.btnClose.PerformClick()
+                                      End Sub)
+            s.Main.btnUtil.PerformClick()
+            s.Main._UtilForm.btnMoneyMove.PerformClick()
+
+            Assert.Contains("Please, enter a memo.", s.Messages)
+            Assert.Equal({"Fish for the weekend|42.50|" & s.Scalar("SELECT UserName FROM tUser WHERE ID = 1")}, lListed)
+            Assert.Equal("0|42.50|0.00|-1", s.Scalar("SELECT CAST(d.iType AS VARCHAR(5)) + '|' + CAST(CAST(d.dAmount AS DECIMAL(10,2)) AS VARCHAR(20)) + '|' + CAST(CAST(d.dChange AS DECIMAL(10,2)) AS VARCHAR(20)) + '|' + CAST(CAST(d.dFactor AS INT) AS VARCHAR(5)) FROM tMoneyMoveDetail d JOIN tMoneyMoveStandAlone a ON a.MoneyMoveID = d.MoneyMoveID JOIN tPersonSupplier p ON p.ID = a.PersonSupplierID WHERE p.sName = 'Fish Market' AND a.iNumber = 1"))
+        End Using
+    End Sub
+
 #Region " The shop "
 
     ''' <summary>
     ''' A session in POS mode with the given settings (name, value pairs) read at its start.
     ''' </summary>
-    Private Shared Function StartShop(ByVal ParamArray aSettings() As String) As BrabeLioSession
+    Friend Shared Function StartShop(ByVal ParamArray aSettings() As String) As BrabeLioSession
         Dim s As New BrabeLioSession(False)
         Try
             SetParam(s, "POSMode", "1")
@@ -216,7 +253,7 @@ Public Class PaymentTests
         Return s
     End Function
 
-    Private Shared Sub SetParam(ByVal s As BrabeLioSession, ByVal sName As String, ByVal sValue As String)
+    Friend Shared Sub SetParam(ByVal s As BrabeLioSession, ByVal sName As String, ByVal sValue As String)
         If s.Execute("UPDATE tParameter SET ParamValue = @p1 WHERE ParamName = @p0", sName, sValue) = 0 Then
             s.Execute("INSERT INTO tParameter (ParamName, ParamValue, ValueType) VALUES (@p0, @p1, 2)", sName, sValue)
         End If
@@ -226,7 +263,7 @@ Public Class PaymentTests
     ''' A new take-away order of today with one line of the food (its group and order type made on
     ''' first use), as the order screen leaves it; returns its ID.
     ''' </summary>
-    Private Shared Function AddOrder(ByVal s As BrabeLioSession, ByVal sFood As String, ByVal dTotal As Decimal, Optional ByVal iStatus As Integer = 0) As Decimal
+    Friend Shared Function AddOrder(ByVal s As BrabeLioSession, ByVal sFood As String, ByVal dTotal As Decimal, Optional ByVal iStatus As Integer = 0) As Decimal
         Dim dDateNo As Decimal = Now.Year * 10000 + Now.Month * 100 + Now.Day
         SetParam(s, "OrderDateNumber", dDateNo.ToString("0"))
         If s.Scalar("SELECT COUNT(*) FROM tOrderType") = 0 Then
@@ -274,7 +311,7 @@ Public Class PaymentTests
     ''' The texts (pdftotext) of the PDFs the CUPS PDF queue wrote since dtStart that hold sMarker,
     ''' once there are iCount of them (or after 60 s).
     ''' </summary>
-    Private Shared Function Printed(ByVal dtStart As Date, ByVal sMarker As String, ByVal iCount As Integer) As List(Of String)
+    Friend Shared Function Printed(ByVal dtStart As Date, ByVal sMarker As String, ByVal iCount As Integer) As List(Of String)
         Dim aFolders() As String = {Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}
         Dim lTexts As New List(Of String)
         Dim sw As Stopwatch = Stopwatch.StartNew()
@@ -306,7 +343,7 @@ Public Class PaymentTests
     ''' <summary>
     ''' A delivered take-away order paid in cash, with its money move.
     ''' </summary>
-    Private Shared Function AddPaidOrder(ByVal s As BrabeLioSession, ByVal sFood As String, ByVal dTotal As Decimal) As Decimal
+    Friend Shared Function AddPaidOrder(ByVal s As BrabeLioSession, ByVal sFood As String, ByVal dTotal As Decimal) As Decimal
         Dim OrderID As Decimal = AddOrder(s, sFood, dTotal, 5)
         s.Execute("UPDATE tOrder SET IsPaid = 1 WHERE ID = @p0", OrderID)
         s.Execute("INSERT INTO tMoneyMove (OrderID) VALUES (@p0)", OrderID)

@@ -58,7 +58,9 @@ Public Class frmMoneyMoveStandAlone
             Return
         End If
 
-        ' _OK is set only after all three checks pass.
+        ' _OK is set only after all three checks pass; the caller reads the memo and amount here.
+        _sNote = txtsNote.Text
+        _dAmount = txtdAmount.Value
         _OK = True
         Me.Close()
     End Sub
