@@ -183,11 +183,13 @@ Public Class clsPrintDirect
 
     ''' <summary>
     ''' The width lines are centred and right-aligned in: the printable area, or the page where the
-    ''' printer reports no printable area (0 x 0), which would put those lines off the page.
+    ''' printer reports no printable area (0 x 0), which would put those lines off the page. Such a
+    ''' printer (CUPS under Mono) draws each unit as a point, so the page's hundredths of an inch
+    ''' become points.
     ''' </summary>
     Private Function GetPrintWidth(ByVal e As PrintPageEventArgs) As Single
         If Me.DefaultPageSettings.PrintableArea.Width > 0 Then Return Me.DefaultPageSettings.PrintableArea.Width
-        Return e.PageBounds.Width
+        Return e.PageBounds.Width * 72 / 100
     End Function
 
     ''' <summary>

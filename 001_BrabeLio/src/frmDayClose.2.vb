@@ -222,10 +222,10 @@ Partial Public Class frmDayClose
                     End If
 
                     'Reset Order Day counter
-                    g_DBParameter.SetDBParameter("OrderDayCurrentNo", CType(1, String), False, False)
+                    g_DBParameter.SetDBParameter("OrderDayCurrentNo", CType(0, String), False, False)
                     g_DBParameter.SetDBParameter("OrderDateNumber", "", False, False)
                     'Reset Money Move counter
-                    g_DBParameter.SetDBParameter("MoneyMoveDayCurrentNo", CType(1, String), False, False)
+                    g_DBParameter.SetDBParameter("MoneyMoveDayCurrentNo", CType(0, String), False, False)
 
                     InitTable()
 
@@ -453,6 +453,11 @@ Partial Public Class frmDayClose
                                     EnableControls(False)
 
                                     sh_bCancelProcess = False
+                                    ' Marked before the thread starts: an upload that ends before
+                                    ' Timer2's first tick is still seen, reported and the controls
+                                    ' enabled again.
+                                    sh_bUploading = True
+                                    m_bUploadingStarted = True
 
                                     thrProcess.Start()
 

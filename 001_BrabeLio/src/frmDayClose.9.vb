@@ -128,6 +128,9 @@ Partial Public Class frmDayClose
         kmDB.tMoneyMoveDetails.DeleteAllOnSubmit(qryMoneyMoveDetail)
       End If
 
+      ' The stand-alone moves point at the money moves deleted below.
+      kmDB.tMoneyMoveStandAlones.DeleteAllOnSubmit(From t In kmDB.tMoneyMoveStandAlones Select t)
+
       Dim qryMoneyMove = From t In kmDB.tMoneyMoves _
                          Select t
       If qryMoneyMove IsNot Nothing Then

@@ -20,6 +20,8 @@ Partial Public Module mainModule
 
     Public Function g_GetFieldInteger(ByVal oValue As Object) As Integer
         If oValue Is Nothing OrElse IsDBNull(oValue) Then Return 0
+        ' A set bit column gives 1, as the callers compare (CInt(True) is -1).
+        If TypeOf oValue Is Boolean Then Return Convert.ToInt32(oValue)
         Return CInt(oValue)
     End Function
 
