@@ -717,4 +717,146 @@ Public Class CatalogueTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Setup's Fix Topping Variation Links Wizard: step 1 (group and variation; Next refuses to
+    ''' go on without them), step 2 (the foods lacking it), step 3 (one price per material) give
+    ''' the topping its price for that variation and mark the food for the web.
+    ''' </summary>
+    <Fact>
+    Public Sub ToppingVariationWizard_PricesTheMissingVariation()
+        Using s As New BrabeLioSession
+            Dim ID As Decimal = AddFoodWithVariations(s)
+            Dim ToppingID As Decimal = CDec(s.Scalar("INSERT INTO tTopping (FoodID, MaterialID, dQty, dPrice) VALUES (@p0, @p1, 1, 1); SELECT SCOPE_IDENTITY()", ID, AddMaterial(s, "Cheese")))
+            s.Execute("INSERT INTO tToppingVariation (ToppingID, VariationID, dPrice) SELECT @p0, ID, 0.5 FROM tVariation WHERE Descr = 'Small'", ToppingID)
+            s.Execute("UPDATE tFood SET IsDirty = 0")
+            Dim bStayed As Boolean = False
+
+            Using frm As frmSetup = Open(New frmSetup(s.Main))
+                Answer(Of frmToppingVariationWiz1)(Sub(f)
+                                                       f.btnNext.PerformClick()
+                                                       bStayed = f.Visible
+                                                       f.cmbSelectedGroup.SelectedItem = "Pizzas"
+                                                       f.cmbSelectedVariation.SelectedItem = "Large"
+                                                       f.btnNext.PerformClick()
+                                                   End Sub)
+                Answer(Of frmToppingVariationWiz2)(Sub(f)
+                                                       Assert.Equal(1, f.grdMaterialDetail.Rows.Count)
+                                                       f.chkAllFoods.Checked = True
+                                                       f.btnNext.PerformClick()
+                                                   End Sub)
+                Answer(Of frmToppingVariationWiz3)(Sub(f)
+                                                       SelectRow(f.grdMaterial, "Descr", "Cheese")
+                                                       f.txtdPrice.Value = 0.8D
+                                                       f.btnSetValue.PerformClick()
+                                                       f.btnNext.PerformClick()
+                                                   End Sub)
+                Press(frm.btnFixToppingVariationLinksWizard)
+            End Using
+            Assert.True(bStayed)
+            Assert.Equal(0.8D, CDec(s.Scalar("SELECT tv.dPrice FROM tToppingVariation tv JOIN tVariation v ON v.ID = tv.VariationID WHERE tv.ToppingID = @p0 AND v.Descr = 'Large'", ToppingID)))
+            Assert.Equal(True, s.Scalar("SELECT IsDirty FROM tFood WHERE ID = @p0", ID))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Quantities, Quantity tab: a click on a food opens frmFoodAvailableSetQty with its recent
+    ''' increments; a typed amount (refused while 0) is added to today's quantity, and Accept
+    ''' stores it with the increment kept for next time.
+    ''' </summary>
+    <Fact>
+    Public Sub TodaysQuantity_AddedFromTheQuantityDialog()
+        Using s As New BrabeLioSession
+            AddGroup(s, "Pizzas", "Margherita")
+            Dim ID As Decimal = FoodID(s, "Margherita")
+            s.Execute("UPDATE tFood SET hasQtyAvailability = 1, dAvailableQty = 2 WHERE ID = @p0", ID)
+            s.Execute("INSERT INTO tFoodAvailableFreq (FoodID, iType, iFactor, dQty, dtDate) VALUES (@p0, 0, 0, 4, @p1)", ID, Date.Now.AddDays(-1))
+            Dim lSeen As New List(Of String)
+
+            Using frm As frmFoodAvailable = Open(New frmFoodAvailable())
+                Dim item As ucItemFoodQtyAvailability = frm.UcFoodQtyAvailability1._Children.Single()
+                Answer(Of frmFoodAvailableSetQty)(Sub(f)
+                                                      lSeen.Add(f.Button2.Text & "|" & f.Button3.Visible.ToString & "|" & f.Button5.Enabled.ToString)
+                                                      f.txtdPrice.Value = 5
+                                                      f.Button5.PerformClick()
+                                                  End Sub)
+                item.PerformClick()
+                Assert.Equal("7", item._QtyLabel.Text)
+                frm.btnAcceptChanges.PerformClick()
+            End Using
+            Assert.Equal({"+4|False|False"}, lSeen)
+            Assert.Equal(7D, CDec(s.Scalar("SELECT dAvailableQty FROM tFood WHERE ID = @p0", ID)))
+            Assert.Equal(5D, CDec(s.Scalar("SELECT dQty FROM tFoodAvailableFreq WHERE FoodID = @p0 ORDER BY dtDate DESC", ID)))
+            Assert.Empty(s.Messages)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' In edit mode a group dragged into the empty next column is stored in the layout of the
+    ''' user logged on (Util, Select User), which the catalogue shows him; the admin's stays.
+    ''' </summary>
+    <Fact>
+    Public Sub DraggedGroup_StoredInTheLayoutOfTheUserLoggedOn()
+        Using s As New BrabeLioSession
+            Dim GroupID As Decimal = AddGroup(s, "Pizzas", "Margherita")
+            s.Execute("INSERT INTO tPerson (ID) VALUES (2); INSERT INTO tUser (ID, UserName, sPassword, sIDPassword, PersonID) VALUES (2, 'Waiter', '1111', '111', 2)")
+            For Each UserID As Integer In {1, 2}
+                s.Execute("INSERT INTO tFoodGroupUser (FoodGroupID, UserID, iColumn, iOrder, iColor, iCatalogStyle) VALUES (@p0, @p1, 1, 1, 0, @p2)", GroupID, UserID, CInt(g_eRunningStyle))
+            Next
+            s.Main.btnUtil.PerformClick()
+            s.Answer(Of frmPasswordSelectUser)(Sub(f) BrabeLioSession.TypeCode(f, "111"))
+            s.Main._UtilForm.btnSelectUser.PerformClick()
+            Dim btn As ucItemFood = EditModeTile(s, "Margherita")._ParentGroupList._ParentItem
+
+            ' Held on the group button, moved into the second column past the drag distance, let go.
+            Dim OnMouse As Func(Of String, MethodInfo) = Function(sName) GetType(Control).GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Instance)
+            Cursor.Position = btn.PointToScreen(New Point(btn.Width \ 2, btn.Height \ 2))
+            OnMouse("OnMouseDown").Invoke(btn, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            Cursor.Position = s.Main.PointToScreen(New Point(s.Main._ParentButtonWidth + s.Main._ChildButtonWidth + 20, btn.Height * 3))
+            Dim sw As Stopwatch = Stopwatch.StartNew()
+            While sw.ElapsedMilliseconds < 1100
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            OnMouse("OnMouseUp").Invoke(btn, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+
+            Assert.Equal(2, CInt(s.Scalar("SELECT iColumn FROM tFoodGroupUser WHERE FoodGroupID = @p0 AND UserID = 2", GroupID)))
+            Assert.Equal(1, CInt(s.Scalar("SELECT iColumn FROM tFoodGroupUser WHERE FoodGroupID = @p0 AND UserID = 1", GroupID)))
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tFoodGroupUser WHERE FoodGroupID = @p0", GroupID)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' frmFoodGroup's Add Topping to All Foods (frmMultiToppingAdd): no material chosen is refused;
+    ''' then every food of the group gets the topping, with the extra price for each variation it
+    ''' has (All Variations, frmSelectPrice).
+    ''' </summary>
+    <Fact>
+    Public Sub FoodGroup_ToppingForEveryFood()
+        Using s As New BrabeLioSession
+            Dim ID As Decimal = AddFoodWithVariations(s)
+            Dim GroupID As Decimal = CDec(s.Scalar("SELECT FoodGroupID FROM tFood WHERE ID = @p0", ID))
+            s.Execute("INSERT INTO tFood (Descr, FoodGroupID, bActive, iOrder, sNo) VALUES ('Marinara', @p0, 1, 2, '')", GroupID)
+            AddMaterial(s, "Cheese")
+
+            Using frm As frmFoodGroup = Open(New frmFoodGroup(GroupID, 1))
+                Answer(Of frmMultiToppingAdd)(Sub(f)
+                                                  f.btnAdd.PerformClick()
+                                                  f.lstMaterialID.SelectedItem = "Cheese"
+                                                  f.txtdPrice.Value = 1.5D
+                                                  f.btnSetVariationValues.PerformClick()
+                                                  f.btnAdd.PerformClick()
+                                                  f.btnClose.PerformClick()
+                                              End Sub)
+                Answer(Of frmSelectPrice)(Sub(f)
+                                              f.txtdPrice.Value = 0.5D
+                                              f.btnReturnSelected.PerformClick()
+                                          End Sub)
+                Press(frm.btnMultiAddTopping)
+            End Using
+            Assert.Contains("Please, select one of the materials.", s.Messages)
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tTopping t JOIN tFood f ON f.ID = t.FoodID WHERE f.FoodGroupID = @p0 AND t.dPrice = 1.5 AND t.IsDeleted = 0", GroupID)))
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tToppingVariation tv JOIN tTopping t ON t.ID = tv.ToppingID WHERE t.FoodID = @p0 AND tv.dPrice = 0.5", ID)))
+        End Using
+    End Sub
+
 End Class

@@ -190,7 +190,7 @@ Partial Public Class frmKitchenDelivery
                     ' One row is kept per user, food group and catalogue style, so each display
                     ' style keeps its own layout.
                     tFGU = (From t In dc.tFoodGroupUsers Where _
-                        (t.UserID = g_AdminUserID AndAlso t.FoodGroupID = clsGroup._ParentItem._ID AndAlso _
+                        (t.UserID = g_SelectedUserID AndAlso t.FoodGroupID = clsGroup._ParentItem._ID AndAlso _
                         t.iCatalogStyle = iCatalogStyle) _
                         Select t).FirstOrDefault
 
