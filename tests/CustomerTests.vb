@@ -75,7 +75,7 @@ Public Class CustomerTests
         End Using
     End Sub
 
-    <Fact(Skip:="Not yet seen to pass: its last full run ended waiting on the session lock.")>
+    <Fact>
     Public Sub OtherAddress_PickAddAndSetDefault()
         Using s As BrabeLioSession = StartShop()
             Dim dHome As Decimal = AddCustomer(s, "John", "Smith", "5551234", "High Street", 2.5D)
@@ -108,6 +108,45 @@ Public Class CustomerTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The Map button hands the customer's address to the browser (stubs/browser, reached through a
+    ''' link named by the URL it expects, in a folder put on PATH).
+    ''' </summary>
+    <Fact>
+    Public Sub Map_HandsTheDeliveryAddressToTheBrowser()
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "browser-stub-" & Guid.NewGuid().ToString("N"))
+        Dim sLog As String = IO.Path.Combine(sFolder, "opened.log")
+        Dim sUrl As String = "https://www.google.co.uk/maps/search/7+High+Street,+UK,+NW1 6XE/?hl=en"
+        Dim sPath As String = Environment.GetEnvironmentVariable("PATH")
+        Using s As BrabeLioSession = StartShop(),
+              p As Process = Process.Start(New ProcessStartInfo(IO.Path.Combine(SmallDb.g_sBin, "..", "stubs", "browser", "browser"), "expect """ & sFolder & """ """ & sUrl & """") With {.UseShellExecute = False})
+            p.WaitForExit()
+            Environment.SetEnvironmentVariable("PATH", sFolder & IO.Path.PathSeparator & sPath)
+            Environment.SetEnvironmentVariable("BROWSER_STUB_LOG", sLog)
+            Try
+                Dim dContact As Decimal = AddCustomer(s, "John", "Smith", "5551234", "High Street", 0D)
+                s.Execute("INSERT INTO tPostCode (Descr) VALUES ('NW1 6XE')")
+                s.Execute("UPDATE tCustomerContact SET sHouseNumber = '7', PostCodeID = (SELECT ID FROM tPostCode WHERE Descr = 'NW1 6XE') WHERE ID = @p0", dContact)
+                NewOrder(s, "Delivery")
+                Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+                TypeIn(uc.txtsPhone, "5551234")
+                Pick(s, uc.lstsPhone, "5551234  John Smith")
+
+                uc.btnGetMap.PerformClick()
+                Dim sw As Stopwatch = Stopwatch.StartNew()
+                Do Until IO.File.Exists(sLog) AndAlso IO.File.ReadAllText(sLog).EndsWith(vbLf) OrElse sw.Elapsed.TotalSeconds > 10
+                    Threading.Thread.Sleep(100)
+                Loop
+                Assert.Equal("", String.Join(";", s.Messages))
+                Assert.Equal(sUrl, IO.File.ReadAllText(sLog).Trim())
+            Finally
+                Environment.SetEnvironmentVariable("PATH", sPath)
+                Environment.SetEnvironmentVariable("BROWSER_STUB_LOG", Nothing)
+                IO.Directory.Delete(sFolder, True)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub GeneralCustomer_ForAnOrderWithoutOne()
         Using s As BrabeLioSession = StartShop()
@@ -118,6 +157,37 @@ Public Class CustomerTests
             uc.btnSelectContact.PerformClick()
             Assert.Equal(s.Scalar("SELECT ParamValue FROM tParameter WHERE ParamName = 'GeneralCustomerContactID'"), CDec(s.Scalar("SELECT CustomerContactID FROM tOrder")).ToString)
             Assert.Equal("", String.Join(";", s.Messages))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new phone is linked to an existing customer (the order type asks for a phone, so the
+    ''' general customer is not offered): it becomes another address of that customer, on the order.
+    ''' </summary>
+    <Fact>
+    Public Sub LinkedCustomer_NewPhoneBecomesAnAddressOfTheCustomer()
+        Using s As BrabeLioSession = StartShop()
+            Dim dHome As Decimal = AddCustomer(s, "John", "Smith", "5551234", "High Street", 0D)
+            s.Execute("INSERT INTO tOrderTypeForceField (OrderTypeID, iCustomerField, iFieldStatus) SELECT ID, 0, 1 FROM tOrderType WHERE Descr = 'Delivery'")
+            ' Read again as Setup reads them after a change.
+            g_OrderType_Array = New clsOrderTypeFiledList
+            g_GetOrderTypeArrays()
+            NewOrder(s, "Delivery")
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            TypeIn(uc.txtsPhone, "5559999")
+
+            s.Answer(Of frmSelectLinkCustomer)(Sub(frm) frm.btnReturnSelected.PerformClick())
+            s.Answer(Of frmSelectCustomer)(Sub(frm)
+                                               frm.txtSearch.Text = "5551234"
+                                               frm.grdCustomer.Rows(0).Selected = True
+                                               frm.btnReturnSelected.PerformClick()
+                                           End Sub)
+            uc.btnSelectContact.PerformClick()
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("5559999|High Street", s.Scalar("SELECT c.sPhone + '|' + s.Descr FROM tOrder o JOIN tCustomerContact c ON c.ID = o.CustomerContactID JOIN tStreet s ON s.ID = c.StreetID"))
+            Assert.Equal("John Smith", s.Scalar("SELECT u.Descr FROM tOrder o JOIN tCustomerContact c ON c.ID = o.CustomerContactID JOIN tCustomer u ON u.ID = c.CustomerID"))
+            Assert.Equal(s.Scalar("SELECT CustomerID FROM tCustomerContact WHERE ID = @p0", dHome), s.Scalar("SELECT c.CustomerID FROM tOrder o JOIN tCustomerContact c ON c.ID = o.CustomerContactID"))
         End Using
     End Sub
 

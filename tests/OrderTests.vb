@@ -45,15 +45,11 @@ Public Class OrderTests
     <Fact>
     Public Sub AddFood_WithVariationAndTopping_WritesTheLine()
         Using s As BrabeLioSession = StartShop("OnAddingFood_DoNotEditItem", "0")
-            Dim dMaterial As Decimal = CDec(s.Scalar("INSERT INTO tMaterial (Descr) VALUES ('Olives'); SELECT SCOPE_IDENTITY()"))
-            s.Execute("INSERT INTO tTopping (FoodID, MaterialID, dPrice) SELECT ID, @p0, 1.5 FROM tFood WHERE Descr = 'Napoli'", dMaterial)
+            AddOlives(s)
             NewOrder(s, "Take Away")
 
             s.Answer(Of frmSelectVariation)(Sub(frm) ClickText(frm, "Large (12.00)"))
-            s.Answer(Of frmSelectToppingMultiColumn)(Sub(t)
-                                              t.UcMaterialList1._Children(0).PerformClick()
-                                              t.btnReturnSelected.PerformClick()
-                                          End Sub)
+            PickTopping(s)
             s.Answer(Of frmItemPurchased)(Sub(frm) Later(frm, Sub()
                                                                   frm.btnAddTopping.PerformClick()
                                                                   frm.btnClose.PerformClick()
@@ -216,6 +212,53 @@ Public Class OrderTests
             Assert.Equal("", String.Join(";", s.Messages))
             Assert.Equal(0, s.PendingAnswers)
             Assert.Equal(dPesto.ToString("0") & "|" & dTomato.ToString("0"), s.Scalar("SELECT CAST(CAST(MaterialID AS INT) AS VARCHAR(10)) + '|' + CAST(CAST(OriginalMaterialID AS INT) AS VARCHAR(10)) FROM tOLFoodLine"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A topping added in the line editor is deleted there again: the line costs the pizza alone,
+    ''' and the editor opens again on the rebuilt line.
+    ''' </summary>
+    <Fact>
+    Public Sub EditLine_DeleteATopping()
+        Using s As BrabeLioSession = StartShop("OnAddingFood_DoNotEditItem", "0")
+            AddOlives(s)
+            NewOrder(s, "Take Away")
+            s.Answer(Of frmSelectVariation)(Sub(frm) ClickText(frm, "Large (12.00)"))
+            PickTopping(s)
+            s.Answer(Of frmItemPurchased)(Sub(frm) Later(frm, Sub()
+                                                                  frm.btnAddTopping.PerformClick()
+                                                                  frm.ucToppings._Children(0)._DeleteButton.PerformClick()
+                                                              End Sub))
+            Food(s, "Napoli").PerformClick()
+
+            Application.OpenForms.OfType(Of frmItemPurchased)().Single().Close()
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("12.00|2.00|Large|0", Lines(s))
+            Assert.Equal("12.00", s.Main.ucOneOrderControl.lblTotal.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The pizza is cut in half and a topping goes on the other half only.
+    ''' </summary>
+    <Fact>
+    Public Sub EditLine_CutInHalf_ToppingOnTheOtherHalf()
+        Using s As BrabeLioSession = StartShop("OnAddingFood_DoNotEditItem", "0")
+            AddOlives(s)
+            NewOrder(s, "Take Away")
+            s.Answer(Of frmSelectVariation)(Sub(frm) ClickText(frm, "Large (12.00)"))
+            PickTopping(s)
+            s.Answer(Of frmItemPurchased)(Sub(frm) Later(frm, Sub()
+                                                                  frm.btnCutInHalf.PerformClick()
+                                                                  frm.btnAddToppingOtherHalf.PerformClick()
+                                                                  frm.btnClose.PerformClick()
+                                                              End Sub))
+            Food(s, "Napoli").PerformClick()
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("13.50|2.25|Large|1", Lines(s))
+            Assert.Equal("2|2", s.Scalar("SELECT CAST(l.iPartNo AS VARCHAR(5)) + '|' + CAST(t.iPart AS VARCHAR(5)) FROM tOrderLine l JOIN tOLTopping t ON t.OrderLineID = l.ID"))
         End Using
     End Sub
 
@@ -545,6 +588,24 @@ Public Class OrderTests
         If s.Execute("UPDATE tParameter SET ParamValue = @p1 WHERE ParamName = @p0", sName, sValue) = 0 Then
             s.Execute("INSERT INTO tParameter (ParamName, ParamValue, ValueType) VALUES (@p0, @p1, 2)", sName, sValue)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Olives, a topping of the Napoli at 1.50.
+    ''' </summary>
+    Private Shared Sub AddOlives(ByVal s As BrabeLioSession)
+        Dim dMaterial As Decimal = CDec(s.Scalar("INSERT INTO tMaterial (Descr) VALUES ('Olives'); SELECT SCOPE_IDENTITY()"))
+        s.Execute("INSERT INTO tTopping (FoodID, MaterialID, dPrice) SELECT ID, @p0, 1.5 FROM tFood WHERE Descr = 'Napoli'", dMaterial)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next topping picker with its first topping.
+    ''' </summary>
+    Private Shared Sub PickTopping(ByVal s As BrabeLioSession)
+        s.Answer(Of frmSelectToppingMultiColumn)(Sub(t)
+                                                     t.UcMaterialList1._Children(0).PerformClick()
+                                                     t.btnReturnSelected.PerformClick()
+                                                 End Sub)
     End Sub
 
     ''' <summary>

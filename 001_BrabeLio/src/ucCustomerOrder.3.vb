@@ -152,6 +152,8 @@ Partial Public Class ucCustomerOrder
 
                         dcCustomer = (From t In lnqDB.tCustomers Where t.ID = Me._CustomerID Select t).FirstOrDefault
                         If Not dcCustomer Is Nothing Then
+                            ' The customer keeps its name: _Save writes the panel's description to it.
+                            Me.txtDescr.Text = dcCustomer.Descr
                             ' An existing contact is reused only when the lookup above found a row
                             ' and the ID is positive. Otherwise a new contact is inserted for the
                             ' chosen customer.

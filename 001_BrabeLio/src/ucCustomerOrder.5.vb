@@ -192,8 +192,9 @@ Partial Public Class ucCustomerOrder
                             If Not CustomerContact Is Nothing Then
                                 ' When the phone of a picked contact is edited to one another
                                 ' contact already has, that contact is used instead, along with
-                                ' its customer.
-                                If _CustomerID <> g_GeneralCustomerID AndAlso Not bCreatedNew AndAlso g_bPreventDuplicatePhones AndAlso CustomerContact.sPhone.Trim.ToUpper <> txtsPhone.Text.Trim.ToUpper Then
+                                ' its customer. A contact linked to an existing customer has no
+                                ' phone yet.
+                                If _CustomerID <> g_GeneralCustomerID AndAlso Not bCreatedNew AndAlso g_bPreventDuplicatePhones AndAlso g_GetFieldText(CustomerContact.sPhone, "").Trim.ToUpper <> txtsPhone.Text.Trim.ToUpper Then
                                     'find duplicate
                                     CustomerContact2 = (From t In .tCustomerContacts Where t.sPhone.Trim.ToUpper = txtsPhone.Text.Trim.ToUpper AndAlso t.ID <> _CurrentCustomerContactID Select t).FirstOrDefault
                                     If Not CustomerContact2 Is Nothing Then
