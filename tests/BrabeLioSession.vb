@@ -213,10 +213,14 @@ Friend Class BrabeLioSession
     End Sub
 
     ''' <summary>
-    ''' Closes the window, drops the database, puts app.config and the current folder back and frees
+    ''' Closes the windows, drops the database, puts app.config and the current folder back and frees
     ''' the lock.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The forms a test left open go with it: the next session's answers find only its own.
+        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If frm IsNot Main Then frm.Dispose()
+        Next
         If Main IsNot Nothing AndAlso Not Main.IsDisposed Then
             Main.Close()
             Main.Dispose()

@@ -836,7 +836,8 @@ Public Class CatalogueTests
             Dim ID As Decimal = AddFoodWithVariations(s)
             Dim GroupID As Decimal = CDec(s.Scalar("SELECT FoodGroupID FROM tFood WHERE ID = @p0", ID))
             s.Execute("INSERT INTO tFood (Descr, FoodGroupID, bActive, iOrder, sNo) VALUES ('Marinara', @p0, 1, 2, '')", GroupID)
-            AddMaterial(s, "Cheese")
+            ' Marinara's cheese topping was deleted earlier: it gets a new one.
+            s.Execute("INSERT INTO tTopping (FoodID, MaterialID, dQty, dPrice, bForceQuestion, IsDeleted) SELECT ID, @p0, 1, 1, 0, 1 FROM tFood WHERE Descr = 'Marinara'", AddMaterial(s, "Cheese"))
 
             Using frm As frmFoodGroup = Open(New frmFoodGroup(GroupID, 1))
                 Answer(Of frmMultiToppingAdd)(Sub(f)

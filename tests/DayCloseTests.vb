@@ -26,27 +26,27 @@ Public Class DayCloseTests
             Dim sTitle As String = "", sTotals As String = "", iRowsAfterZ As Integer = -1
             Dim dtStart As Date = Now
 
-            s.Answer(Of frmSetup)(Sub(frm) frm.BeginInvoke(New MethodInvoker(Sub()
-                                                                                  frm.btnCloseTheDay.PerformClick()
-                                                                                  frm.Close()
-                                                                              End Sub)))
+            s.Answer(Of frmSetup)(Sub(frm)
+                                      frm.btnCloseTheDay.PerformClick()
+                                      frm.Close()
+                                  End Sub)
             ' A wrong admin password keeps the pad open.
             s.Answer(Of frmPasswordSelectUser)(Sub(frm)
                                                    BrabeLioSession.TypeCode(frm, "1111")
                                                    sTitle = frm.lblTitle.Text
                                                    BrabeLioSession.TypeCode(frm, "0000")
                                                End Sub)
-            s.Answer(Of frmDayClose)(Sub(frm) frm.BeginInvoke(New MethodInvoker(Sub()
-                                                                                     sTotals = frm.lblStat.Text
-                                                                                     frm.btnPrintDelivery.PerformClick()
-                                                                                     frm.btnPrintOrder.PerformClick()
-                                                                                     frm.btnPrintStat.PerformClick()
-                                                                                     ' The designer hides "Print AND Close the Day".
-                                                                                     frm.btnPrintClose.Visible = True
-                                                                                     frm.btnPrintClose.PerformClick()
-                                                                                     iRowsAfterZ = frm.grdDayClose.Rows.Count
-                                                                                     frm.btnClose.PerformClick()
-                                                                                 End Sub)))
+            s.Answer(Of frmDayClose)(Sub(frm)
+                                         sTotals = frm.lblStat.Text
+                                         frm.btnPrintDelivery.PerformClick()
+                                         frm.btnPrintOrder.PerformClick()
+                                         frm.btnPrintStat.PerformClick()
+                                         ' The designer hides "Print AND Close the Day".
+                                         frm.btnPrintClose.Visible = True
+                                         frm.btnPrintClose.PerformClick()
+                                         iRowsAfterZ = frm.grdDayClose.Rows.Count
+                                         frm.btnClose.PerformClick()
+                                     End Sub)
             s.Main.btnUtil.PerformClick()
             s.Main._UtilForm.btnSetup.PerformClick()
 

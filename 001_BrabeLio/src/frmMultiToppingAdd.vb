@@ -179,10 +179,10 @@ Public Class frmMultiToppingAdd
 
             Dim oTopping As tTopping
             For Each food In foodIDs
-                ' An existing topping with the same material on this food is updated, including
-                ' its metric, rather than duplicated.
+                ' An existing (not deleted) topping with the same material on this food is updated,
+                ' including its metric, rather than duplicated.
                 oTopping = (From t In dc.tToppings _
-                            Where t.FoodID = food.ID AndAlso t.MaterialID = Me.m_SelectedMaterialID).FirstOrDefault
+                            Where t.FoodID = food.ID AndAlso t.MaterialID = Me.m_SelectedMaterialID AndAlso t.IsDeleted = False).FirstOrDefault
 
                 If Not oTopping Is Nothing Then
                     oTopping.dPrice = MainModule.g_GetFieldDecimal(txtdPrice.Value)
