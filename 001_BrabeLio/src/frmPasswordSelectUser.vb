@@ -82,6 +82,13 @@ Public Class frmPasswordSelectUser
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' The title shown after a wrong password, with the count of wrong tries.
+    ''' </summary>
+    Protected Overridable Function WrongPasswordTitle() As String
+        Return "Wrong Password, try again (" & m_iFailCount.ToString & ")"
+    End Function
+
     Private Sub CheckPassword()
         Dim sTyped As String = txtPassword.Text
 
@@ -121,7 +128,7 @@ Public Class frmPasswordSelectUser
             _OK = False
             Me.Close()
         Else
-            lblTitle.Text = "Wrong Password, try again (" & m_iFailCount.ToString & ")"
+            lblTitle.Text = WrongPasswordTitle()
             txtPassword.Focus()
         End If
     End Sub
