@@ -319,6 +319,19 @@ Public Class UpgradeBrabeLioTests
     End Sub
 
     ''' <summary>
+    ''' A script written the usual way: GO on a line of its own (any case, with spaces, last too).
+    ''' </summary>
+    <Fact>
+    Public Sub Upgrade_GoOnItsOwnLineSplitsTheBatches()
+        Upgrade({"CREATE TABLE tUpgradeCheck (Id int)" & vbCrLf & "GO" & vbCrLf & "INSERT INTO tUpgradeCheck (Id) VALUES (1)" & vbLf & " go " & vbLf & "INSERT INTO tUpgradeCheck (Id) VALUES (2)" & vbCrLf & "GO" & vbCrLf},
+            Sub(frm, objAnswers, sInstall, sDb)
+                Assert.Equal({"Upgrade was successful in path =" & sInstall}, objAnswers.Messages)
+                Assert.Equal(2, CInt(SmallDb.Scalar(sDb, "SELECT COUNT(*) FROM tUpgradeCheck")))
+                Assert.Equal("1", SmallDb.Scalar(sDb, "SELECT ParamValue FROM tParameter WHERE ParamName = 'DBVersionNumber'"))
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Puts an install (build 1.0.0.0, its app.config naming a fresh shop database) in a folder and the
     ''' package (build 1.0.1.0 and the scripts as DB_Upgrade1.sql, 2, ...) in the program's own folder,
     ''' has the user click Upgrade and pick the install, then hands the form, the answered messages, the

@@ -285,9 +285,10 @@ Public Class Form1
         Return bResult
     End Function
     Private Function ExecuteStringQuery(ByVal sQuery As String, ByVal sConnectionStr As String) As Boolean
-        ' Only the exact text " GO " with a space on each side splits batches; a GO next to a line
-        ' break stays inside the batch.
-        Dim sDelimiter As String = " GO "
+        ' Batches are split on a line holding GO alone, or on the text " GO " with a space on each
+        ' side.
+        Dim oDelimiter As New System.Text.RegularExpressions.Regex("(?m)^[ \t]*(?i:GO)[ \t]*\r?$| GO ")
+        Dim oMatch As System.Text.RegularExpressions.Match
         Dim sPart As String
         Dim i As Integer
         Dim bResult As Boolean = True
@@ -299,14 +300,11 @@ Public Class Form1
             ' Stops at the first batch that fails; earlier batches remain applied because nothing
             ' wraps them in a transaction.
             Do While sCurentQuery.Trim.Length > 0 AndAlso bResult
-                i = sCurentQuery.IndexOf(sDelimiter)
-                If i >= 0 Then
+                oMatch = oDelimiter.Match(sCurentQuery)
+                i = oMatch.Index
+                If oMatch.Success Then
                     sPart = sCurentQuery.Substring(0, i)
-                    If sCurentQuery.Length < i + sDelimiter.Length Then
-                        sCurentQuery = ""
-                    Else
-                        sCurentQuery = sCurentQuery.Substring(i + sDelimiter.Length)
-                    End If
+                    sCurentQuery = sCurentQuery.Substring(i + oMatch.Length)
                 Else
                     sPart = sCurentQuery
                     sCurentQuery = ""
