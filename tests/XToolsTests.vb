@@ -67,12 +67,19 @@ Public Class PrintPreviewMulty20Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The page list is typed into the box on the tool bar, which shows what was typed.
+    ''' </summary>
     <Fact>
     Public Sub PageList_PrintsOnlyTheListedPages()
         Dim dtStart As Date = Now
         Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", False, 969, 710)
             ShowRendered(frm)
-            frm.Controls.OfType(Of ToolStrip)().First().Items("txtPrintedPages").Text = "1,3"
+            Dim txtPages As ToolStripTextBox = frm.Controls.OfType(Of ToolStrip)().First().Items("txtPrintedPages")
+            txtPages.Focus()
+            SendKeys.SendWait("1,3")
+            Assert.Equal("1,3", txtPages.Text)
+            Assert.True(txtPages.Width > TextRenderer.MeasureText(txtPages.Text, txtPages.Font).Width)
             PrintNow(frm)
         End Using
         Dim sPdf As String = PrintedPdf(dtStart)
@@ -87,19 +94,34 @@ Public Class PrintPreviewMulty20Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Each picture is nearest to the page of its number as the preview shows it when turned there.
+    ''' </summary>
     <Fact>
-    Public Sub PagePicture_IsSavedAsAJpegForEachPage()
+    Public Sub PagePicture_ShowsThePageOfItsNumber()
         Dim sBase As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & "img")
         Try
             Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", False, 969, 710)
                 frm._bCreateImageOfPrintRender = True
                 frm._sFullPathOfCreatedImage_NoExtention = sBase
                 ShowRendered(frm)
-                ' Each file is named for the page after it (the last one for page 1 again).
-                For Each i As Integer In {1, 2, 3}
-                    Using img As Image = Image.FromFile(sBase & i & ".jpg")
-                        Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, img.RawFormat.Guid)
-                        Assert.Equal(frm.PrintPreviewControl.ClientSize, img.Size)
+                Dim sw As Stopwatch = Stopwatch.StartNew()
+                While Not File.Exists(sBase & "3.jpg") AndAlso sw.Elapsed.TotalSeconds < 10
+                    Application.DoEvents()
+                End While
+                Dim ctl As PrintPreviewControl = frm.PrintPreviewControl
+                Dim lstShown As New List(Of Bitmap)
+                For iPage As Integer = 1 To 3
+                    ctl.StartPage = iPage - 1
+                    ctl.Refresh()
+                    Dim rct As Rectangle = ctl.RectangleToScreen(ctl.ClientRectangle)
+                    lstShown.Add(New Bitmap(rct.Width, rct.Height))
+                    Graphics.FromImage(lstShown.Last()).CopyFromScreen(rct.Location, Point.Empty, rct.Size)
+                Next
+                For iPage As Integer = 1 To 3
+                    Using img As New Bitmap(sBase & iPage & ".jpg")
+                        Dim aDifferences() As Double = lstShown.Select(Function(bmp) Difference(img, bmp)).ToArray()
+                        Assert.Equal(iPage - 1, Array.IndexOf(aDifferences, aDifferences.Min()))
                     End Using
                 Next
             End Using
@@ -159,6 +181,21 @@ Public Class PrintPreviewMulty20Tests
         End While
         Assert.True(bRendered)
         Return iPages
+    End Function
+
+    ''' <summary>
+    ''' The share of every third pixel that two pictures of one size show in clearly other colours.
+    ''' </summary>
+    Private Shared Function Difference(ByVal bmpA As Bitmap, ByVal bmpB As Bitmap) As Double
+        Dim dSum As Double = 0, iCount As Integer = 0
+        For x As Integer = 0 To bmpA.Width - 1 Step 3
+            For y As Integer = 0 To bmpA.Height - 1 Step 3
+                Dim a As Color = bmpA.GetPixel(x, y), b As Color = bmpB.GetPixel(x, y)
+                If Math.Abs(CInt(a.R) - b.R) + Math.Abs(CInt(a.G) - b.G) + Math.Abs(CInt(a.B) - b.B) > 150 Then dSum += 1
+                iCount += 1
+            Next
+        Next
+        Return dSum / iCount
     End Function
 
     ''' <summary>

@@ -256,6 +256,9 @@ Public Class PrintPreviewMulty20
             Me.txtPrintedPages.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
             Me.txtPrintedPages.Name = "txtPrintedPages"
             Me.txtPrintedPages.Size = New System.Drawing.Size(100, 17)
+            ' Mono lays a tool strip text box out at the width of its text (none yet); the minimum
+            ' keeps the width set above.
+            Me.txtPrintedPages.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
             Me.txtPrintedPages.Text = ""
             Me.txtPrintedPages.ImageTransparentColor = System.Drawing.Color.Green
             ToolStripX.Items.Add(Me.txtPrintedPages)
@@ -761,16 +764,29 @@ Public Class PrintPreviewMulty20
                 End If 'End of m_bNextPageIsFreeText
 ExitlabelEX:
             Loop While m_bDrawBlanks AndAlso ev.HasMorePages
-            ' The file name uses m_CurrentPage, which by now already points at the next page, or
-            ' is 1 after the last page. Example: "c:\temp\img" becomes "c:\temp\img2.jpg".
-            If _bCreateImageOfPrintRender Then
-                Dim capture As clsScreenCapture = New clsScreenCapture
-                capture._CaptureWindowToFile(PrintPreviewControl.Handle, _sFullPathOfCreatedImage_NoExtention & m_CurrentPage.ToString & ".jpg", Drawing.Imaging.ImageFormat.Jpeg)
+            ' The preview shows no page before the whole document is laid out, so the pictures are
+            ' taken once the last page is done and this render has returned.
+            If _bCreateImageOfPrintRender AndAlso Not ev.HasMorePages Then
+                Me.BeginInvoke(New MethodInvoker(AddressOf CreateImagesOfPrintRender))
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
     End Sub
+    ''' <summary>
+    ''' Shows each rendered page in the preview in turn and saves its picture under its own page
+    ''' number. Example: "c:\temp\img" becomes "c:\temp\img1.jpg" for page 1.
+    ''' </summary>
+    Private Sub CreateImagesOfPrintRender()
+        Dim capture As clsScreenCapture = New clsScreenCapture
+        For iPage As Integer = 1 To m_iCurrentPageNumber
+            PrintPreviewControl.StartPage = iPage - 1
+            PrintPreviewControl.Refresh()
+            capture._CaptureWindowToFile(PrintPreviewControl.Handle, _sFullPathOfCreatedImage_NoExtention & iPage.ToString & ".jpg", Drawing.Imaging.ImageFormat.Jpeg)
+        Next
+        PrintPreviewControl.StartPage = 0
+    End Sub
+
     ''' <summary>
     ''' The gray band is drawn at the top margin and the title centred across the width; y then
     ''' moves down by the text height plus 12.
