@@ -691,4 +691,133 @@ Public Class SetupTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Web options (issue 14): a latitude, the pickup switch, the default language and the opening
+    ''' time are stored, shown when Setup opens again, and sent by Synch to the web shop.
+    ''' </summary>
+    <Fact>
+    Public Sub WebOptions_AreShownAgainAndSentBySynch()
+        Using s As New BrabeLioSession()
+            Dim sLatitude As String = "37.9" & New Random().Next(1000, 9999).ToString
+            Dim frm1 As frmSetup = OpenSetup(s)
+            frm1.txtWebStoreLatitude.Text = sLatitude
+            Leave(frm1.txtWebStoreLatitude)
+            frm1.chkAllowPickupFromWebsite.Checked = True
+            frm1.cmbWebDefaultLanguage.SelectedIndex = 2
+            frm1.dtWebPageOpenTime.Value = New Date(2026, 1, 1, 9, 30, 0)
+            frm1.Close()
+
+            Dim frm2 As frmSetup = OpenSetup(s)
+            Assert.Equal(sLatitude, frm2.txtWebStoreLatitude.Text)
+            Assert.Equal("Yes", frm2.chkAllowPickupFromWebsite.Text)
+            Assert.Equal("Greek", frm2.cmbWebDefaultLanguage.Text)
+            Assert.Equal("09:30", frm2.dtWebPageOpenTime.Value.ToString("HH:mm"))
+            Click(frm2.btnSynch)
+            frm2.Close()
+            Using wc As New Net.WebClient
+                Dim dParams = XElement.Parse(wc.DownloadString("http://127.0.0.1:8085/store.xml")).Elements("param").ToDictionary(Function(r) r.@key, Function(r) r.@str2)
+                Assert.Equal(sLatitude, dParams("WebStoreLatitude"))
+                Assert.Equal("1", dParams("AllowPickupFromWebsite"))
+                Assert.Equal("el", dParams("WebLanguage1"))
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Switches show their setting when Setup opens, also where it is the designer's value: POS mode
+    ''' switched on (in the UK) and Keep Historical Data left off.
+    ''' </summary>
+    <Fact>
+    Public Sub Switches_ShowTheirSettingWhenSetupOpensAgain()
+        Using s As New BrabeLioSession()
+            Dim frm1 As frmSetup = OpenSetup(s)
+            frm1.chkPOSMode.Checked = True
+            frm1.Close()
+            Dim frm2 As frmSetup = OpenSetup(s)
+            Assert.Equal("POS Mode Enabled", frm2.chkPOSMode.Text)
+            Assert.Equal("No", frm2.chkKeepHistoricalData.Text)
+            frm2.Close()
+        End Using
+    End Sub
+
+    Private Declare Function posix_openpt Lib "libc" (ByVal flags As Integer) As Integer
+    Private Declare Function grantpt Lib "libc" (ByVal fd As Integer) As Integer
+    Private Declare Function unlockpt Lib "libc" (ByVal fd As Integer) As Integer
+    Private Declare Function ptsname Lib "libc" (ByVal fd As Integer) As IntPtr
+    Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal link As String) As Integer
+
+    ''' <summary>
+    ''' Detect Modems comes back on a port where nothing answers (a pseudo-terminal nobody reads).
+    ''' </summary>
+    <Fact>
+    Public Sub DetectModems_PortThatNeverAnswers_ComesBack()
+        Using s As New BrabeLioSession()
+            Dim fd As Integer = posix_openpt(2)
+            Assert.Equal(0, grantpt(fd) + unlockpt(fd))
+            File.Delete("/dev/ttyUSB14")
+            Assert.Equal(0, symlink(Runtime.InteropServices.Marshal.PtrToStringAnsi(ptsname(fd)), "/dev/ttyUSB14"))
+            Try
+                Dim frm As frmSetup = OpenSetup(s)
+                Dim sw As Stopwatch = Stopwatch.StartNew()
+                Click(frm.btnDetectModems)
+                Assert.InRange(sw.Elapsed.TotalSeconds, 0, 10)
+                Assert.Matches("/dev/ttyUSB14: (?!Modem)", frm.txtModemDiag.Text)
+                frm.Close()
+            Finally
+                File.Delete("/dev/ttyUSB14")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Users: Add New User while a user is selected refuses the selected user's name.
+    ''' </summary>
+    <Fact>
+    Public Sub Users_AddNewUserWithAUserSelected_RefusesItsName()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmUser)(Sub(t)
+                                         For Each sCode As String In {"111", "222"}
+                                             t.btnAdd.PerformClick()
+                                             t.txtUserName.Text = "Waiter"
+                                             t.txtsIDPassword.Text = sCode
+                                             t.btnSave.PerformClick()
+                                             SelectRow(t.grdUser, "UserName", "Waiter")
+                                         Next
+                                         t.btnClose.PerformClick()
+                                     End Sub)
+            Click(frm.btnUser)
+            frm.Close()
+            Assert.Equal("User Already Exists in Database", s.Messages.LastOrDefault())
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tUser WHERE UserName = 'Waiter'")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A group made by Setup's Cataloge Group has no layout row: Change Color For Current User still
+    ''' opens the colour dialog and stores the colour for the user.
+    ''' </summary>
+    <Fact>
+    Public Sub FoodGroup_NewGroup_ColourIsStoredForTheUser()
+        Using s As New BrabeLioSession(), tmr As New Timer With {.Interval = 200, .Enabled = True}
+            AddHandler tmr.Tick, Sub()
+                                     For Each dlg As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible).ToList()
+                                         Dim cd As ColorDialog = CType(dlg.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), ColorDialog)
+                                         cd.Color = Color.FromArgb(255, 200, 0, 0)
+                                         CType(GetType(ColorDialog).GetField("okButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(cd), Button).PerformClick()
+                                     Next
+                                 End Sub
+            Dim frmS As frmSetup = OpenSetup(s)
+            s.MessageAnswers.Enqueue(DialogResult.Yes)
+            Click(frmS.btnCatalogeGroup)
+            frmS.Close()
+            Dim GroupID As Decimal = CDec(s.Scalar("SELECT MAX(ID) FROM tFoodGroup WHERE Descr = 'New Group'"))
+            Using frm As New frmFoodGroup(GroupID, 1)
+                frm.Show()
+                frm.btnColor.PerformClick()
+            End Using
+            Assert.Equal(Color.FromArgb(255, 200, 0, 0).ToArgb(), CInt(s.Scalar("SELECT iColor FROM tFoodGroupUser WHERE FoodGroupID = @p0 AND UserID = 1", GroupID)))
+        End Using
+    End Sub
+
 End Class

@@ -115,8 +115,8 @@ Public Class clsSynch
 #Region " Synch "
 
     ''' <summary>
-    ''' Sends the web options of the setup (set_param) once one of them has changed
-    ''' (WebParamDirty = 1), then clears the mark.
+    ''' Sends the web options of the setup (set_param, under their setting names) once one of them
+    ''' has changed (WebParamDirty = 1), then clears the mark.
     ''' </summary>
     Public Sub _SynchParams()
         Dim sDirty As String = ""
@@ -124,7 +124,12 @@ Public Class clsSynch
         If sDirty <> "1" Then Return
 
         Dim bOK As Boolean = True
-        For Each sName As String In New String() {"MinimumOrderAction", "LinkDeliveryFeeType", "WebCartIsImage", "WebImagesOnlyOnHomePage", "WebHideUnavailableFoods"}
+        For Each sName As String In New String() {"MinimumOrderAction", "LinkDeliveryFeeType", "WebCartIsImage", "WebImagesOnlyOnHomePage", "WebHideUnavailableFoods",
+                                                  "WebPageOnOff", "WebPageOpenTime", "WebPageCloseTime", "Website", "WebTimeZone", "WebLanguage1", "WebLanguage2",
+                                                  "WebSiteDiscount", "WebPageDiscountMessage", "DiscountEndDate", "AllowPickupFromWebsite", "WebStoreLatitude",
+                                                  "WebStoreLongitude", "WebUsePaypal", "WebPaypalLiveAccount", "WebPaypalMerchantID", "Currency", "WebSMTPEmail",
+                                                  "WebSMTPUserName", "WebSMTPPassword", "WebSMTPOutgoingServer", "WebSMTPServerPort", "WebSMTPSecurityTlsSsl",
+                                                  "WebSmallOrderNumber", "WebOrderNumberStep", "WebOrderNumberLength"}
             If _bCancel Then Return
             Dim sValue As String = ""
             g_DBParameter.GetDBParameter(sName, sValue, "", False, False)

@@ -130,12 +130,11 @@ Public Class frmFoodGroup
             If obj Is Nothing Then
                 Try
                     ' The next position comes from the user's highest order in column 1, across
-                    ' every catalog style. Max throws when the user has nothing in column 1. The
-                    ' inner catch then leaves obj as Nothing, and no colour dialog opens.
-                    Dim iOrder As Integer = _
+                    ' every catalog style; 0 when the user has nothing in column 1.
+                    Dim iOrder As Integer = If( _
                         (From t In dataContext.tFoodGroupUsers _
                              Where t.iColumn = 1 _
-                                AndAlso t.UserID = m_UserID).Max(Function(t) t.iOrder)
+                                AndAlso t.UserID = m_UserID).Max(Function(t) CType(t.iOrder, Integer?)), 0)
 
                     obj = New tFoodGroupUser
                     obj.FoodGroupID = _FoodGroupID

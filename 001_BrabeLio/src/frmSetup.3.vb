@@ -269,7 +269,8 @@ Partial Public Class frmSetup
         g_iPostCodeCountry = CType(cmbPostCodeCountry.SelectedIndex, enumPostCodeCountry)
         g_DBParameter.SetDBParameter("PostCodeCountry", g_iPostCodeCountry, False, False)
 
-        If g_iPostCodeCountry = enumPostCodeCountry.UK OrElse g_iPostCodeCountry = enumPostCodeCountry.UnKnown Then
+        ' Only a country the user picks turns POS mode off; while Setup opens the switch shows its setting.
+        If Not m_InitControls AndAlso (g_iPostCodeCountry = enumPostCodeCountry.UK OrElse g_iPostCodeCountry = enumPostCodeCountry.UnKnown) Then
             If Me.chkPOSMode.Checked Then
                 Me.chkPOSMode.Checked = False
             End If

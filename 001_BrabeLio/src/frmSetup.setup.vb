@@ -146,8 +146,27 @@ Partial Public Class frmSetup
         g_DBParameter.GetDBParameter("Printer1CommPortNo4", sValue, "0", False, False)
         txtPrinter1CommPort4.Text = sValue
 
+        frmSetup_LoadWeb(sender, e)
         EnableControls()
+        ShowSwitchCaptions(Me)
         m_InitControls = False
+    End Sub
+
+    ''' <summary>
+    ''' A switch set to the value it already had raises no CheckedChanged, so it would keep its
+    ''' designer caption: each is switched over and back while m_InitControls is True, which only
+    ''' gives it the caption of its state.
+    ''' </summary>
+    Private Sub ShowSwitchCaptions(ByVal parent As Control)
+        For Each ctl As Control In parent.Controls
+            If TypeOf ctl Is CheckBox Then
+                With CType(ctl, CheckBox)
+                    .Checked = Not .Checked
+                    .Checked = Not .Checked
+                End With
+            End If
+            ShowSwitchCaptions(ctl)
+        Next
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
@@ -241,6 +260,28 @@ Partial Public Class frmSetup
         Else
             chk.Text = g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "No")
         End If
+    End Sub
+
+    ''' <summary>
+    ''' A font or size chosen is stored at once under the name its Apply button stores it (as the
+    ''' main window reads it); Apply stores the bold boxes too and rebuilds with them.
+    ''' </summary>
+    Private Sub cmbFont_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbParentButtonFont.SelectedIndexChanged, cmbChildButtonFont.SelectedIndexChanged,
+                                                                                                      cmbParentButtonSize.SelectedIndexChanged, cmbChildButtonSize.SelectedIndexChanged,
+                                                                                                      cmbAllOrderFont.SelectedIndexChanged, cmbSelectedOrderFont.SelectedIndexChanged,
+                                                                                                      cmbAllOrderFontSize.SelectedIndexChanged, cmbSelectedOrderFontSize.SelectedIndexChanged
+        If m_InitControls Then Exit Sub
+        Dim cmb As ComboBox = CType(sender, ComboBox)
+        Select Case cmb.Name
+            Case "cmbParentButtonFont" : g_sParentButtonFont = cmb.Text : g_DBParameter.SetDBParameter("ParentButtonFont", cmb.Text, False, False)
+            Case "cmbChildButtonFont" : g_sChildButtonFont = cmb.Text : g_DBParameter.SetDBParameter("ChildButtonFont", cmb.Text, False, False)
+            Case "cmbParentButtonSize" : g_iParentButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("ParentButtonFontSize", cmb.Text, False, False)
+            Case "cmbChildButtonSize" : g_iChildButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("ChildButtonFontSize", cmb.Text, False, False)
+            Case "cmbAllOrderFont" : g_sOrderButtonFont = cmb.Text : g_DBParameter.SetDBParameter("OrderButtonFont", cmb.Text, False, False)
+            Case "cmbSelectedOrderFont" : g_sOrderDetailButtonFont = cmb.Text : g_DBParameter.SetDBParameter("OrdeDetailButtonFont", cmb.Text, False, False)
+            Case "cmbAllOrderFontSize" : g_iOrderButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("OrderButtonFontSize", cmb.Text, False, False)
+            Case "cmbSelectedOrderFontSize" : g_iOrderDetailButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("OrderDetailButtonFontSize", cmb.Text, False, False)
+        End Select
     End Sub
 
     ''' <summary>
@@ -619,6 +660,9 @@ Partial Public Class frmSetup
             Dim sAnswer As String = ""
             Try
                 Using port As New IO.Ports.SerialPort(sPort)
+                    ' A port that never takes the write, or never answers, gives up after half a second.
+                    port.WriteTimeout = 500
+                    port.ReadTimeout = 500
                     port.Open()
                     port.Write("AT" & vbCr)
                     Threading.Thread.Sleep(500)

@@ -4,14 +4,38 @@ Partial Public Class frmSetup
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Fills the web shop's switches and its nine security strings from their settings, without
-    ''' writing them back (m_InitControls is held True meanwhile).
+    ''' Fills the web shop's options and its nine security strings from their settings, without
+    ''' writing them back (m_InitControls is held True meanwhile); frmSetup_Load calls it. An option
+    ''' stored under its control's name without the prefix defaults to what its control shows.
     ''' </summary>
-    Private Sub frmSetup_LoadWeb(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSetup_LoadWeb(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bInitControls As Boolean = m_InitControls
         Dim sValue As String = ""
         m_InitControls = True
         chkWebPageOnOff.Checked = g_bWebPageOnOff
+        For Each chk As CheckBox In New CheckBox() {chkAllowPickupFromWebsite, chkWebUsePaypal, chkWebPaypalLiveAccount, chkWebSmallOrderNumber}
+            g_DBParameter.GetDBParameter(chk.Name.Substring(3), sValue, "0", False, False)
+            chk.Checked = sValue = "1"
+        Next
+        For Each ctl As Control In m_WebTextControls()
+            If TypeOf ctl Is NumericUpDown Then
+                g_DBParameter.GetDBParameter(ctl.Name.Substring(3), sValue, CType(ctl, NumericUpDown).Value.ToString(Globalization.CultureInfo.InvariantCulture), False, False)
+                CType(ctl, NumericUpDown).Value = CDec(Val(sValue))
+            Else
+                g_DBParameter.GetDBParameter(ctl.Name.Substring(3), sValue, "", False, False)
+                ctl.Text = sValue
+            End If
+        Next
+        For Each dt As DateTimePicker In New DateTimePicker() {dtWebPageOpenTime, dtWebPageCloseTime, dtDiscountEndDate}
+            g_DBParameter.GetDBParameter(dt.Name.Substring(2), sValue, dt.Value.ToString(m_DateFormat(dt), Globalization.CultureInfo.InvariantCulture), False, False)
+            dt.Value = Date.ParseExact(sValue, m_DateFormat(dt), Globalization.CultureInfo.InvariantCulture)
+        Next
+        g_DBParameter.GetDBParameter("Currency", sValue, "", False, False)
+        SelectValue(cmbCurrency, sValue)
+        g_DBParameter.GetDBParameter("WebLanguage1", sValue, "", False, False)
+        cmbWebDefaultLanguage.SelectedIndex = g_cLanguage._GetIntegerIndex_From_2CharStringCountryName(sValue)
+        g_DBParameter.GetDBParameter("WebLanguage2", sValue, "", False, False)
+        cmbWeb2ndLanguage.SelectedIndex = g_cLanguage._GetIntegerIndex_From_2CharStringCountryName(sValue)
         g_DBParameter.GetDBParameter("WebCartIsImage", sValue, "0", False, False)
         chkWebCartIsImage.Checked = sValue = "1"
         g_DBParameter.GetDBParameter("WebImagesOnlyOnHomePage", sValue, "0", False, False)
@@ -33,6 +57,109 @@ Partial Public Class frmSetup
         If Not m_InitControls Then
             g_bWebPageOnOff = chkWebPageOnOff.Checked
             g_DBParameter.SetDBParameter("WebPageOnOff", If(g_bWebPageOnOff, "1", "0"), False, False)
+            g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
+        End If
+        If chkWebPageOnOff.Checked Then
+            chkWebPageOnOff.Text = g_cLanguage._GetStringByControlID(m_LanguageFormID, 28, "Works from Open to Close Time")
+        Else
+            chkWebPageOnOff.Text = g_cLanguage._GetStringByControlID(m_LanguageFormID, 29, "OFF")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The web shop's text and number boxes; each is stored under its name without "txt".
+    ''' </summary>
+    Private Function m_WebTextControls() As Control()
+        Return New Control() {txtWebsite, txtWebTimeZone, txtWebSiteDiscount, txtWebPageDiscountMessage, txtWebStoreLatitude, txtWebStoreLongitude,
+                              txtWebPaypalMerchantID, txtWebSMTPEmail, txtWebSMTPUserName, txtWebSMTPPassword, txtWebSMTPOutgoingServer,
+                              txtWebSMTPServerPort, txtWebSMTPSecurityTlsSsl, txtWebOrderNumberStep, txtWebOrderNumberLength}
+    End Function
+
+    ''' <summary>
+    ''' The opening hours are stored as HH:mm (as the store's own ones are), the discount's end as a
+    ''' date.
+    ''' </summary>
+    Private Function m_DateFormat(ByVal dt As DateTimePicker) As String
+        Return If(dt Is dtDiscountEndDate, "yyyy-MM-dd", "HH:mm")
+    End Function
+
+    ''' <summary>
+    ''' Stores a web text or number box under its name without "txt" when the user leaves it, and
+    ''' marks the web settings for the next Synch.
+    ''' </summary>
+    Private Sub txtWeb_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtWebsite.Validated, txtWebTimeZone.Validated, txtWebSiteDiscount.Validated,
+                                                                                            txtWebPageDiscountMessage.Validated, txtWebStoreLatitude.Validated, txtWebStoreLongitude.Validated,
+                                                                                            txtWebPaypalMerchantID.Validated, txtWebSMTPEmail.Validated, txtWebSMTPUserName.Validated,
+                                                                                            txtWebSMTPPassword.Validated, txtWebSMTPOutgoingServer.Validated, txtWebSMTPServerPort.Validated,
+                                                                                            txtWebSMTPSecurityTlsSsl.Validated, txtWebOrderNumberStep.Validated, txtWebOrderNumberLength.Validated
+        Dim ctl As Control = CType(sender, Control)
+        Dim sValue As String = ctl.Text.Trim
+        If TypeOf ctl Is NumericUpDown Then sValue = CType(ctl, NumericUpDown).Value.ToString(Globalization.CultureInfo.InvariantCulture)
+        g_DBParameter.SetDBParameter(ctl.Name.Substring(3), sValue, False, False)
+        g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
+    End Sub
+
+    ''' <summary>
+    ''' The web shop's switches (pickup, PayPal and its live account, small order numbers), stored
+    ''' under their names without "chk" with their Yes/No caption, as the Web Site View switches are.
+    ''' </summary>
+    Private Sub chkWeb_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAllowPickupFromWebsite.CheckedChanged, chkWebUsePaypal.CheckedChanged,
+                                                                                                chkWebPaypalLiveAccount.CheckedChanged, chkWebSmallOrderNumber.CheckedChanged
+        Dim chk As CheckBox = CType(sender, CheckBox)
+        Dim bValue As Boolean
+        SaveSwitch(chk, chk.Name.Substring(3), bValue)
+        If Not m_InitControls Then g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
+    End Sub
+
+    ''' <summary>
+    ''' The web shop's opening hours (WebPageOpenTime, WebPageCloseTime) and the end of its discount
+    ''' (DiscountEndDate).
+    ''' </summary>
+    Private Sub dtWeb_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageOpenTime.ValueChanged, dtWebPageCloseTime.ValueChanged, dtDiscountEndDate.ValueChanged
+        If Not m_InitControls Then
+            Dim dt As DateTimePicker = CType(sender, DateTimePicker)
+            g_DBParameter.SetDBParameter(dt.Name.Substring(2), dt.Value.ToString(m_DateFormat(dt), Globalization.CultureInfo.InvariantCulture), False, False)
+            g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The PayPal currency (Currency) and the web shop's two languages, stored as their two-letter
+    ''' codes in WebLanguage1 (the default) and WebLanguage2, where the web language forms read them;
+    ''' the blank first entry stores none.
+    ''' </summary>
+    Private Sub cmbWeb_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCurrency.SelectedIndexChanged, cmbWebDefaultLanguage.SelectedIndexChanged,
+                                                                                                     cmbWeb2ndLanguage.SelectedIndexChanged
+        If Not m_InitControls Then
+            If sender Is cmbCurrency Then
+                g_DBParameter.SetDBParameter("Currency", cmbCurrency.Text.Trim, False, False)
+            Else
+                g_DBParameter.SetDBParameter(If(sender Is cmbWebDefaultLanguage, "WebLanguage1", "WebLanguage2"),
+                                             g_cLanguage._Get2CharStringCountryName_From_IntegerIndex(CType(sender, ComboBox).SelectedIndex), False, False)
+            End If
+            g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The web shop's background image and home page icon: a picture file chosen as the header
+    ''' images are, sent to the web shop (set_picture) as background.jpg (type 2) or
+    ''' homepage_icon.jpg (type 3).
+    ''' </summary>
+    Private Sub btnWebImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBackgroundImage.Click, btnHomePageIcon.Click
+        Dim locOpenFile As New OpenFileDialog
+        locOpenFile.Filter = "jpg files (*.jpg)|*.jpg"
+        locOpenFile.RestoreDirectory = True
+        If locOpenFile.ShowDialog() = DialogResult.OK Then
+            Try
+                If sender Is btnBackgroundImage Then
+                    Call New clsSynch()._SetImage(locOpenFile.FileName, "background.jpg", 2)
+                Else
+                    Call New clsSynch()._SetImage(locOpenFile.FileName, "homepage_icon.jpg", 3)
+                End If
+            Catch ex As Exception
+                g_ErrorMessage("sending the image", ex.Message, "Attention", False)
+            End Try
         End If
     End Sub
 

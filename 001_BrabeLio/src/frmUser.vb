@@ -114,9 +114,11 @@ Public Class frmUser
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Admin password is not identical to the repeated one."))
             Else
                 Dim l_DataContext As New BrabeLioDataContext(g_strConnectionString)
+                ' A new user has no row of its own yet: the selected row is not left out of the check.
+                Dim l_SelectedID As Decimal = If(m_bInsertMode, 0, m_SelectedID)
 
                 Dim l_tUser = (From t As tUser In l_DataContext.tUsers
-                            Where t.UserName.Trim.ToUpper = txtUserName.Text.Trim.ToUpper AndAlso t.IsDeleted = False AndAlso t.ID <> m_SelectedID
+                            Where t.UserName.Trim.ToUpper = txtUserName.Text.Trim.ToUpper AndAlso t.IsDeleted = False AndAlso t.ID <> l_SelectedID
                             Select t).FirstOrDefault
 
                 If Not l_tUser Is Nothing Then
