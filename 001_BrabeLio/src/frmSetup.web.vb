@@ -5,8 +5,8 @@ Partial Public Class frmSetup
 
     ''' <summary>
     ''' Fills the web shop's options and its nine security strings from their settings, without
-    ''' writing them back (m_InitControls is held True meanwhile); frmSetup_Load calls it. An option
-    ''' stored under its control's name without the prefix defaults to what its control shows.
+    ''' writing them back (m_InitControls is held True meanwhile); frmSetup_Load calls it. Most are
+    ''' stored under their control's name without its prefix.
     ''' </summary>
     Private Sub frmSetup_LoadWeb(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bInitControls As Boolean = m_InitControls
@@ -26,9 +26,12 @@ Partial Public Class frmSetup
                 ctl.Text = sValue
             End If
         Next
-        For Each dt As DateTimePicker In New DateTimePicker() {dtWebPageOpenTime, dtWebPageCloseTime, dtDiscountEndDate}
-            g_DBParameter.GetDBParameter(dt.Name.Substring(2), sValue, dt.Value.ToString(m_DateFormat(dt), Globalization.CultureInfo.InvariantCulture), False, False)
-            dt.Value = Date.ParseExact(sValue, m_DateFormat(dt), Globalization.CultureInfo.InvariantCulture)
+        ' The hours default as the store's own ones do; no discount end date is set until one is picked.
+        Dim aPickers() As DateTimePicker = {dtWebPageOpenTime, dtWebPageCloseTime, dtDiscountEndDate}
+        Dim aDefaults() As String = {"08:00", "20:00", ""}
+        For i As Integer = 0 To aPickers.Length - 1
+            g_DBParameter.GetDBParameter(aPickers(i).Name.Substring(2), sValue, aDefaults(i), False, False)
+            If sValue.Length > 0 Then aPickers(i).Value = Date.ParseExact(sValue, m_DateFormat(aPickers(i)), Globalization.CultureInfo.InvariantCulture)
         Next
         g_DBParameter.GetDBParameter("Currency", sValue, "", False, False)
         SelectValue(cmbCurrency, sValue)
