@@ -40,6 +40,60 @@ Public Class CustomerTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Another customer picked (search mode on again), or the customer cleared, leaves the order
+    ''' the fee of the pick, not the fee line it had.
+    ''' </summary>
+    <Fact>
+    Public Sub PickAnotherCustomerOrClear_TheOrderCarriesTheFeeOfThePick()
+        Using s As BrabeLioSession = StartShop()
+            AddCustomer(s, "John", "Smith", "5551234", "High Street", 2.5D)
+            AddCustomer(s, "Mary", "Jones", "5559999", "Low Road", 0D)
+            NewOrder(s, "Delivery")
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            TypeIn(uc.txtsPhone, "555")
+            Pick(s, uc.lstsPhone, "5551234  John Smith")
+            uc.chkSearching.Checked = True
+            TypeIn(uc.txtFullName, "Mar")
+            Pick(s, uc.lstFullName, "Mary Jones  5559999")
+            Assert.Equal("Mary Jones|0", s.Scalar("SELECT u.Descr + '|' + CAST((SELECT COUNT(*) FROM tOrderLine WHERE iType = 1) AS VARCHAR(5)) FROM tOrder o JOIN tCustomerContact c ON c.ID = o.CustomerContactID JOIN tCustomer u ON u.ID = c.CustomerID"))
+
+            uc.btnClear.PerformClick()
+            TypeIn(uc.txtFullName, "Smi")
+            Pick(s, uc.lstFullName, "John Smith  5551234")
+            uc.btnClear.PerformClick()
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM tOrderLine WHERE iType = 1")))
+            Assert.Equal("", String.Join(";", s.Messages))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A box emptied and typed again with another first letter before the list's timer ticks
+    ''' lists the rows of the new letter (the name box, and the area box with its own search).
+    ''' </summary>
+    <Fact>
+    Public Sub TypeAhead_AnotherFirstLetterTypedAtOnce_ListsItsRows()
+        Using s As BrabeLioSession = StartShop()
+            AddCustomer(s, "John", "Smith", "5551234", "High Street", 0D)
+            AddCustomer(s, "Mary", "Jones", "5559999", "Low Road", 0D)
+            s.Execute("INSERT INTO tArea (Descr) VALUES ('Camden'), ('Islington')")
+            NewOrder(s, "Delivery")
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            TypeIn(uc.txtFullName, "Joh")
+            WaitForItem(uc.lstFullName, "John Smith  5551234")
+            TypeIn(uc.txtFullName, "")
+            TypeIn(uc.txtFullName, "Mar")
+            WaitForItem(uc.lstFullName, "Mary Jones  5559999")
+
+            TypeIn(uc.txtAreaID, "Cam")
+            WaitForItem(uc.lstAreaID, "Camden")
+            TypeIn(uc.txtAreaID, "")
+            TypeIn(uc.txtAreaID, "Isl")
+            WaitForItem(uc.lstAreaID, "Islington")
+            Assert.Equal("Islington", String.Join(";", uc.lstAreaID.Items.Cast(Of String)()))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub NewCustomer_WithNewStreetAndPostCode_IsSavedWithTheOrder()
         Using s As BrabeLioSession = StartShop()
@@ -437,15 +491,22 @@ Public Class CustomerTests
     ''' Waits for the type-ahead list to show this line, then clicks it.
     ''' </summary>
     Private Shared Sub Pick(ByVal s As BrabeLioSession, ByVal lst As ListBox, ByVal sItem As String)
+        WaitForItem(lst, sItem)
+        lst.SelectedIndex = lst.Items.IndexOf(sItem)
+        Raise(lst, "OnClick", EventArgs.Empty)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Waits (up to 20 s) for the type-ahead list to show this line.
+    ''' </summary>
+    Private Shared Sub WaitForItem(ByVal lst As ListBox, ByVal sItem As String)
         Dim sw As Stopwatch = Stopwatch.StartNew()
         Do Until lst.Items.Contains(sItem) OrElse sw.Elapsed.TotalSeconds > 20
             Application.DoEvents()
             Threading.Thread.Sleep(50)
         Loop
         Assert.Contains(sItem, lst.Items.Cast(Of String)())
-        lst.SelectedIndex = lst.Items.IndexOf(sItem)
-        Raise(lst, "OnClick", EventArgs.Empty)
-        Application.DoEvents()
     End Sub
 
     Private Shared Sub Raise(ByVal ctrl As Control, ByVal sMethod As String, ByVal e As EventArgs)

@@ -190,6 +190,27 @@ Public Class OrderTests
     End Sub
 
     ''' <summary>
+    ''' A note typed in the line editor stays when the quantity is changed before it closes.
+    ''' </summary>
+    <Fact>
+    Public Sub EditLine_NoteTypedThenQuantity_KeepsTheNote()
+        Using s As BrabeLioSession = StartShop()
+            NewOrder(s, "Take Away")
+            Food(s, "Cola").PerformClick()
+            TypeOnKeypad(s, "2")
+            s.Answer(Of frmItemPurchased)(Sub(frm) Later(frm, Sub()
+                                                                  frm.txtNote.Text = "no ice"
+                                                                  frm.btnChangeQty.PerformClick()
+                                                                  frm.btnClose.PerformClick()
+                                                              End Sub))
+            s.Main.ucOneOrderControl._ItemPurchasedList._Children(0).PerformClick()
+
+            Assert.Equal(0, s.PendingAnswers)
+            Assert.Equal("no ice|2", s.Scalar("SELECT sNote + '|' + CAST(CAST(dPiece AS INT) AS VARCHAR(5)) FROM tOrderLine"))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' In the line editor an ingredient of the pizza is swapped for another material.
     ''' </summary>
     <Fact>
@@ -300,6 +321,32 @@ Public Class OrderTests
             Assert.Equal("", String.Join(";", s.Messages))
             Assert.Equal("1.00|0.17|Can|0", Lines(s))
             Assert.Equal("50|1.00", CDec(s.Scalar("SELECT dDiscount FROM tOrder")).ToString("0") & "|" & CDec(s.Scalar("SELECT dFinalTotal FROM tOrder")).ToString("0.00"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The standing discount of the customer picked takes its percent off the line price (VAT
+    ''' included): 10% off the Small Napoli at 8.00 is 7.20.
+    ''' </summary>
+    <Fact>
+    Public Sub StandingDiscount_TakesItsPercentOffTheLinePrice()
+        Using s As BrabeLioSession = StartShop()
+            s.Execute("INSERT INTO tCustomer (Descr, CustomerDiscountID) VALUES ('John Smith', 10)")
+            s.Execute("INSERT INTO tCustomerContact (CustomerID, sName, sLastName, sPhone, IsDefault, sApartment, sBell) SELECT ID, 'John', 'Smith', '5551234', 1, '', '' FROM tCustomer WHERE Descr = 'John Smith'")
+            NewOrder(s, "Take Away")
+            s.Answer(Of frmSelectVariation)(Sub(frm) ClickText(frm, "Small (8.00)"))
+            Food(s, "Napoli").PerformClick()
+
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            uc.txtsPhone.Text = "555"
+            Raise(uc.txtsPhone, "OnKeyUp", New KeyEventArgs(Keys.End))
+            WaitFor(Function() uc.lstsPhone.Items.Count > 0)
+            s.Answer(Of frmSelectDiscount)(Sub(frm) frm.btnDiscount.PerformClick())
+            uc.lstsPhone.SelectedIndex = 0
+            Raise(uc.lstsPhone, "OnClick", EventArgs.Empty)
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("7.20|1.20|Small|0", Lines(s))
         End Using
     End Sub
 
@@ -450,6 +497,28 @@ Public Class OrderTests
             Assert.Equal("", String.Join(";", s.Messages))
             Assert.Equal(5, CInt(s.Scalar("SELECT iStatus FROM tOrder WHERE ID = @p0", TakeAwayID)))
             Assert.Equal(DeliveryID.ToString("0"), String.Join(",", list._OrderList._Children.Select(Function(o) o._ID.ToString("0"))))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A take-away order sent to the kitchen and set completed from the order list is completed
+    ''' as its own Completed button does it: its kitchen queue rows are finished.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderList_CompletedFromTheList_FinishesTheKitchenQueue()
+        Using s As BrabeLioSession = StartShop("PrintAfterStartPreparing", "0")
+            Dim OrderID As Decimal = AddOrder(s, "Take Away")
+            Dim list As clsOrderList = s.Main.ucAllOrderListControl._OrderList
+            list._RefreshList(True)
+            list._GetItemByID(OrderID).PerformClick()
+            s.Main.btnComplete.PerformClick()
+            s.Main.TabControl1.SelectedIndex = 0
+            s.Answer(Of frmSelectOrderStatus)(Sub(frm) ClickText(frm, "Completed"))
+            list._GetItemByID(OrderID)._StatusButton.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("5|2", s.Scalar("SELECT CAST(iStatus AS VARCHAR(5)) + '|' + CAST((SELECT MIN(iStatus) FROM tKitchenQueue) AS VARCHAR(5)) FROM tOrder"))
         End Using
     End Sub
 

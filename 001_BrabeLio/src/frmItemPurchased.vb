@@ -233,9 +233,10 @@ Public Class frmItemPurchased
     End Sub
 
     ''' <summary>
-    ''' Writes the line's total again from its parts and shows the line anew.
+    ''' Writes the line's total again from its parts and shows the line anew, the note typed kept.
     ''' </summary>
     Private Sub RecomputeLine()
+        SaveNoteNow()
         m_Item._UpdateTotalInOrderLine(m_Item._BundleNo > 0)
         m_Item._LoadData()
         m_bChanged = True

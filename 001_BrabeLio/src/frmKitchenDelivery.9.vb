@@ -310,13 +310,25 @@ Partial Public Class frmKitchenDelivery
     End Sub
 
     ''' <summary>
-    ''' A status picked from the order list (frmSelectOrderStatus) is written to the order, the list
-    ''' is refreshed and, when it is the order shown, the panels are reloaded.
+    ''' A status picked from the order list (frmSelectOrderStatus) that a status button of the order
+    ''' leads to is made by that button (ExecuteButtonCommand, with its kitchen, stock, printing and
+    ''' web steps) on the order, then the order shown before is shown again. Any other status is
+    ''' written to the order, the list is refreshed and, when it is the order shown, the panels are
+    ''' reloaded.
     ''' </summary>
     Public Sub _ChangeOrderStatus(ByVal StatusItem As ucItemOrderStatus, ByVal iStatus As Decimal)
         Try
             Dim OrderItem As ucItemOrder = StatusItem._OrderButton
             Dim OrderID As Decimal = OrderItem._ID
+            For Each iMode As enumExecuteButtonCommand In {enumExecuteButtonCommand.Button1, enumExecuteButtonCommand.Button2, enumExecuteButtonCommand.Button3}
+                If GetNewOrderStatusPerButton(iMode, OrderItem._iStatus, OrderItem._iOrderDestination) = iStatus Then
+                    Dim ShownID As Decimal = If(_CurrentOrderItem Is Nothing, 0D, _CurrentOrderItem._ID)
+                    _SetOneOrderControls(OrderItem, True)
+                    If _CurrentOrderItem Is OrderItem Then ExecuteButtonCommand(iMode)
+                    _SetOneOrderControls(ucAllOrderListControl._OrderList._GetItemByID(ShownID), True)
+                    Exit Sub
+                End If
+            Next
             ' The accept time is stamped when a new order moves on to a working status.
             Dim bAccept As Boolean = OrderItem._iStatus = enumOrderStatus.NewOrder AndAlso iStatus <> enumOrderStatus.NewOrder AndAlso iStatus <> enumOrderStatus.Voided
 

@@ -284,11 +284,10 @@ Partial Public Class ucCustomerOrder
                   "   WHERE tOrderDetailDeliveryFee.OrderID = " & Me._OrderID.ToString & _
                   "   AND tOrderDetailDeliveryFee.iType = " & Integer.Parse(clsOrderLine.enumItemType.DELIVERY_FEE).ToString & " "
                 Me.m_Data._AddTable(sSelect, "tOrderDetailDeliveryFee", "ID")
-                ' Here the fee goes into m_DeliveryFee. The _DeliveryFee property is not set by
-                ' this method.
+                ' The fee is not read back: it stays the one the caller holds (a pick sets the
+                ' fee of what was picked before this runs, and UpdateDeliveryFee writes it).
                 If Me.m_Data._DataSet.Tables("tOrderDetailDeliveryFee").Rows.Count > 0 Then
                     Me._OrderDetailDeliveryFeeID = g_GetFieldDecimal(Me.m_Data._DataSet.Tables("tOrderDetailDeliveryFee").Rows(0)("ID"))
-                    m_DeliveryFee = g_GetFieldDecimal(Me.m_Data._DataSet.Tables("tOrderDetailDeliveryFee").Rows(0)("dTotal"))
                 End If
             End If
 

@@ -40,15 +40,15 @@ Partial Public Class ucCustomerOrder
             End If
 
             'fill buffer with complete list
-            If sPreviousFilter.Length = 1 AndAlso bRecompute = False OrElse (sPreviousFilter.Length > 0 AndAlso s_AreaBuffer.Count = 0) Then
+            If sPreviousFilter.Length = 1 AndAlso bRecompute = False OrElse (sPreviousFilter.Length > 0 AndAlso (s_AreaBuffer.Count = 0 OrElse sPreviousFilter.Substring(0, 1) <> s_sAreaRead)) Then
                 ' Runs when the first letter was typed without recompute, or when the buffer is
-                ' empty under a nonempty filter. AndAlso binds tighter than OrElse in the test
-                ' above.
+                ' empty or was read for another first letter under a nonempty filter. AndAlso
+                ' binds tighter than OrElse in the test above.
                 oData = New clsData
 
-                ' An empty buffer means the rows just loaded still need the full filter, so
-                ' recompute is forced to route them through the buffer filter below.
-                If sPreviousFilter.Length > 0 AndAlso s_AreaBuffer.Count = 0 AndAlso bRecompute = False Then
+                ' Rows loaded for an empty buffer or a longer filter still need the full filter,
+                ' so recompute is forced to route them through the buffer filter below.
+                If (sPreviousFilter.Length > 1 OrElse s_AreaBuffer.Count = 0) AndAlso bRecompute = False Then
                     bRecompute = True
                 End If
                 ' Single quotes are doubled so the first letter stays inside the SQL literal. The
@@ -61,6 +61,7 @@ Partial Public Class ucCustomerOrder
                 oData._AddTable(sCmd, "tArea", "ID")
                 ' Drop the previous letter's rows so the buffer holds only the current letter.
                 s_AreaBuffer.Clear()
+                s_sAreaRead = sPreviousFilter.Substring(0, 1)
 
                 For Each oRow In oData._DataSet.Tables(0).Rows
                     oAreaItem = New clsAreaItem(oRow("ID"), _

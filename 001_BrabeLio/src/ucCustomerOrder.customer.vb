@@ -14,6 +14,11 @@ Partial Public Class ucCustomerOrder
     Private m_FillingListBox As ListBox = Nothing
 
     ''' <summary>
+    ''' The first letter each list's rows (its buffer) were read for.
+    ''' </summary>
+    Private Shared s_sPhoneRead, s_sFullNameRead, s_sStreetRead, s_sPostCodeRead, s_sAreaRead As String
+
+    ''' <summary>
     ''' The contacts the phone, name and customer street searches read, with the fees of their
     ''' street, area and post code.
     ''' </summary>
@@ -119,12 +124,13 @@ Partial Public Class ucCustomerOrder
 
     ''' <summary>
     ''' Narrows one list the way s_FillAreaListBox does: the rows starting with the first character
-    ''' are read into lBuffer when that character is typed (or the buffer is empty); a recompute
+    ''' are read into lBuffer when that character is typed, when it differs from sRead (the one the
+    ''' rows were read for) or when the buffer is empty; a recompute
     ''' (shorter text, or a fresh read) filters the buffer again, a longer text only removes items
     ''' from lFiltered into lToRemove. bAbort stops at once (an item was picked).
     ''' </summary>
     Private Shared Sub s_NarrowList(Of T)(ByVal sFilter As String, ByVal bRecompute As Boolean,
-                                        ByRef lBuffer As List(Of T), ByRef lFiltered As List(Of T), ByRef lToRemove As List(Of T),
+                                        ByRef lBuffer As List(Of T), ByRef lFiltered As List(Of T), ByRef lToRemove As List(Of T), ByRef sRead As String,
                                         ByVal fLoad As Func(Of String, List(Of T)), ByVal fMatches As Func(Of T, Boolean),
                                         ByVal bAbort As Func(Of Boolean))
         If lBuffer Is Nothing OrElse lFiltered Is Nothing Then
@@ -137,8 +143,9 @@ Partial Public Class ucCustomerOrder
             Exit Sub
         End If
 
-        If sFilter.Length = 1 OrElse lBuffer.Count = 0 Then
-            lBuffer = fLoad(sFilter.Substring(0, 1) & "%")
+        If sFilter.Length = 1 OrElse lBuffer.Count = 0 OrElse sFilter.Substring(0, 1) <> sRead Then
+            sRead = sFilter.Substring(0, 1)
+            lBuffer = fLoad(sRead & "%")
             bRecompute = True
         End If
 
@@ -181,7 +188,7 @@ Partial Public Class ucCustomerOrder
         Try
             s_PhoneFinished = False
             Dim sFilter As String = s_sPhoneFilter
-            s_NarrowList(sFilter, s_bPhoneRecompute, s_PhoneBuffer, s_PhoneFiltered, s_PhoneToRemove,
+            s_NarrowList(sFilter, s_bPhoneRecompute, s_PhoneBuffer, s_PhoneFiltered, s_PhoneToRemove, s_sPhoneRead,
                          Function(sLike As String)
                              Dim l As New List(Of clsPhoneItem)
                              For Each oRow As DataRow In s_GetRows(s_sContactSelect & " AND tCustomerContact.sPhone LIKE @Filter ORDER BY tCustomerContact.sPhone ", sLike).Rows
@@ -206,7 +213,7 @@ Partial Public Class ucCustomerOrder
         Try
             s_FullNameFinished = False
             Dim sFilter As String = s_sFullNameFilter
-            s_NarrowList(sFilter, s_bFullNameRecompute, s_FullNameBuffer, s_FullNameFiltered, s_FullNameToRemove,
+            s_NarrowList(sFilter, s_bFullNameRecompute, s_FullNameBuffer, s_FullNameFiltered, s_FullNameToRemove, s_sFullNameRead,
                          Function(sLike As String)
                              Dim l As New List(Of clsFullNameItem)
                              For Each oRow As DataRow In s_GetRows(s_sContactSelect & " AND (tCustomerContact.sName LIKE @Filter OR tCustomerContact.sLastName LIKE @Filter) ORDER BY tCustomerContact.sName, tCustomerContact.sLastName ", sLike).Rows
@@ -236,7 +243,7 @@ Partial Public Class ucCustomerOrder
             s_StreetFinished = False
             Dim sFilter As String = s_sStreetFilter
             Dim bSearchCustomer As Boolean = s_bStreetSearchCustomer
-            s_NarrowList(sFilter, s_bStreetRecompute, s_StreetBuffer, s_StreetFiltered, s_StreetToRemove,
+            s_NarrowList(sFilter, s_bStreetRecompute, s_StreetBuffer, s_StreetFiltered, s_StreetToRemove, s_sStreetRead,
                          Function(sLike As String)
                              Dim l As New List(Of clsStreetItem)
                              If bSearchCustomer Then
@@ -269,7 +276,7 @@ Partial Public Class ucCustomerOrder
         Try
             s_PostCodeFinished = False
             Dim sFilter As String = s_sPostCodeFilter.Replace(" ", "")
-            s_NarrowList(sFilter, s_bPostCodeRecompute, s_PostCodeBuffer, s_PostCodeFiltered, s_PostCodeToRemove,
+            s_NarrowList(sFilter, s_bPostCodeRecompute, s_PostCodeBuffer, s_PostCodeFiltered, s_PostCodeToRemove, s_sPostCodeRead,
                          Function(sLike As String)
                              Dim l As New List(Of clsPostCodeItem)
                              For Each oRow As DataRow In s_GetRows(" SELECT ID, Descr, Fee, dMinOrderTotal FROM tPostCode WHERE IsDeleted = 0 AND Descr LIKE @Filter ORDER BY Descr ", sLike).Rows
@@ -307,9 +314,10 @@ Partial Public Class ucCustomerOrder
         End If
         ResetVariables()
         _CustomerID = 0
+        ' The fee line goes before the order is read again, which would read its fee back.
+        UpdateDeliveryFee()
         GetAllData()
         _FillControls(True)
-        UpdateDeliveryFee()
         If _OrderID > 0 Then
             g_MessageProcessor._PocessMessage(clsMessageProcessor.enumType.CurrentOrder_RefreshRecomputeTotal, Nothing, Nothing, Nothing, Nothing)
         End If

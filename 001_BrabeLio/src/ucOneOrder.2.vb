@@ -35,9 +35,10 @@ Partial Public Class ucOneOrder
             Else
                 ' The price is VAT-inclusive, so VAT is taken out of it rather than added. With a
                 ' price of 12.00 and dFoodVAT 0.2, VAT is round(12.00 × (1 − 1/1.2), 2) = 2.00,
-                ' the net price is 10.00 and dTotal stays 12.00.
+                ' the net price is 10.00 and dTotal stays 12.00. The item price stays 12.00, as the
+                ' discount recompute takes it VAT included.
                 oOrderLine.dVAT = Math.Round((1 - 1 / (1 + dFoodVAT)) * VariationPrice, 2)
-                oOrderLine.dItemPrice = VariationPrice - oOrderLine.dVAT
+                oOrderLine.dItemPrice = VariationPrice
                 oOrderLine.dPrice = VariationPrice - oOrderLine.dVAT
                 oOrderLine.dTotal = VariationPrice
 
@@ -57,7 +58,7 @@ Partial Public Class ucOneOrder
                 ' dPrice is the net unit price times the quantity, while dTotal below is the gross
                 ' total less free units. So dPrice holds the net price before the free-unit
                 ' deduction.
-                decPrice = CDec(oOrderLine.dItemPrice * dQuantity)
+                decPrice = CDec(oOrderLine.dPrice * dQuantity)
 
                 oOrderLine.dPiece = dQuantity
                 oOrderLine.dPrice = Math.Round(decPrice, 2)
