@@ -125,9 +125,9 @@ Partial Public Class ucCustomerOrder
     ''' <summary>
     ''' Narrows one list the way s_FillAreaListBox does: the rows starting with the first character
     ''' are read into lBuffer when that character is typed, when it differs from sRead (the one the
-    ''' rows were read for) or when the buffer is empty; a recompute
-    ''' (shorter text, or a fresh read) filters the buffer again, a longer text only removes items
-    ''' from lFiltered into lToRemove. bAbort stops at once (an item was picked).
+    ''' rows were read for) or when the buffer is empty; a recompute (shorter text, or a fresh read)
+    ''' filters the buffer again, a longer text only removes items from lFiltered into lToRemove.
+    ''' bAbort stops at once (an item was picked).
     ''' </summary>
     Private Shared Sub s_NarrowList(Of T)(ByVal sFilter As String, ByVal bRecompute As Boolean,
                                         ByRef lBuffer As List(Of T), ByRef lFiltered As List(Of T), ByRef lToRemove As List(Of T), ByRef sRead As String,
