@@ -37,6 +37,29 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
+    ''' The blank database's web order types: New Order offers the shop's own types but neither web
+    ''' type, and a web order is accepted as Web Delivery.
+    ''' </summary>
+    <Fact>
+    Public Sub WebOrder_GetsTheWebDeliveryType_NewOrderOffersNoWebType()
+        Using s As BrabeLioSession = StartWeb()
+            s.Execute("INSERT INTO tOrderType (Descr, iOrderDestination) VALUES ('Take Away', 1)")
+            Dim lOffered As New List(Of String)
+            s.Answer(Of frmSelectOrderType)(Sub(frm)
+                                                lOffered.AddRange(FindControls(Of Control)(frm).Select(Function(c) c.Text))
+                                                frm.btnCancel.PerformClick()
+                                            End Sub)
+            s.Main.btnNewOrder.PerformClick()
+            Dim wOrder As Long = AcceptWebOrder(s, 20)
+
+            Assert.Contains("Take Away", lOffered)
+            Assert.DoesNotContain("Web Delivery", lOffered)
+            Assert.DoesNotContain("Web Pickup", lOffered)
+            Assert.Equal("Web Delivery", s.Scalar("SELECT t.Descr FROM tOrder o JOIN tOrderType t ON t.ID = o.OrderTypeID WHERE o.wID = @p0", wOrder))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The accepted web order voided on the main screen: the shop gets status 8 for that order.
     ''' </summary>
     <Fact>
@@ -227,11 +250,11 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
-    ''' The master store uploads the central catalogue by FTP (Update Central Catalog); a branch store
-    ''' loads it (Get Latest Catalog) into its own catalogue.
+    ''' The master store uploads the central catalogue by FTP (Update Central Catalog); a new branch
+    ''' store (no tmp folder yet) loads it (Get Latest Catalog) into its own catalogue.
     ''' </summary>
     <Fact>
-    Public Sub CentralCatalogue_MasterUploadsByFtp_BranchLoadsIt()
+    Public Sub CentralCatalogue_MasterUploadsByFtp_NewBranchLoadsIt()
         Dim sFood As String = "Catalogue Pizza " & s_Random.Next(1, 999999).ToString
         Dim aFtp As String() = {"WebStore_FTP", "ftp://127.0.0.1/", "WebStore_FTPUserName", "backup@brabelio.test", "WebStore_FTPPassword", "backup"}
         Using s As BrabeLioSession = StartWeb(aFtp.Concat({"CurrentApp_HasTheMasterCatalog", "1"}).ToArray)
@@ -239,6 +262,7 @@ Public Class WebTests
             RunStoreForm(s, Sub(frm) frm.btnUpdateCatalog.PerformClick())
         End Using
         Assert.Contains(sFood, IO.File.ReadAllText("/tmp/ftp-stub/root/catalog_data.xml"))
+        IO.Directory.Delete(IO.Path.Combine(Application.StartupPath, "tmp"), True)
 
         Using s As BrabeLioSession = StartWeb(aFtp.Concat({"CurrentApp_HasTheMasterCatalog", "0"}).ToArray)
             RunStoreForm(s, Sub(frm) frm.btnGetLatestCatalog.PerformClick())
@@ -482,6 +506,45 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
+    ''' With an item selected, Add New Item of type Image and its picture: the picture is stored in the
+    ''' new item's row on Save, the selected item keeps its own data.
+    ''' </summary>
+    <Fact>
+    Public Sub FooterImage_OfANewItem_LandsInTheNewRow()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "footer" & s_Random.Next().ToString & ".jpg")
+        Using bmp As New Drawing.Bitmap(8, 8)
+            bmp.Save(sFile, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Try
+            Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
+                Dim sTitle As String = "Logo " & s_Random.Next(1, 999999).ToString
+                Dim dPage As Decimal = CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Page', 1, 1, 1, 0, 0, 0); SELECT SCOPE_IDENTITY()"))
+                s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
+                                                                                        frm.grdWebFooterItem.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("ID").Value) = dPage).Selected = True
+                                                                                        frm.btnAdd.PerformClick()
+                                                                                        frm.txtsTitle.Text = sTitle
+                                                                                        frm.cmbiColumn.SelectedIndex = 0
+                                                                                        frm.cmbiRow.SelectedIndex = 0
+                                                                                        frm.cmbiType.SelectedIndex = 3
+                                                                                        s.Answer(Of frmWebFooterImage)(Sub(i) i.BeginInvoke(New Action(Sub()
+                                                                                                                                                             i.btnPicture.PerformClick()
+                                                                                                                                                             i.btnClose.PerformClick()
+                                                                                                                                                         End Sub)))
+                                                                                        frm.btnsData.PerformClick()
+                                                                                        frm.btnSave.PerformClick()
+                                                                                        frm.btnClose.PerformClick()
+                                                                                    End Sub)))
+                ClickInSetup(s, Sub(frmS) Press(frmS.btnFooterLines))
+
+                Assert.Equal(IO.File.ReadAllBytes(sFile), CType(s.Scalar("SELECT sData FROM tWebFooterItem WHERE sTitle = @p0 AND iType = 3", sTitle), Byte()))
+                Assert.Empty(CType(s.Scalar("SELECT sData FROM tWebFooterItem WHERE ID = @p0", dPage), Byte()))
+            End Using
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' An accepted web order moved to another store (Move Order To Store), store number 8, which the
     ''' picker once ignored: the shop hands it to that store and the order leaves this one.
     ''' </summary>
@@ -570,8 +633,6 @@ Public Class WebTests
     Private Shared Function StartWeb(ByVal ParamArray aSettings() As String) As BrabeLioSession
         Dim s As New BrabeLioSession(False)
         Try
-            s.Execute("INSERT INTO tOrderType (Descr, iOrderDestination) VALUES ('Web Delivery', 0)")
-            SetParam(s, "OrderTypeID_WebDelivery", CDec(s.Scalar("SELECT ID FROM tOrderType WHERE Descr = 'Web Delivery'")).ToString("0"))
             SetParam(s, "WebPageOnOff", "1")
             SetParam(s, "CurrentApp_StoreNumber", s_Random.Next(100, 30000).ToString)
             For i As Integer = 0 To aSettings.Length - 1 Step 2

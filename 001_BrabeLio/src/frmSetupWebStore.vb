@@ -342,6 +342,7 @@ Public Class frmSetupWebStore
             Dim nCount As Integer
 
             sTmpPath = System.Windows.Forms.Application.StartupPath & "\tmp\"
+            IO.Directory.CreateDirectory(sTmpPath)
             writePath = sTmpPath & "catalog_data.xml"
             If IO.File.Exists(writePath) Then
                 IO.File.Delete(writePath)

@@ -99,8 +99,8 @@ Public Class frmWebFooterImage
             Dim Bytes As Integer
             Dim dcDataContext = New BrabeLioDataContext _
            (g_strConnectionString)
-            ' FirstOrDefault gives Nothing for an unknown _FooterItemID, so the assignment below
-            ' throws, the error is shown and False is returned.
+            ' FirstOrDefault gives Nothing for a new item (_FooterItemID 0): the picture is then only
+            ' kept in _sData, for the caller to save.
             Dim oitem = (From t In dcDataContext.tWebFooterItems Where t.ID = _FooterItemID Select t).FirstOrDefault
             If sFileName.Length > 0 Then
                 stream = New IO.StreamReader(sFileName)
@@ -108,7 +108,7 @@ Public Class frmWebFooterImage
                 stream.BaseStream.Seek(0, IO.SeekOrigin.Begin)
                 Bytes = stream.BaseStream.Read(binaryData, 0, CInt(stream.BaseStream.Length))
             End If
-            oitem.sData = binaryData
+            If oitem IsNot Nothing Then oitem.sData = binaryData
             _sData = binaryData
             dcDataContext.SubmitChanges()
             If sFileName.Length > 0 AndAlso Not stream Is Nothing Then

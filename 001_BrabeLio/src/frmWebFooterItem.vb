@@ -253,10 +253,10 @@ Public Class frmWebFooterItem
             'IMAGE
             Dim frm As New frmWebFooterImage
             frm._sData = m_sData
-            frm._FooterItemID = m_SelectedID
+            frm._FooterItemID = If(m_bInsertMode, 0, m_SelectedID)
             frm.ShowDialog()
-            ' The image editor is given the selected item's ID along with the current bytes. Its
-            ' result is kept only if it reports changes.
+            ' The image editor is given the selected item's ID (none for a new item, whose picture
+            ' Save stores) along with the current bytes. Its result is kept only if it reports changes.
             If frm._bHasChanges Then
                 EnableControlsForEditMode(True)
                 m_sData = frm._sData
