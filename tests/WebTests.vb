@@ -262,9 +262,9 @@ Public Class WebTests
             RunStoreForm(s, Sub(frm) frm.btnUpdateCatalog.PerformClick())
         End Using
         Assert.Contains(sFood, IO.File.ReadAllText("/tmp/ftp-stub/root/catalog_data.xml"))
-        IO.Directory.Delete(IO.Path.Combine(Application.StartupPath, "tmp"), True)
 
         Using s As BrabeLioSession = StartWeb(aFtp.Concat({"CurrentApp_HasTheMasterCatalog", "0"}).ToArray)
+            IO.Directory.Delete(IO.Path.Combine(Application.StartupPath, "tmp"), True)
             RunStoreForm(s, Sub(frm) frm.btnGetLatestCatalog.PerformClick())
             Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tFood WHERE Descr = @p0", sFood)))
             Assert.Empty(s.Messages)
