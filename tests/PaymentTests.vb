@@ -266,14 +266,14 @@ Public Class PaymentTests
     Friend Shared Function AddOrder(ByVal s As BrabeLioSession, ByVal sFood As String, ByVal dTotal As Decimal, Optional ByVal iStatus As Integer = 0) As Decimal
         Dim dDateNo As Decimal = Now.Year * 10000 + Now.Month * 100 + Now.Day
         SetParam(s, "OrderDateNumber", dDateNo.ToString("0"))
-        If s.Scalar("SELECT COUNT(*) FROM tOrderType") = 0 Then
+        If s.Scalar("SELECT COUNT(*) FROM tOrderType WHERE Descr = 'Take Away'") = 0 Then
             s.Execute("INSERT INTO tOrderType (Descr, iOrderDestination) VALUES ('Take Away', 1)")
             s.Execute("INSERT INTO tFoodGroup (Descr, bActive) VALUES ('Grill', 1)")
         End If
         s.Execute("INSERT INTO tFood (Descr, FoodGroupID, sNo, TaxTableID) SELECT @p0, MAX(ID), '', (SELECT MAX(ID) FROM tTaxTable) FROM tFoodGroup", sFood)
         Dim dOrderNo As Decimal = CDec(s.Scalar("SELECT COUNT(*) FROM tOrder")) + 1
         s.Execute("INSERT INTO tOrder (OrderDateNo, OrderNo, dtTime, UserID, iStatus, OrderTypeID, dTotalExVAT, dTotalIncVAT, dFinalTotal, sComments) " &
-                  "SELECT @p0, @p1, @p2, 1, @p3, MAX(ID), @p4, @p4, @p4, '' FROM tOrderType", dDateNo, dOrderNo, Now, iStatus, dTotal)
+                  "SELECT @p0, @p1, @p2, 1, @p3, MAX(ID), @p4, @p4, @p4, '' FROM tOrderType WHERE Descr = 'Take Away'", dDateNo, dOrderNo, Now, iStatus, dTotal)
         Dim OrderID As Decimal = CDec(s.Scalar("SELECT MAX(ID) FROM tOrder"))
         s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote) " &
                   "SELECT @p0, MAX(ID), 1, @p1, 0, @p1, @p1, 1, '' FROM tFood", OrderID, dTotal)
