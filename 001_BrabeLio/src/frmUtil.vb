@@ -28,14 +28,6 @@ Public Class frmUtil
         btnMoneyMove.Visible = g_bPOSMode AndAlso g_iPostCodeCountry <> enumPostCodeCountry.Greece
         btnClearReceiptFolder.Visible = Not btnMoneyMove.Visible
 
-        ' Buttons are anchored right inside a panel anchored on all sides. Dropping from 700 to
-        ' 610 shifts them 90 pixels left, which puts btnClearReceiptFolder at 7 - 90 = -83, off
-        ' the panel.
-        If g_bPOSMode Then
-            Me.Width = 700
-        Else
-            Me.Width = 610
-        End If
         g_SetIcon(Me)
         ' Opening the toolbar cancels a pending help-mode click.
         If g_bNextButtonClickQuestion = True Then
