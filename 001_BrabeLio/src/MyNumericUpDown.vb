@@ -40,6 +40,18 @@ Public Class MyNumericUpDown
     End Property
     Private m_bValidating As Boolean = False
 
+    ''' <summary>
+    ''' Mono's spin box marks its own writes of the text (ChangingText) so that the change they raise
+    ''' is not taken for the user's, and clears the mark only in that change: a write of the text
+    ''' already shown raises none, the mark stays, and the user's next edit (one typed digit, or a
+    ''' digit over the selected text) is taken for the program's, so Value keeps the old number. The
+    ''' mark ends with the write.
+    ''' </summary>
+    Protected Overrides Sub UpdateEditText()
+        MyBase.UpdateEditText()
+        ChangingText = False
+    End Sub
+
     Public Property _SelectionStart() As Integer
         Get
             If m_TextBox Is Nothing Then Return 0

@@ -28,7 +28,7 @@ Partial Class frmFoodAvailableSetQty
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.Button4 = New System.Windows.Forms.Button()
-        Me.txtdPrice = New System.Windows.Forms.NumericUpDown()
+        Me.txtdPrice = New BrabeLio.MyNumericUpDown()
         Me.Button5 = New System.Windows.Forms.Button()
         CType(Me.txtdPrice, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -138,6 +138,6 @@ Partial Class frmFoodAvailableSetQty
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Button4 As System.Windows.Forms.Button
-    Friend WithEvents txtdPrice As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtdPrice As BrabeLio.MyNumericUpDown
     Friend WithEvents Button5 As System.Windows.Forms.Button
 End Class

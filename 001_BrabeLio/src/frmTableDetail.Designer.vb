@@ -27,7 +27,7 @@ Partial Class frmTableDetail
         Me.btnReturnSelected = New System.Windows.Forms.Button
         Me.Label1 = New System.Windows.Forms.Label
         Me.lblSeatNumber = New System.Windows.Forms.Label
-        Me.txtdSeatNo = New System.Windows.Forms.NumericUpDown
+        Me.txtdSeatNo = New BrabeLio.MyNumericUpDown()
         Me.txtDescr = New System.Windows.Forms.TextBox
         CType(Me.txtdSeatNo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -122,6 +122,6 @@ Partial Class frmTableDetail
     Friend WithEvents btnReturnSelected As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents lblSeatNumber As System.Windows.Forms.Label
-    Friend WithEvents txtdSeatNo As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtdSeatNo As BrabeLio.MyNumericUpDown
     Friend WithEvents txtDescr As System.Windows.Forms.TextBox
 End Class
