@@ -89,7 +89,9 @@ Public Class frmSelectPricePOS
             m_frm.txtdPrice = txtdPrice
             m_frm.StartPosition = FormStartPosition.Manual
             m_frm.Location = New Point(Me.Right, Me.Top)
-            m_frm.Show(Me)
+            ' Shown once the dialog's modal loop runs: Mono disables every window that exists when a
+            ' dialog goes modal, and the keypad would take no clicks.
+            BeginInvoke(New MethodInvoker(Sub() If Visible Then m_frm.Show(Me)))
         Else
             Try
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
