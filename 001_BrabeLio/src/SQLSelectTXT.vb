@@ -111,7 +111,7 @@ Public Class SQLSelectTXT
     End Sub
 
     Private Sub btn_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cancel.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Public Function FetchDataSet2(ByVal sQuery As String) As DataSet
