@@ -1,0 +1,195 @@
+Imports System.Drawing
+Imports BrabeLio
+Imports Xunit
+
+''' <summary>
+''' The screens as a user meets them under Mono (issue 18): list rows with their text, the Util bar's
+''' buttons, numbers typed into spin boxes, the floating keypad, dialogs left to the garbage collector,
+''' SQL Select's close and the Util bar's rights. Clicks and keys go through the X server (xdotool) where
+''' the fault lies in how they arrive.
+''' </summary>
+<Collection("Forms")>
+Public Class ScreenTests
+
+    ''' <summary>
+    ''' A metric's row in Setup's Metric list draws its name (12 pt cells in a default-height row).
+    ''' </summary>
+    <Fact>
+    Public Sub ListRow_DrawsItsText()
+        Using s As New BrabeLioSession()
+            s.Execute("INSERT INTO tMetric (Descr) VALUES ('Kilo')")
+            Dim iDark As Integer = -1
+            s.Answer(Of frmMetric)(Sub(m)
+                                       Pump(300)
+                                       Dim r As DataGridViewRow = m.grdMetric.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CStr(x.Cells("Descr").Value) = "Kilo")
+                                       m.grdMetric.ClearSelection()
+                                       Pump(300)
+                                       Dim rc As Rectangle = m.grdMetric.GetCellDisplayRectangle(r.Cells("Descr").ColumnIndex, r.Index, False)
+                                       Using bmp As New Bitmap(rc.Width, rc.Height), g As Graphics = Graphics.FromImage(bmp)
+                                           g.CopyFromScreen(m.grdMetric.PointToScreen(rc.Location), Point.Empty, rc.Size)
+                                           iDark = (From x In Enumerable.Range(2, rc.Width - 4) From y In Enumerable.Range(1, rc.Height - 2) Where bmp.GetPixel(x, y).R < 128).Count()
+                                       End Using
+                                       m.Close()
+                                   End Sub)
+            Using frm As New frmSetup(s.Main)
+                frm.Show()
+                Click(frm.btnMetric)
+            End Using
+            Assert.True(iDark > 0, "no text drawn in the row")
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Every button of the Util bar lies inside its panel, in the default mode and in POS mode.
+    ''' </summary>
+    <Fact>
+    Public Sub UtilBar_ButtonsLieInsideThePanel()
+        Using s As New BrabeLioSession()
+            Dim bPOSMode As Boolean = g_bPOSMode
+            Try
+                For Each bMode As Boolean In {False, True}
+                    g_bPOSMode = bMode
+                    Using frm As New frmUtil With {._Parent = s.Main}
+                        frm.Show()
+                        Application.DoEvents()
+                        For Each btn As Button In frm.Panel1.Controls.OfType(Of Button)().Where(Function(b) b.Visible)
+                            Assert.True(btn.Left >= 0 AndAlso btn.Right <= frm.Panel1.ClientSize.Width, btn.Name & " at " & btn.Left & ".." & btn.Right & " of " & frm.Panel1.ClientSize.Width)
+                        Next
+                    End Using
+                Next
+            Finally
+                g_bPOSMode = bPOSMode
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Setup, Tables: a seat number typed into the spin box (one digit, the box showing 0) and a click
+    ''' on Return Selected is the table's, and saved.
+    ''' </summary>
+    <Fact>
+    Public Sub SpinBox_TypedNumberKeptAfterAClick()
+        Using s As New BrabeLioSession()
+            s.Answer(Of frmTable)(Sub(t)
+                                      t.btnAdd.PerformClick()
+                                      t.txtDescr.Text = "Garden"
+                                      s.Answer(Of frmTableDetail)(Sub(d)
+                                                                      d.txtDescr.Text = "G1"
+                                                                      XClick(d.txtdSeatNo)
+                                                                      XRun("type --delay 80 4")
+                                                                      XClick(d.btnReturnSelected)
+                                                                  End Sub)
+                                      t.btnAddDetail.PerformClick()
+                                      t.btnSave.PerformClick()
+                                      t.btnClose.PerformClick()
+                                  End Sub)
+            Using frm As New frmSetup(s.Main)
+                frm.Show()
+                Click(frm.btnTable)
+            End Using
+            Assert.Equal(4D, CDec(s.Scalar("SELECT dSeatNo FROM tTable WHERE Descr = 'G1'")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The floating keypad beside a price dialog takes clicks: 7, 5 and Return give 75.
+    ''' </summary>
+    <Fact>
+    Public Sub Keypad_TypesIntoThePriceBox()
+        Using s As New BrabeLioSession()
+            s.Answer(Of frmSelectPricePOS)(Sub(p)
+                                               Dim kb As frmFloatKeyboard = p.OwnedForms.OfType(Of frmFloatKeyboard)().Single()
+                                               XClick(kb.btn_7)
+                                               XClick(kb.btn_5)
+                                               p.btnReturnSelected.PerformClick()
+                                           End Sub)
+            Using frm As New frmSelectPricePOS("Select Value")
+                frm._Digits = 0
+                frm.ShowDialog()
+                Assert.True(frm._OK)
+                Assert.Equal(75D, frm._Price)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' SQL Select's close leaves Setup usable.
+    ''' </summary>
+    <Fact>
+    Public Sub SqlSelect_CloseLeavesSetupEnabled()
+        Using s As New BrabeLioSession()
+            s.Answer(Of frmPasswordSelectUser)(Sub(p) BrabeLioSession.TypeCode(p, "013579"))
+            s.Answer(Of SQLSelectTXT)(Sub(q) q.btn_Cancel.PerformClick())
+            Using frm As New frmSetup(s.Main)
+                frm.Show()
+                Click(frm.btnSQLSelect)
+                Pump(300)
+                Assert.Equal(0, s.PendingAnswers)
+                Assert.True(frm.Enabled)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A waiter without rights, logged on through Util's Select User, finds Setup and Quantities
+    ''' disabled on the Util bar (its Activated applies the rights).
+    ''' </summary>
+    <Fact>
+    Public Sub UtilBar_RightsOfTheUserApply()
+        Using s As New BrabeLioSession(False)
+            s.Execute("INSERT INTO tPerson (ID) VALUES (2); INSERT INTO tUser (ID, UserName, sPassword, sIDPassword, PersonID) VALUES (2, 'Waiter', '1111', '111', 2)")
+            s.Answer(Of frmKeyGen)(Sub(f) f.btnLater.PerformClick())
+            s.Answer(Of frmPasswordSelectUser)(Sub(f) BrabeLioSession.TypeCode(f, BrabeLioSession.s_sAdminCode))
+            s.Start()
+            s.Main.btnUtil.PerformClick()
+            s.Answer(Of frmPasswordSelectUser)(Sub(f) BrabeLioSession.TypeCode(f, "111"))
+            s.Main._UtilForm.btnSelectUser.PerformClick()
+            Assert.Equal(2, CInt(g_SelectedUserID))
+            s.Main.btnUtil.PerformClick()
+            Pump(1000)
+            Assert.False(s.Main._UtilForm.btnSetup.Enabled)
+            Assert.False(s.Main._UtilForm.btnQuantities.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a Setup button: its tab page is chosen first, as the user does.
+    ''' </summary>
+    Private Shared Sub Click(ByVal btn As Button)
+        Dim page As TabPage = CType(btn.Parent, TabPage)
+        CType(page.Parent, TabControl).SelectedTab = page
+        Application.DoEvents()
+        btn.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Lets the windows work for iMs milliseconds.
+    ''' </summary>
+    Private Shared Sub Pump(ByVal iMs As Integer)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < iMs
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Runs xdotool on the test's display while the windows go on working.
+    ''' </summary>
+    Private Shared Sub XRun(ByVal sArgs As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", sArgs) With {.UseShellExecute = False})
+            While Not p.HasExited
+                Pump(50)
+            End While
+        End Using
+        Pump(300)
+    End Sub
+
+    ''' <summary>
+    ''' A mouse click in the middle of the control, through the X server.
+    ''' </summary>
+    Private Shared Sub XClick(ByVal ctl As Control)
+        Dim pt As Point = ctl.PointToScreen(New Point(ctl.Width \ 2, ctl.Height \ 2))
+        XRun("mousemove " & pt.X & " " & pt.Y & " click 1")
+    End Sub
+End Class
