@@ -82,13 +82,15 @@ Partial Class frmFoodStatus
         'frmFoodStatus
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        ' Set before the client size: Mono keeps the window's size when the border style changes,
+        ' and the client would lose the caption's height.
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.ClientSize = New System.Drawing.Size(372, 179)
         Me.ControlBox = False
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnSave)
         Me.Controls.Add(Me.chkIsAvailable)
         Me.Controls.Add(Me.chkIsForWeb)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmFoodStatus"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
