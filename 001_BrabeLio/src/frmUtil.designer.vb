@@ -146,12 +146,10 @@ Partial Class frmUtil
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.HotTrack
-        ' Set before the client size: Mono keeps the window's size when the border style changes,
-        ' and the client would lose the caption's height.
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.ClientSize = New System.Drawing.Size(699, 111)
         Me.ControlBox = False
         Me.Controls.Add(Me.Panel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmUtil"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
