@@ -64,6 +64,26 @@ Public Class ScreenTests
     End Sub
 
     ''' <summary>
+    ''' A food's status window holds its Save and Cancel buttons.
+    ''' </summary>
+    <Fact>
+    Public Sub FoodStatus_ButtonsLieInsideTheWindow()
+        Using s As New BrabeLioSession()
+            Dim dGroup As Decimal = CDec(s.Scalar("INSERT INTO tFoodGroup (Descr, bActive, iOrder) VALUES ('Pizzas', 1, 1); SELECT SCOPE_IDENTITY()"))
+            Dim dFood As Decimal = CDec(s.Scalar("INSERT INTO tFood (Descr, FoodGroupID, sNo, bActive, iOrder, dVAT, IsAvailable) VALUES ('Napoli', @p0, 'P1', 1, 1, 0.2, 1); SELECT SCOPE_IDENTITY()", dGroup))
+            Dim lOutside As New List(Of String)
+            s.Answer(Of frmFoodStatus)(Sub(f)
+                                           lOutside.AddRange(From b In {f.btnSave, f.btnCancel} Where Not f.ClientRectangle.Contains(b.Bounds) Select b.Name)
+                                           f.btnCancel.PerformClick()
+                                       End Sub)
+            Using frm As New frmFoodStatus(dFood, "Napoli")
+                frm.ShowDialog()
+            End Using
+            Assert.Empty(lOutside)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Setup, Tables: a seat number typed into the spin box (one digit, the box showing 0) and a click
     ''' on Return Selected is the table's, and saved.
     ''' </summary>
