@@ -162,6 +162,8 @@ Public Class ScreenTests
             s.Answer(Of frmPasswordSelectUser)(Sub(f) BrabeLioSession.TypeCode(f, BrabeLioSession.s_sAdminCode))
             s.Start()
             s.Main.btnUtil.PerformClick()
+            Pump(1000)
+            Assert.True(s.Main._UtilForm.btnSetup.Enabled)
             s.Answer(Of frmPasswordSelectUser)(Sub(f) BrabeLioSession.TypeCode(f, "111"))
             s.Main._UtilForm.btnSelectUser.PerformClick()
             Assert.Equal(2, CInt(g_SelectedUserID))

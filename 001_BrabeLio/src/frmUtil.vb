@@ -37,9 +37,10 @@ Public Class frmUtil
 
     End Sub
 
-    Private Sub frmUtil_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Activated
+    Private Sub frmUtil_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Activated, MyBase.VisibleChanged
         ' Rights are checked on every activation, so they follow a user switch made while the
-        ' toolbar stays hidden. User ID 1 gets both buttons regardless of its access flags.
+        ' toolbar stays hidden, and on every show: Mono raises no Activated for a bar that was hidden
+        ' while active (Select User). User ID 1 gets both buttons regardless of its access flags.
         Dim UsrData As clsUser = g_UserArray(g_SelectedUserID)
 
         btnSetup.Enabled = (g_SelectedUserID = 1) OrElse UsrData._HasAccess(1)
