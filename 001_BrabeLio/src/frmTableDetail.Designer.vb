@@ -100,6 +100,9 @@ Partial Class frmTableDetail
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' Set before the client size: Mono keeps the window's size when the border style changes,
+        ' and the client would lose the caption's height.
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.ClientSize = New System.Drawing.Size(463, 171)
         Me.ControlBox = False
         Me.Controls.Add(Me.txtDescr)
@@ -108,7 +111,6 @@ Partial Class frmTableDetail
         Me.Controls.Add(Me.btnReturnSelected)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.lblSeatNumber)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.Name = "frmTableDetail"
