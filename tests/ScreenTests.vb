@@ -112,7 +112,7 @@ Public Class ScreenTests
     End Sub
 
     ''' <summary>
-    ''' The floating keypad beside a price dialog takes clicks: 7, 5 and Return give 75.
+    ''' The floating keypad beside a price dialog takes clicks: 7, 8 and Return give 78.
     ''' </summary>
     <Fact>
     Public Sub Keypad_TypesIntoThePriceBox()
@@ -120,14 +120,14 @@ Public Class ScreenTests
             s.Answer(Of frmSelectPricePOS)(Sub(p)
                                                Dim kb As frmFloatKeyboard = p.OwnedForms.OfType(Of frmFloatKeyboard)().Single()
                                                XClick(kb.btn_7)
-                                               XClick(kb.btn_5)
+                                               XClick(kb.btn_8)
                                                p.btnReturnSelected.PerformClick()
                                            End Sub)
             Using frm As New frmSelectPricePOS("Select Value")
                 frm._Digits = 0
                 frm.ShowDialog()
                 Assert.True(frm._OK)
-                Assert.Equal(75D, frm._Price)
+                Assert.Equal(78D, frm._Price)
             End Using
         End Using
     End Sub
