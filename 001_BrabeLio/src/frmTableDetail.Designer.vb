@@ -27,7 +27,7 @@ Partial Class frmTableDetail
         Me.btnReturnSelected = New System.Windows.Forms.Button
         Me.Label1 = New System.Windows.Forms.Label
         Me.lblSeatNumber = New System.Windows.Forms.Label
-        Me.txtdSeatNo = New System.Windows.Forms.NumericUpDown
+        Me.txtdSeatNo = New BrabeLio.MyNumericUpDown()
         Me.txtDescr = New System.Windows.Forms.TextBox
         CType(Me.txtdSeatNo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -100,6 +100,9 @@ Partial Class frmTableDetail
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' Set before the client size: Mono keeps the window's size when the border style changes,
+        ' and the client would lose the caption's height.
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.ClientSize = New System.Drawing.Size(463, 171)
         Me.ControlBox = False
         Me.Controls.Add(Me.txtDescr)
@@ -108,7 +111,6 @@ Partial Class frmTableDetail
         Me.Controls.Add(Me.btnReturnSelected)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.lblSeatNumber)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.Name = "frmTableDetail"
@@ -122,6 +124,6 @@ Partial Class frmTableDetail
     Friend WithEvents btnReturnSelected As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents lblSeatNumber As System.Windows.Forms.Label
-    Friend WithEvents txtdSeatNo As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtdSeatNo As BrabeLio.MyNumericUpDown
     Friend WithEvents txtDescr As System.Windows.Forms.TextBox
 End Class

@@ -28,14 +28,6 @@ Public Class frmUtil
         btnMoneyMove.Visible = g_bPOSMode AndAlso g_iPostCodeCountry <> enumPostCodeCountry.Greece
         btnClearReceiptFolder.Visible = Not btnMoneyMove.Visible
 
-        ' Buttons are anchored right inside a panel anchored on all sides. Dropping from 700 to
-        ' 610 shifts them 90 pixels left, which puts btnClearReceiptFolder at 7 - 90 = -83, off
-        ' the panel.
-        If g_bPOSMode Then
-            Me.Width = 700
-        Else
-            Me.Width = 610
-        End If
         g_SetIcon(Me)
         ' Opening the toolbar cancels a pending help-mode click.
         If g_bNextButtonClickQuestion = True Then
@@ -45,9 +37,10 @@ Public Class frmUtil
 
     End Sub
 
-    Private Sub frmUtil_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Activated
+    Private Sub frmUtil_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Activated, MyBase.VisibleChanged
         ' Rights are checked on every activation, so they follow a user switch made while the
-        ' toolbar stays hidden. User ID 1 gets both buttons regardless of its access flags.
+        ' toolbar stays hidden, and on every show: Mono raises no Activated for a bar that was hidden
+        ' while active (Select User). User ID 1 gets both buttons regardless of its access flags.
         Dim UsrData As clsUser = g_UserArray(g_SelectedUserID)
 
         btnSetup.Enabled = (g_SelectedUserID = 1) OrElse UsrData._HasAccess(1)
