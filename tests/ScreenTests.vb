@@ -12,32 +12,47 @@ Imports Xunit
 Public Class ScreenTests
 
     ''' <summary>
-    ''' A metric's row in Setup's Metric list draws its name (12 pt cells in a default-height row).
+    ''' A metric's row in Setup's Metric list (12 pt cells in a default-height row) and a tax type's row
+    ''' in its list (15.75 pt) draw their names.
     ''' </summary>
     <Fact>
     Public Sub ListRow_DrawsItsText()
         Using s As New BrabeLioSession()
             s.Execute("INSERT INTO tMetric (Descr) VALUES ('Kilo')")
-            Dim iDark As Integer = -1
+            s.Execute("INSERT INTO tTaxType (Descr, dValue) VALUES ('Zero', 0)")
+            Dim iMetric As Integer = -1, iTaxType As Integer = -1
             s.Answer(Of frmMetric)(Sub(m)
-                                       Pump(300)
-                                       Dim r As DataGridViewRow = m.grdMetric.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CStr(x.Cells("Descr").Value) = "Kilo")
-                                       m.grdMetric.ClearSelection()
-                                       Pump(300)
-                                       Dim rc As Rectangle = m.grdMetric.GetCellDisplayRectangle(r.Cells("Descr").ColumnIndex, r.Index, False)
-                                       Using bmp As New Bitmap(rc.Width, rc.Height), g As Graphics = Graphics.FromImage(bmp)
-                                           g.CopyFromScreen(m.grdMetric.PointToScreen(rc.Location), Point.Empty, rc.Size)
-                                           iDark = (From x In Enumerable.Range(2, rc.Width - 4) From y In Enumerable.Range(1, rc.Height - 2) Where bmp.GetPixel(x, y).R < 128).Count()
-                                       End Using
+                                       iMetric = DarkPixels(m.grdMetric, "Kilo")
                                        m.Close()
                                    End Sub)
+            s.Answer(Of frmTaxType)(Sub(t)
+                                        iTaxType = DarkPixels(t.grdTaxType, "Zero")
+                                        t.Close()
+                                    End Sub)
             Using frm As New frmSetup(s.Main)
                 frm.Show()
                 Click(frm.btnMetric)
+                Click(frm.btnTaxType)
             End Using
-            Assert.True(iDark > 0, "no text drawn in the row")
+            Assert.True(iMetric > 0, "no text drawn in the metric's row")
+            Assert.True(iTaxType > 0, "no text drawn in the tax type's row")
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The dark pixels inside the Descr cell of the grid's row holding sDescr, as the screen shows it.
+    ''' </summary>
+    Private Shared Function DarkPixels(ByVal grd As DataGridView, ByVal sDescr As String) As Integer
+        Pump(300)
+        Dim r As DataGridViewRow = grd.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CStr(x.Cells("Descr").Value) = sDescr)
+        grd.ClearSelection()
+        Pump(300)
+        Dim rc As Rectangle = grd.GetCellDisplayRectangle(r.Cells("Descr").ColumnIndex, r.Index, False)
+        Using bmp As New Bitmap(rc.Width, rc.Height), g As Graphics = Graphics.FromImage(bmp)
+            g.CopyFromScreen(grd.PointToScreen(rc.Location), Point.Empty, rc.Size)
+            Return (From x In Enumerable.Range(2, rc.Width - 4) From y In Enumerable.Range(1, rc.Height - 2) Where bmp.GetPixel(x, y).R < 128).Count()
+        End Using
+    End Function
 
     ''' <summary>
     ''' Every button of the Util bar lies inside its panel, in the default mode and in POS mode.
@@ -198,7 +213,7 @@ Public Class ScreenTests
     ''' <summary>
     ''' Runs xdotool on the test's display while the windows go on working.
     ''' </summary>
-    Private Shared Sub XRun(ByVal sArgs As String)
+    Friend Shared Sub XRun(ByVal sArgs As String)
         Using p As Process = Process.Start(New ProcessStartInfo("xdotool", sArgs) With {.UseShellExecute = False})
             While Not p.HasExited
                 Pump(50)
@@ -210,7 +225,7 @@ Public Class ScreenTests
     ''' <summary>
     ''' A mouse click in the middle of the control, through the X server.
     ''' </summary>
-    Private Shared Sub XClick(ByVal ctl As Control)
+    Friend Shared Sub XClick(ByVal ctl As Control)
         Dim pt As Point = ctl.PointToScreen(New Point(ctl.Width \ 2, ctl.Height \ 2))
         XRun("mousemove " & pt.X & " " & pt.Y & " click 1")
     End Sub

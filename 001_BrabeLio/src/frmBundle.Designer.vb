@@ -394,6 +394,7 @@ Partial Class frmBundle
         Me.grdDiscount.Location = New System.Drawing.Point(3, 3)
         Me.grdDiscount.MultiSelect = False
         Me.grdDiscount.Name = "grdDiscount"
+        Me.grdDiscount.RowTemplate.Height = 26
         Me.grdDiscount.ReadOnly = True
         Me.grdDiscount.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdDiscount.Size = New System.Drawing.Size(594, 318)

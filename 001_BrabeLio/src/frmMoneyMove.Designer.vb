@@ -115,6 +115,7 @@ Partial Class frmMoneyMove
         Me.grdRefund.Location = New System.Drawing.Point(6, 6)
         Me.grdRefund.MultiSelect = False
         Me.grdRefund.Name = "grdRefund"
+        Me.grdRefund.RowTemplate.Height = 24
         Me.grdRefund.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRefund.ShowCellErrors = False
         Me.grdRefund.ShowCellToolTips = False
@@ -166,6 +167,7 @@ Partial Class frmMoneyMove
         Me.grdMoneyMove.Location = New System.Drawing.Point(6, 6)
         Me.grdMoneyMove.MultiSelect = False
         Me.grdMoneyMove.Name = "grdMoneyMove"
+        Me.grdMoneyMove.RowTemplate.Height = 24
         Me.grdMoneyMove.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdMoneyMove.ShowCellErrors = False
         Me.grdMoneyMove.ShowCellToolTips = False

@@ -808,13 +808,13 @@ Partial Class frmSetup
         'frmSetup
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.ClientSize = New System.Drawing.Size(970, 559)
         Me.ControlBox = False
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.Label14)
         Me.Controls.Add(Me.chkCatalogEditMode)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmSetup"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
