@@ -215,12 +215,16 @@ Partial Public Module mainModule
 #Region " Look "
 
     ''' <summary>
-    ''' Gives a window the main window's icon.
+    ''' Gives a window the main window's icon. Every dialog calls it in its Load, so it also unlinks
+    ''' the windows a dialog owns once it closes: Mono makes a message box shown in a dialog an owned
+    ''' form of it and disposes neither, and the finaliser's unlinking, off the windows' thread,
+    ''' ended the program.
     ''' </summary>
     Public Sub g_SetIcon(ByVal frm As Form)
         If g_MessageProcessor IsNot Nothing AndAlso g_MessageProcessor._MainWindow IsNot Nothing AndAlso frm IsNot g_MessageProcessor._MainWindow Then
             frm.Icon = g_MessageProcessor._MainWindow.Icon
         End If
+        AddHandler frm.FormClosed, Sub() Array.ForEach(frm.OwnedForms, Sub(f) f.Owner = Nothing)
     End Sub
 
     ''' <summary>
