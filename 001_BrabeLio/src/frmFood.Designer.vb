@@ -217,7 +217,7 @@ Partial Class frmFood
         Me.grdMaterial.Location = New System.Drawing.Point(6, 6)
         Me.grdMaterial.MultiSelect = False
         Me.grdMaterial.Name = "grdMaterial"
-        Me.grdMaterial.RowTemplate.Height = 26
+        Me.grdMaterial.RowTemplate.Height = 40
         Me.grdMaterial.ReadOnly = True
         Me.grdMaterial.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdMaterial.Size = New System.Drawing.Size(594, 244)
@@ -283,7 +283,7 @@ Partial Class frmFood
         Me.grdFoodVariation.Location = New System.Drawing.Point(6, 6)
         Me.grdFoodVariation.MultiSelect = False
         Me.grdFoodVariation.Name = "grdFoodVariation"
-        Me.grdFoodVariation.RowTemplate.Height = 26
+        Me.grdFoodVariation.RowTemplate.Height = 40
         Me.grdFoodVariation.ReadOnly = True
         Me.grdFoodVariation.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdFoodVariation.Size = New System.Drawing.Size(624, 276)
@@ -326,7 +326,7 @@ Partial Class frmFood
         Me.grdTopping.Location = New System.Drawing.Point(3, 3)
         Me.grdTopping.MultiSelect = False
         Me.grdTopping.Name = "grdTopping"
-        Me.grdTopping.RowTemplate.Height = 26
+        Me.grdTopping.RowTemplate.Height = 40
         Me.grdTopping.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTopping.ShowCellErrors = False
         Me.grdTopping.ShowRowErrors = False

@@ -115,7 +115,7 @@ Partial Class frmMoneyMove
         Me.grdRefund.Location = New System.Drawing.Point(6, 6)
         Me.grdRefund.MultiSelect = False
         Me.grdRefund.Name = "grdRefund"
-        Me.grdRefund.RowTemplate.Height = 24
+        Me.grdRefund.RowTemplate.Height = 40
         Me.grdRefund.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRefund.ShowCellErrors = False
         Me.grdRefund.ShowCellToolTips = False

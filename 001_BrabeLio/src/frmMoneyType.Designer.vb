@@ -63,7 +63,7 @@ Partial Class frmMoneyType
         Me.grdMoneyType.Location = New System.Drawing.Point(6, 12)
         Me.grdMoneyType.MultiSelect = False
         Me.grdMoneyType.Name = "grdMoneyType"
-        Me.grdMoneyType.RowTemplate.Height = 26
+        Me.grdMoneyType.RowTemplate.Height = 40
         Me.grdMoneyType.ReadOnly = True
         Me.grdMoneyType.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdMoneyType.Size = New System.Drawing.Size(384, 410)

@@ -245,7 +245,7 @@ Partial Class frmOrderType
         Me.grdOrderType.Location = New System.Drawing.Point(5, 2)
         Me.grdOrderType.MultiSelect = False
         Me.grdOrderType.Name = "grdOrderType"
-        Me.grdOrderType.RowTemplate.Height = 24
+        Me.grdOrderType.RowTemplate.Height = 40
         Me.grdOrderType.ReadOnly = True
         Me.grdOrderType.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdOrderType.Size = New System.Drawing.Size(425, 486)

@@ -334,7 +334,7 @@ Partial Class frmPayment
         Me.grdGiftCard.Location = New System.Drawing.Point(416, 3)
         Me.grdGiftCard.MultiSelect = False
         Me.grdGiftCard.Name = "grdGiftCard"
-        Me.grdGiftCard.RowTemplate.Height = 24
+        Me.grdGiftCard.RowTemplate.Height = 32
         Me.grdGiftCard.ReadOnly = True
         Me.grdGiftCard.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdGiftCard.Size = New System.Drawing.Size(381, 227)

@@ -149,7 +149,7 @@ Partial Class frmPersonSupplier
         Me.grdPersonSupplier.Location = New System.Drawing.Point(12, 12)
         Me.grdPersonSupplier.MultiSelect = False
         Me.grdPersonSupplier.Name = "grdPersonSupplier"
-        Me.grdPersonSupplier.RowTemplate.Height = 26
+        Me.grdPersonSupplier.RowTemplate.Height = 40
         Me.grdPersonSupplier.ReadOnly = True
         Me.grdPersonSupplier.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdPersonSupplier.Size = New System.Drawing.Size(352, 427)

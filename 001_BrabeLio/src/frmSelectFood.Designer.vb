@@ -54,7 +54,7 @@ Partial Class frmSelectFood
 		Me.grdBundleDetail.Location = New System.Drawing.Point(7, 53)
 		Me.grdBundleDetail.MultiSelect = False
 		Me.grdBundleDetail.Name = "grdBundleDetail"
-		Me.grdBundleDetail.RowTemplate.Height = 24
+		Me.grdBundleDetail.RowTemplate.Height = 32
 		Me.grdBundleDetail.ReadOnly = True
 		Me.grdBundleDetail.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
 		Me.grdBundleDetail.Size = New System.Drawing.Size(527, 381)

@@ -117,7 +117,7 @@ Partial Class frmSelectNumber
         Me.grdFood.Location = New System.Drawing.Point(240, 81)
         Me.grdFood.MultiSelect = False
         Me.grdFood.Name = "grdFood"
-        Me.grdFood.RowTemplate.Height = 24
+        Me.grdFood.RowTemplate.Height = 38
         Me.grdFood.ReadOnly = True
         Me.grdFood.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdFood.Size = New System.Drawing.Size(595, 408)

@@ -229,7 +229,7 @@ Partial Class frmTable
         Me.grdTableArea.Location = New System.Drawing.Point(9, 12)
         Me.grdTableArea.MultiSelect = False
         Me.grdTableArea.Name = "grdTableArea"
-        Me.grdTableArea.RowTemplate.Height = 24
+        Me.grdTableArea.RowTemplate.Height = 40
         Me.grdTableArea.ReadOnly = True
         DataGridViewCellStyle12.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle12.BackColor = System.Drawing.SystemColors.Control

@@ -220,7 +220,7 @@ Partial Class frmTaxTable
         Me.grdTaxTable.Location = New System.Drawing.Point(12, 12)
         Me.grdTaxTable.MultiSelect = False
         Me.grdTaxTable.Name = "grdTaxTable"
-        Me.grdTaxTable.RowTemplate.Height = 26
+        Me.grdTaxTable.RowTemplate.Height = 40
         Me.grdTaxTable.ReadOnly = True
         Me.grdTaxTable.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTaxTable.Size = New System.Drawing.Size(296, 480)

@@ -178,7 +178,7 @@ Partial Class frmTaxType
         Me.grdTaxType.Location = New System.Drawing.Point(12, 12)
         Me.grdTaxType.MultiSelect = False
         Me.grdTaxType.Name = "grdTaxType"
-        Me.grdTaxType.RowTemplate.Height = 26
+        Me.grdTaxType.RowTemplate.Height = 40
         Me.grdTaxType.ReadOnly = True
         Me.grdTaxType.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTaxType.Size = New System.Drawing.Size(326, 338)

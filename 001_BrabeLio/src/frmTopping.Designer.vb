@@ -162,7 +162,7 @@ Partial Class frmTopping
         Me.grdToppingVariation.Location = New System.Drawing.Point(213, 252)
         Me.grdToppingVariation.MultiSelect = False
         Me.grdToppingVariation.Name = "grdToppingVariation"
-        Me.grdToppingVariation.RowTemplate.Height = 26
+        Me.grdToppingVariation.RowTemplate.Height = 40
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
         Me.grdToppingVariation.RowsDefaultCellStyle = DataGridViewCellStyle2
         Me.grdToppingVariation.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
@@ -316,7 +316,7 @@ Partial Class frmTopping
         Me.grdTopping.Location = New System.Drawing.Point(5, 82)
         Me.grdTopping.MultiSelect = False
         Me.grdTopping.Name = "grdTopping"
-        Me.grdTopping.RowTemplate.Height = 26
+        Me.grdTopping.RowTemplate.Height = 40
         Me.grdTopping.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTopping.ShowCellErrors = False
         Me.grdTopping.ShowRowErrors = False

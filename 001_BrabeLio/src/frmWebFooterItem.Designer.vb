@@ -268,7 +268,7 @@ Partial Class frmWebFooterItem
         Me.grdWebFooterItem.Location = New System.Drawing.Point(12, 12)
         Me.grdWebFooterItem.MultiSelect = False
         Me.grdWebFooterItem.Name = "grdWebFooterItem"
-        Me.grdWebFooterItem.RowTemplate.Height = 26
+        Me.grdWebFooterItem.RowTemplate.Height = 40
         Me.grdWebFooterItem.ReadOnly = True
         Me.grdWebFooterItem.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdWebFooterItem.Size = New System.Drawing.Size(529, 508)
