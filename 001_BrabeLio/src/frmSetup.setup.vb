@@ -263,25 +263,19 @@ Partial Public Class frmSetup
     End Sub
 
     ''' <summary>
-    ''' A font or size chosen is stored at once under the name its Apply button stores it (as the
-    ''' main window reads it); Apply stores the bold boxes too and rebuilds with them.
+    ''' A font or size chosen is stored at once, as its Apply button stores it (as the main window
+    ''' reads it); Apply stores the bold boxes too and rebuilds with them.
     ''' </summary>
     Private Sub cmbFont_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbParentButtonFont.SelectedIndexChanged, cmbChildButtonFont.SelectedIndexChanged,
                                                                                                       cmbParentButtonSize.SelectedIndexChanged, cmbChildButtonSize.SelectedIndexChanged,
                                                                                                       cmbAllOrderFont.SelectedIndexChanged, cmbSelectedOrderFont.SelectedIndexChanged,
                                                                                                       cmbAllOrderFontSize.SelectedIndexChanged, cmbSelectedOrderFontSize.SelectedIndexChanged
         If m_InitControls Then Exit Sub
-        Dim cmb As ComboBox = CType(sender, ComboBox)
-        Select Case cmb.Name
-            Case "cmbParentButtonFont" : g_sParentButtonFont = cmb.Text : g_DBParameter.SetDBParameter("ParentButtonFont", cmb.Text, False, False)
-            Case "cmbChildButtonFont" : g_sChildButtonFont = cmb.Text : g_DBParameter.SetDBParameter("ChildButtonFont", cmb.Text, False, False)
-            Case "cmbParentButtonSize" : g_iParentButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("ParentButtonFontSize", cmb.Text, False, False)
-            Case "cmbChildButtonSize" : g_iChildButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("ChildButtonFontSize", cmb.Text, False, False)
-            Case "cmbAllOrderFont" : g_sOrderButtonFont = cmb.Text : g_DBParameter.SetDBParameter("OrderButtonFont", cmb.Text, False, False)
-            Case "cmbSelectedOrderFont" : g_sOrderDetailButtonFont = cmb.Text : g_DBParameter.SetDBParameter("OrdeDetailButtonFont", cmb.Text, False, False)
-            Case "cmbAllOrderFontSize" : g_iOrderButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("OrderButtonFontSize", cmb.Text, False, False)
-            Case "cmbSelectedOrderFontSize" : g_iOrderDetailButtonSize = Integer.Parse(cmb.Text) : g_DBParameter.SetDBParameter("OrderDetailButtonFontSize", cmb.Text, False, False)
-        End Select
+        If sender Is cmbParentButtonFont OrElse sender Is cmbChildButtonFont OrElse sender Is cmbParentButtonSize OrElse sender Is cmbChildButtonSize Then
+            SaveCatalogueFonts()
+        Else
+            SaveOrderFonts()
+        End If
     End Sub
 
     ''' <summary>
@@ -302,17 +296,9 @@ Partial Public Class frmSetup
     ''' with them.
     ''' </summary>
     Private Sub btnApplyFont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnApplyFont.Click
-        If cmbParentButtonFont.SelectedIndex >= 0 Then g_sParentButtonFont = cmbParentButtonFont.Text
-        If cmbChildButtonFont.SelectedIndex >= 0 Then g_sChildButtonFont = cmbChildButtonFont.Text
-        If cmbParentButtonSize.SelectedIndex >= 0 Then g_iParentButtonSize = Integer.Parse(cmbParentButtonSize.Text)
-        If cmbChildButtonSize.SelectedIndex >= 0 Then g_iChildButtonSize = Integer.Parse(cmbChildButtonSize.Text)
+        SaveCatalogueFonts()
         g_bParentButtonFontBold = chkParentButtonFontBold.Checked
         g_bChildButtonFontBold = chkChildButtonFontBold.Checked
-
-        g_DBParameter.SetDBParameter("ParentButtonFont", g_sParentButtonFont, False, False)
-        g_DBParameter.SetDBParameter("ChildButtonFont", g_sChildButtonFont, False, False)
-        g_DBParameter.SetDBParameter("ParentButtonFontSize", g_iParentButtonSize.ToString, False, False)
-        g_DBParameter.SetDBParameter("ChildButtonFontSize", g_iChildButtonSize.ToString, False, False)
         g_DBParameter.SetDBParameter("ParentButtonFontBold", If(g_bParentButtonFontBold, "1", "0"), False, False)
         g_DBParameter.SetDBParameter("ChildButtonFontBold", If(g_bChildButtonFontBold, "1", "0"), False, False)
         m_Parent._LoadTables()
@@ -340,19 +326,40 @@ Partial Public Class frmSetup
     ''' OrderButtonFontBold into both flags): the order list box stores it.
     ''' </summary>
     Private Sub btnApplyOrderFont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnApplyOrderFont.Click
+        SaveOrderFonts()
+        g_bOrderButtonFontBold = chkAllOrderFontBold.Checked
+        g_bOrderDetailButtonFontBold = chkSelectedOrderFontBold.Checked
+        g_DBParameter.SetDBParameter("OrderButtonFontBold", If(g_bOrderButtonFontBold, "1", "0"), False, False)
+        m_Parent.ucAllOrderListControl._Reload()
+    End Sub
+
+    ''' <summary>
+    ''' Stores the catalogue's fonts and sizes chosen (a list left empty keeps its setting).
+    ''' </summary>
+    Private Sub SaveCatalogueFonts()
+        If cmbParentButtonFont.SelectedIndex >= 0 Then g_sParentButtonFont = cmbParentButtonFont.Text
+        If cmbChildButtonFont.SelectedIndex >= 0 Then g_sChildButtonFont = cmbChildButtonFont.Text
+        If cmbParentButtonSize.SelectedIndex >= 0 Then g_iParentButtonSize = Integer.Parse(cmbParentButtonSize.Text)
+        If cmbChildButtonSize.SelectedIndex >= 0 Then g_iChildButtonSize = Integer.Parse(cmbChildButtonSize.Text)
+        g_DBParameter.SetDBParameter("ParentButtonFont", g_sParentButtonFont, False, False)
+        g_DBParameter.SetDBParameter("ChildButtonFont", g_sChildButtonFont, False, False)
+        g_DBParameter.SetDBParameter("ParentButtonFontSize", g_iParentButtonSize.ToString, False, False)
+        g_DBParameter.SetDBParameter("ChildButtonFontSize", g_iChildButtonSize.ToString, False, False)
+    End Sub
+
+    ''' <summary>
+    ''' Stores the order list's and open order's fonts and sizes chosen (a list left empty keeps its
+    ''' setting).
+    ''' </summary>
+    Private Sub SaveOrderFonts()
         If cmbAllOrderFont.SelectedIndex >= 0 Then g_sOrderButtonFont = cmbAllOrderFont.Text
         If cmbSelectedOrderFont.SelectedIndex >= 0 Then g_sOrderDetailButtonFont = cmbSelectedOrderFont.Text
         If cmbAllOrderFontSize.SelectedIndex >= 0 Then g_iOrderButtonSize = Integer.Parse(cmbAllOrderFontSize.Text)
         If cmbSelectedOrderFontSize.SelectedIndex >= 0 Then g_iOrderDetailButtonSize = Integer.Parse(cmbSelectedOrderFontSize.Text)
-        g_bOrderButtonFontBold = chkAllOrderFontBold.Checked
-        g_bOrderDetailButtonFontBold = chkSelectedOrderFontBold.Checked
-
         g_DBParameter.SetDBParameter("OrderButtonFont", g_sOrderButtonFont, False, False)
         g_DBParameter.SetDBParameter("OrdeDetailButtonFont", g_sOrderDetailButtonFont, False, False)
         g_DBParameter.SetDBParameter("OrderButtonFontSize", g_iOrderButtonSize.ToString, False, False)
         g_DBParameter.SetDBParameter("OrderDetailButtonFontSize", g_iOrderDetailButtonSize.ToString, False, False)
-        g_DBParameter.SetDBParameter("OrderButtonFontBold", If(g_bOrderButtonFontBold, "1", "0"), False, False)
-        m_Parent.ucAllOrderListControl._Reload()
     End Sub
 
     ''' <summary>
