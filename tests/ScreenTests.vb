@@ -12,17 +12,18 @@ Imports Xunit
 Public Class ScreenTests
 
     ''' <summary>
-    ''' A metric's row in Setup's Metric list (12 pt cells in a default-height row) and a tax type's row
-    ''' in its list (15.75 pt) draw their names.
+    ''' The first and second row of Setup's Metric list (12 pt cells, the second row's style with
+    ''' padding) and a tax type's row in its list (15.75 pt) draw their names.
     ''' </summary>
     <Fact>
     Public Sub ListRow_DrawsItsText()
         Using s As New BrabeLioSession()
-            s.Execute("INSERT INTO tMetric (Descr) VALUES ('Kilo')")
+            s.Execute("INSERT INTO tMetric (Descr) VALUES ('Kilo'), ('Litre')")
             s.Execute("INSERT INTO tTaxType (Descr, dValue) VALUES ('Zero', 0)")
-            Dim iMetric As Integer = -1, iTaxType As Integer = -1
+            Dim iMetric As Integer = -1, iSecondMetric As Integer = -1, iTaxType As Integer = -1
             s.Answer(Of frmMetric)(Sub(m)
                                        iMetric = DarkPixels(m.grdMetric, "Kilo")
+                                       iSecondMetric = DarkPixels(m.grdMetric, "Litre")
                                        m.Close()
                                    End Sub)
             s.Answer(Of frmTaxType)(Sub(t)
@@ -35,6 +36,7 @@ Public Class ScreenTests
                 Click(frm.btnTaxType)
             End Using
             Assert.True(iMetric > 0, "no text drawn in the metric's row")
+            Assert.True(iSecondMetric > 0, "no text drawn in the second metric's row")
             Assert.True(iTaxType > 0, "no text drawn in the tax type's row")
         End Using
     End Sub

@@ -144,7 +144,7 @@ Public Class clsManageData
     ''' Applies the defined columns to the grid. A defined column the grid lacks (the grid is not
     ''' bound to p_DataSet's table, or does not generate its columns) is added, bound to the field,
     ''' as a check box, image or text column after its type. Columns the grid has but that were not
-    ''' defined stay as they are.
+    ''' defined stay as they are. Rows too low for a cell style with padding are made to hold it.
     ''' </summary>
     Public Sub SetGridVisuals(ByVal grid As DataGridView)
         For Each oCol As clsColumnDef In m_Columns
@@ -174,6 +174,22 @@ Public Class clsManageData
         For Each oCol As clsColumnDef In m_Columns.Where(Function(c) c._iDisplayIndex >= 0).OrderBy(Function(c) c._iDisplayIndex)
             If oCol._iDisplayIndex < grid.Columns.Count Then grid.Columns(oCol._sField).DisplayIndex = oCol._iDisplayIndex
         Next
+
+        ' Mono raises no RowsAdded for bound rows (where the forms set their height): they keep the row
+        ' template's height, and a cell whose font and padding do not fit its row draws no text. A style
+        ' with padding (those without fit the rows their lists have) gets rows that hold its font, the
+        ' padding and 4 px (the row's border and the text's margins); the template keeps that height
+        ' for the rows a sort makes anew.
+        Dim iHeight As Integer = grid.RowTemplate.Height
+        For Each oStyle As DataGridViewCellStyle In {grid.DefaultCellStyle, grid.RowsDefaultCellStyle, grid.AlternatingRowsDefaultCellStyle}
+            If oStyle.Padding.Vertical > 0 Then iHeight = Math.Max(iHeight, If(oStyle.Font, grid.Font).Height + oStyle.Padding.Vertical + 4)
+        Next
+        If iHeight > grid.RowTemplate.Height Then
+            grid.RowTemplate.Height = iHeight
+            For Each r As DataGridViewRow In grid.Rows
+                r.Height = Math.Max(r.Height, iHeight)
+            Next
+        End If
     End Sub
 
     Public Sub Dispose()
