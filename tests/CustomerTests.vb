@@ -94,6 +94,74 @@ Public Class CustomerTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Keys typed as fast as the list's timer ticks: a box erased and typed again with the same
+    ''' first letter lists the rows of what it holds (issue 23): the phone box, and the area box
+    ''' with its own search.
+    ''' </summary>
+    <Fact>
+    Public Sub TypeAhead_SameFirstLetterRetyped_ListsItsRows()
+        Using s As BrabeLioSession = StartShop()
+            AddCustomer(s, "John", "Smith", "5551234", "High Street", 0D)
+            AddCustomer(s, "Anna", "Brown", "5553333", "High Street", 0D)
+            s.Execute("INSERT INTO tArea (Descr) VALUES ('Westminster'), ('Wembley')")
+            NewOrder(s, "Delivery")
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            TypeKeys(uc.txtsPhone, "5551")
+            WaitForItem(uc.lstsPhone, "5551234  John Smith")
+            TypeKeys(uc.txtsPhone, StrDup(4, ControlChars.Back) & "5553")
+            WaitForItem(uc.lstsPhone, "5553333  Anna Brown")
+            Assert.Equal("5553333  Anna Brown", String.Join(";", uc.lstsPhone.Items.Cast(Of String)()))
+
+            TypeKeys(uc.txtAreaID, "Wes")
+            WaitForItem(uc.lstAreaID, "Westminster")
+            TypeKeys(uc.txtAreaID, StrDup(3, ControlChars.Back) & "Wem")
+            WaitForItem(uc.lstAreaID, "Wembley")
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The area box erased, searched empty, and typed again lists each area of the letter once.
+    ''' </summary>
+    <Fact>
+    Public Sub TypeAhead_AreaTypedAgain_ListsEachAreaOnce()
+        Using s As BrabeLioSession = StartShop()
+            s.Execute("INSERT INTO tArea (Descr) VALUES ('Camden'), ('Westminster'), ('Marylebone')")
+            NewOrder(s, "Delivery")
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            TypeKeys(uc.txtAreaID, "Wes")
+            WaitForItem(uc.lstAreaID, "Westminster")
+            TypeKeys(uc.txtAreaID, StrDup(3, ControlChars.Back))
+            Pump(1500)
+            TypeKeys(uc.txtAreaID, "W")
+            Pump(1500)
+            Assert.Equal("Westminster", String.Join(";", uc.lstAreaID.Items.Cast(Of String)()))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' After Clear Customer the phone list shown again for the next key holds no row of the search
+    ''' it dropped, so a click on it at once (before the timer searches) takes no customer.
+    ''' </summary>
+    <Fact>
+    Public Sub ClearCustomer_PhoneListClickedAtOnce_TakesNoDroppedRow()
+        Using s As BrabeLioSession = StartShop()
+            AddCustomer(s, "John", "Smith", "5551234", "High Street", 0D)
+            AddCustomer(s, "Anna", "Brown", "5553333", "High Street", 0D)
+            NewOrder(s, "Delivery")
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            TypeKeys(uc.txtsPhone, "555")
+            WaitForItem(uc.lstsPhone, "5553333  Anna Brown")
+            uc.btnClear.PerformClick()
+            TypeKeys(uc.txtsPhone, "5")
+            ' The row under the click, if the list shows one.
+            uc.lstsPhone.SelectedIndex = uc.lstsPhone.Items.Count - 1
+            Raise(uc.lstsPhone, "OnClick", EventArgs.Empty)
+            Assert.True(IsDBNull(s.Scalar("SELECT CustomerContactID FROM tOrder")))
+            Assert.Equal("", String.Join(";", s.Messages))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub NewCustomer_WithNewStreetAndPostCode_IsSavedWithTheOrder()
         Using s As BrabeLioSession = StartShop()
@@ -485,6 +553,31 @@ Public Class CustomerTests
         txt.SelectionStart = sText.Length
         Raise(txt, "OnKeyUp", New KeyEventArgs(Keys.End))
         Raise(txt, "OnValidated", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Types the keys into the box one by one as the program receives them: each changes the text
+    ''' (ControlChars.Back erases the last character) and raises its key up, with no timer tick
+    ''' between them.
+    ''' </summary>
+    Private Shared Sub TypeKeys(ByVal txt As TextBox, ByVal sKeys As String)
+        txt.Focus()
+        For Each c As Char In sKeys
+            txt.Text = If(c = ControlChars.Back, txt.Text.Substring(0, txt.Text.Length - 1), txt.Text & c)
+            txt.SelectionStart = txt.Text.Length
+            Raise(txt, "OnKeyUp", New KeyEventArgs(If(c = ControlChars.Back, Keys.Back, Keys.None)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lets the windows (and the lists' timer) work for iMs milliseconds.
+    ''' </summary>
+    Private Shared Sub Pump(ByVal iMs As Integer)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < iMs
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
     End Sub
 
     ''' <summary>

@@ -10,8 +10,8 @@ Partial Public Class ucCustomerOrder
     ''' <summary>
     ''' Narrows the area list to names starting with s_sAreaFilter. Only the first letter is
     ''' queried; longer filters are matched in memory. For example, "Ab" loads every area starting
-    ''' with "A" and keeps those starting with "AB". With recompute off, the new filter must extend
-    ''' the previous one, because matches are only ever removed.
+    ''' with "A" and keeps those starting with "AB". A filter that does not extend the one the list
+    ''' was last found for (s_sAreaRead) is recomputed, because narrowing only ever removes matches.
     ''' </summary>
     Public Shared Sub s_FillAreaListBox()
         Dim iFilter As Integer
@@ -28,7 +28,7 @@ Partial Public Class ucCustomerOrder
             ' Read the shared filter and flag once so the whole pass works from a single
             ' consistent value.
             sPreviousFilter = s_sAreaFilter
-            bRecompute = s_bAreaRecompute
+            bRecompute = s_bAreaRecompute OrElse Not sPreviousFilter.StartsWith(If(s_sAreaRead, ""), StringComparison.OrdinalIgnoreCase)
 
             ' A Nothing filter throws here. The Catch swallows it and the lists stay as they were.
             iFilter = sPreviousFilter.Length
@@ -40,7 +40,7 @@ Partial Public Class ucCustomerOrder
             End If
 
             'fill buffer with complete list
-            If sPreviousFilter.Length = 1 AndAlso bRecompute = False OrElse (sPreviousFilter.Length > 0 AndAlso (s_AreaBuffer.Count = 0 OrElse sPreviousFilter.Substring(0, 1) <> s_sAreaRead)) Then
+            If sPreviousFilter.Length = 1 AndAlso bRecompute = False OrElse (sPreviousFilter.Length > 0 AndAlso (s_AreaBuffer.Count = 0 OrElse sPreviousFilter.Substring(0, 1) <> Strings.Left(s_sAreaRead, 1))) Then
                 ' Runs when the first letter was typed without recompute, or when the buffer is
                 ' empty or was read for another first letter under a nonempty filter. AndAlso
                 ' binds tighter than OrElse in the test above.
@@ -59,9 +59,10 @@ Partial Public Class ucCustomerOrder
                          " AND IsDeleted = 0  " &
                          "  ORDER BY tArea.Descr  "
                 oData._AddTable(sCmd, "tArea", "ID")
-                ' Drop the previous letter's rows so the buffer holds only the current letter.
+                ' Drop the previous letter's rows so the buffer and the list hold only the current
+                ' letter.
                 s_AreaBuffer.Clear()
-                s_sAreaRead = sPreviousFilter.Substring(0, 1)
+                s_AreaFiltered.Clear()
 
                 For Each oRow In oData._DataSet.Tables(0).Rows
                     oAreaItem = New clsAreaItem(oRow("ID"), _
@@ -128,6 +129,7 @@ Partial Public Class ucCustomerOrder
                     Loop
                 End If
             End If
+            s_sAreaRead = sPreviousFilter
         Catch ex As Exception
         Finally
             ' Always signals completion, even after an exception or an abort.

@@ -41,7 +41,8 @@ Partial Public Class ucCustomerOrder
 
     ''' <summary>
     ''' Clears the customer, contact, address and fee values before another order or customer is
-    ''' loaded. _OrderID, _CustomerID and the customer-only flag are set by the caller and kept.
+    ''' loaded, and the suggestion lists' rows, whose found items _ResetStatic dropped. _OrderID,
+    ''' _CustomerID and the customer-only flag are set by the caller and kept.
     ''' </summary>
     Private Sub ResetVariables()
         _CurrentCustomerContactID = 0
@@ -69,6 +70,11 @@ Partial Public Class ucCustomerOrder
         m_PrevStreetNameText = ""
         m_PrevPostcodeText = ""
         m_PrevAreaText = ""
+        lstsPhone.Items.Clear()
+        lstFullName.Items.Clear()
+        lstStreetID.Items.Clear()
+        lstPostCodeID.Items.Clear()
+        lstAreaID.Items.Clear()
     End Sub
 
     ''' <summary>

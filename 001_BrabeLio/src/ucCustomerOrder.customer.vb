@@ -14,7 +14,8 @@ Partial Public Class ucCustomerOrder
     Private m_FillingListBox As ListBox = Nothing
 
     ''' <summary>
-    ''' The first letter each list's rows (its buffer) were read for.
+    ''' The text each list's filtered rows were last found for; its first letter is the one the
+    ''' buffer was read for.
     ''' </summary>
     Private Shared s_sPhoneRead, s_sFullNameRead, s_sStreetRead, s_sPostCodeRead, s_sAreaRead As String
 
@@ -124,10 +125,11 @@ Partial Public Class ucCustomerOrder
 
     ''' <summary>
     ''' Narrows one list the way s_FillAreaListBox does: the rows starting with the first character
-    ''' are read into lBuffer when that character is typed, when it differs from sRead (the one the
-    ''' rows were read for) or when the buffer is empty; a recompute (shorter text, or a fresh read)
-    ''' filters the buffer again, a longer text only removes items from lFiltered into lToRemove.
-    ''' bAbort stops at once (an item was picked).
+    ''' are read into lBuffer when that character is typed, when it differs from the first of sRead
+    ''' (the text lFiltered was found for) or when the buffer is empty; a recompute (a text that
+    ''' does not go on from sRead, or a fresh read) filters the buffer again, a text that goes on
+    ''' from sRead only removes items from lFiltered into lToRemove. bAbort stops at once (an item
+    ''' was picked).
     ''' </summary>
     Private Shared Sub s_NarrowList(Of T)(ByVal sFilter As String, ByVal bRecompute As Boolean,
                                         ByRef lBuffer As List(Of T), ByRef lFiltered As List(Of T), ByRef lToRemove As List(Of T), ByRef sRead As String,
@@ -140,16 +142,16 @@ Partial Public Class ucCustomerOrder
         End If
         If sFilter.Length = 0 Then
             lFiltered.Clear()
+            sRead = ""
             Exit Sub
         End If
 
-        If sFilter.Length = 1 OrElse lBuffer.Count = 0 OrElse sFilter.Substring(0, 1) <> sRead Then
-            sRead = sFilter.Substring(0, 1)
-            lBuffer = fLoad(sRead & "%")
+        If sFilter.Length = 1 OrElse lBuffer.Count = 0 OrElse sFilter.Substring(0, 1) <> Strings.Left(sRead, 1) Then
+            lBuffer = fLoad(sFilter.Substring(0, 1) & "%")
             bRecompute = True
         End If
 
-        If bRecompute Then
+        If bRecompute OrElse Not sFilter.StartsWith(sRead, StringComparison.OrdinalIgnoreCase) Then
             lFiltered.Clear()
             lToRemove.Clear()
             For Each oItem As T In lBuffer
@@ -167,6 +169,7 @@ Partial Public Class ucCustomerOrder
                 End If
             Loop
         End If
+        sRead = sFilter
     End Sub
 
     ''' <summary>
