@@ -30,7 +30,7 @@ Partial Public Class ucCustomerOrder
             sPreviousFilter = s_sAreaFilter
             bRecompute = s_bAreaRecompute OrElse Not sPreviousFilter.StartsWith(If(s_sAreaRead, ""), StringComparison.OrdinalIgnoreCase)
 
-            ' A Nothing filter throws here. The Catch swallows it and the lists stay as they were.
+            ' A Nothing filter throws above. The Catch swallows it and the lists stay as they were.
             iFilter = sPreviousFilter.Length
             sFilterUpper = sPreviousFilter.ToUpper
             If s_AreaBuffer Is Nothing Then
