@@ -331,22 +331,30 @@ Public Class OrderTests
     <Fact>
     Public Sub StandingDiscount_TakesItsPercentOffTheLinePrice()
         Using s As BrabeLioSession = StartShop()
-            s.Execute("INSERT INTO tCustomer (Descr, CustomerDiscountID) VALUES ('John Smith', 10)")
-            s.Execute("INSERT INTO tCustomerContact (CustomerID, sName, sLastName, sPhone, IsDefault, sApartment, sBell) SELECT ID, 'John', 'Smith', '5551234', 1, '', '' FROM tCustomer WHERE Descr = 'John Smith'")
             NewOrder(s, "Take Away")
             s.Answer(Of frmSelectVariation)(Sub(frm) ClickText(frm, "Small (8.00)"))
             Food(s, "Napoli").PerformClick()
-
-            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
-            uc.txtsPhone.Text = "555"
-            Raise(uc.txtsPhone, "OnKeyUp", New KeyEventArgs(Keys.End))
-            WaitFor(Function() uc.lstsPhone.Items.Count > 0)
-            s.Answer(Of frmSelectDiscount)(Sub(frm) frm.btnDiscount.PerformClick())
-            uc.lstsPhone.SelectedIndex = 0
-            Raise(uc.lstsPhone, "OnClick", EventArgs.Empty)
+            PickDiscountCustomer(s)
 
             Assert.Equal("", String.Join(";", s.Messages))
             Assert.Equal("7.20|1.20|Small|0", Lines(s))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A food added from the catalogue after the standing discount is applied gets it too: 10%
+    ''' off the Cola at 2.00 is 1.80.
+    ''' </summary>
+    <Fact>
+    Public Sub StandingDiscount_FoodAddedAfterwards_GetsIt()
+        Using s As BrabeLioSession = StartShop()
+            NewOrder(s, "Take Away")
+            PickDiscountCustomer(s)
+            Food(s, "Cola").PerformClick()
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("1.80|0.30|Can|0", Lines(s))
+            Assert.Equal("1.80 -10%", s.Main.ucOneOrderControl.lblTotal.Text)
         End Using
     End Sub
 
@@ -523,6 +531,52 @@ Public Class OrderTests
     End Sub
 
     ''' <summary>
+    ''' A delivery order in Preparing set delivered from the order list takes the buttons' two
+    ''' steps (out for delivery, delivered): its kitchen queue rows are finished.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderList_DeliveredFromPreparing_TakesTheButtonsSteps()
+        Using s As BrabeLioSession = StartShop("PrintAfterStartPreparing", "0", "PrintAfterOutForDelivery", "0")
+            Dim OrderID As Decimal = AddOrder(s, "Delivery")
+            Dim list As clsOrderList = s.Main.ucAllOrderListControl._OrderList
+            list._RefreshList(True)
+            list._GetItemByID(OrderID).PerformClick()
+            s.Main.btnComplete.PerformClick()
+            s.Main.TabControl1.SelectedIndex = 0
+            s.Answer(Of frmSelectOrderStatus)(Sub(frm) ClickText(frm, "Delivered"))
+            list._GetItemByID(OrderID)._StatusButton.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("5|2", s.Scalar("SELECT CAST(iStatus AS VARCHAR(5)) + '|' + CAST((SELECT MIN(iStatus) FROM tKitchenQueue) AS VARCHAR(5)) FROM tOrder"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The order list's font, size and bold chosen in Setup (Size Settings, All Order Font) are
+    ''' the order buttons' after Apply.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderList_TakesTheOrderFontOfSetup()
+        Using s As BrabeLioSession = StartShop()
+            Dim OrderID As Decimal = AddOrder(s, "Take Away")
+            s.Main.ucAllOrderListControl._OrderList._RefreshList(True)
+            Using frm As New frmSetup(s.Main)
+                frm.Show()
+                frm.TabControl1.SelectedTab = frm.TabPage3
+                Application.DoEvents()
+                frm.cmbAllOrderFont.SelectedItem = "Courier New"
+                frm.cmbAllOrderFontSize.SelectedItem = "14"
+                frm.chkAllOrderFontBold.Checked = False
+                frm.btnApplyOrderFont.PerformClick()
+            End Using
+
+            Dim f As Font = s.Main.ucAllOrderListControl._OrderList._GetItemByID(OrderID).Font
+            Assert.Equal("Courier New|14|False", f.OriginalFontName & "|" & f.Size & "|" & f.Bold)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A counter order (of the general customer) sent to the kitchen shows in the kitchen queue tab, which its timer fills;
     ''' the cook starts and completes the dish in frmKitchenQueue (Stop and Complete wait for the
     ''' start), and the finished dish then shows only with the inactive ones.
@@ -657,6 +711,22 @@ Public Class OrderTests
         If s.Execute("UPDATE tParameter SET ParamValue = @p1 WHERE ParamName = @p0", sName, sValue) = 0 Then
             s.Execute("INSERT INTO tParameter (ParamName, ParamValue, ValueType) VALUES (@p0, @p1, 2)", sName, sValue)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Picks John Smith, a customer with a standing discount of 10%, for the order by his phone,
+    ''' the discount taken.
+    ''' </summary>
+    Private Shared Sub PickDiscountCustomer(ByVal s As BrabeLioSession)
+        s.Execute("INSERT INTO tCustomer (Descr, CustomerDiscountID) VALUES ('John Smith', 10)")
+        s.Execute("INSERT INTO tCustomerContact (CustomerID, sName, sLastName, sPhone, IsDefault, sApartment, sBell) SELECT ID, 'John', 'Smith', '5551234', 1, '', '' FROM tCustomer WHERE Descr = 'John Smith'")
+        Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+        uc.txtsPhone.Text = "555"
+        Raise(uc.txtsPhone, "OnKeyUp", New KeyEventArgs(Keys.End))
+        WaitFor(Function() uc.lstsPhone.Items.Count > 0)
+        s.Answer(Of frmSelectDiscount)(Sub(frm) frm.btnDiscount.PerformClick())
+        uc.lstsPhone.SelectedIndex = 0
+        Raise(uc.lstsPhone, "OnClick", EventArgs.Empty)
     End Sub
 
     ''' <summary>

@@ -248,6 +248,11 @@ Public Class clsOrderList
         NewItem._Descr = NewItem._OrderNo.ToString("####0") & "  " & NewItem._dtTime.ToString("HH:mm") & "  " & sWho & "  (" & NewItem._Total.ToString("0.00") & ")"
         NewItem.TextAlign = _TextAlign
         NewItem.FlatStyle = FlatStyle.Flat
+        If g_bOrderButtonFontBold = True Then
+            NewItem.Font = New Font(g_sOrderButtonFont, g_iOrderButtonSize, FontStyle.Bold)
+        Else
+            NewItem.Font = New Font(g_sOrderButtonFont, g_iOrderButtonSize, FontStyle.Regular)
+        End If
 
         Dim StatusButton As New ucItemOrderStatus
         StatusButton._TabIndex = _ParentTabIndex + (iCount + 1) * 2 + 1

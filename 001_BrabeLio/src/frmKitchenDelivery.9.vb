@@ -310,25 +310,29 @@ Partial Public Class frmKitchenDelivery
     End Sub
 
     ''' <summary>
-    ''' A status picked from the order list (frmSelectOrderStatus) that a status button of the order
-    ''' leads to is made by that button (ExecuteButtonCommand, with its kitchen, stock, printing and
-    ''' web steps) on the order, then the order shown before is shown again. Any other status is
-    ''' written to the order, the list is refreshed and, when it is the order shown, the panels are
-    ''' reloaded.
+    ''' A status picked from the order list (frmSelectOrderStatus) that the status buttons of the
+    ''' order lead to, in one step or more, is made by those buttons in turn (ExecuteButtonCommand,
+    ''' with their kitchen, stock, printing and web steps) on the order, then the order shown before
+    ''' is shown again; a step refused stops there. Any other status is written to the order, the
+    ''' list is refreshed and, when it is the order shown, the panels are reloaded.
     ''' </summary>
     Public Sub _ChangeOrderStatus(ByVal StatusItem As ucItemOrderStatus, ByVal iStatus As Decimal)
         Try
             Dim OrderItem As ucItemOrder = StatusItem._OrderButton
             Dim OrderID As Decimal = OrderItem._ID
-            For Each iMode As enumExecuteButtonCommand In {enumExecuteButtonCommand.Button1, enumExecuteButtonCommand.Button2, enumExecuteButtonCommand.Button3}
-                If GetNewOrderStatusPerButton(iMode, OrderItem._iStatus, OrderItem._iOrderDestination) = iStatus Then
-                    Dim ShownID As Decimal = If(_CurrentOrderItem Is Nothing, 0D, _CurrentOrderItem._ID)
-                    _SetOneOrderControls(OrderItem, True)
-                    If _CurrentOrderItem Is OrderItem Then ExecuteButtonCommand(iMode)
-                    _SetOneOrderControls(ucAllOrderListControl._OrderList._GetItemByID(ShownID), True)
-                    Exit Sub
-                End If
-            Next
+            Dim lSteps As List(Of enumExecuteButtonCommand) = GetButtonSteps(CType(OrderItem._iStatus, enumOrderStatus), CType(iStatus, enumOrderStatus), OrderItem._iOrderDestination)
+            If lSteps IsNot Nothing Then
+                Dim ShownID As Decimal = If(_CurrentOrderItem Is Nothing, 0D, _CurrentOrderItem._ID)
+                _SetOneOrderControls(OrderItem, True)
+                For Each iMode As enumExecuteButtonCommand In lSteps
+                    If _CurrentOrderItem Is Nothing OrElse _CurrentOrderItem._ID <> OrderID Then Exit For
+                    Dim iBefore As Integer = _CurrentOrderItem._iStatus
+                    ExecuteButtonCommand(iMode)
+                    If _CurrentOrderItem IsNot Nothing AndAlso _CurrentOrderItem._iStatus = iBefore Then Exit For
+                Next
+                _SetOneOrderControls(ucAllOrderListControl._OrderList._GetItemByID(ShownID), True)
+                Exit Sub
+            End If
             ' The accept time is stamped when a new order moves on to a working status.
             Dim bAccept As Boolean = OrderItem._iStatus = enumOrderStatus.NewOrder AndAlso iStatus <> enumOrderStatus.NewOrder AndAlso iStatus <> enumOrderStatus.Voided
 
@@ -341,6 +345,27 @@ Partial Public Class frmKitchenDelivery
             g_ErrorMessage("changing order status", ex.Message, "Attention", False)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The status buttons to press in turn to take an order of this destination from one status
+    ''' to another, the fewest (GetNewOrderStatusPerButton step by step, breadth first); Nothing
+    ''' when no buttons lead there.
+    ''' </summary>
+    Private Function GetButtonSteps(ByVal FromStatus As enumOrderStatus, ByVal ToStatus As enumOrderStatus, ByVal iOrderDestination As enumOrderDestination) As List(Of enumExecuteButtonCommand)
+        Dim Steps As New Dictionary(Of enumOrderStatus, List(Of enumExecuteButtonCommand)) From {{FromStatus, New List(Of enumExecuteButtonCommand)}}
+        Dim NextStatuses As New Queue(Of enumOrderStatus)({FromStatus})
+        While NextStatuses.Count > 0
+            Dim Status As enumOrderStatus = NextStatuses.Dequeue()
+            For Each iMode As enumExecuteButtonCommand In {enumExecuteButtonCommand.Button1, enumExecuteButtonCommand.Button2, enumExecuteButtonCommand.Button3}
+                Dim NewStatus As enumOrderStatus = GetNewOrderStatusPerButton(iMode, Status, iOrderDestination)
+                If NewStatus = enumOrderStatus.Unknown OrElse Steps.ContainsKey(NewStatus) Then Continue For
+                Steps(NewStatus) = New List(Of enumExecuteButtonCommand)(Steps(Status)) From {iMode}
+                If NewStatus = ToStatus Then Return Steps(NewStatus)
+                NextStatuses.Enqueue(NewStatus)
+            Next
+        End While
+        Return Nothing
+    End Function
 
     ''' <summary>
     ''' An order clicked in the order list becomes the current order.
@@ -383,6 +408,7 @@ Partial Public Class frmKitchenDelivery
                     dc.SubmitChanges()
                 End If
             Next
+            If FirstItem IsNot Nothing AndAlso ucOneOrderControl._dDiscount > 0 Then ucOneOrderControl._RecomputeDiscountOnOrderItems(FirstItem._ID)
 
             ucOneOrderControl._ReLoadOneOrder(True)
             _RefreshLabelControl()
@@ -427,6 +453,8 @@ Partial Public Class frmKitchenDelivery
                 Item = ucOneOrderControl._Add_CreateItem(Button, Variation)
             End If
             If Item Is Nothing Then Exit Sub
+            ' The order's standing discount is taken off the new line, as frmOrderHistory does.
+            If ucOneOrderControl._dDiscount > 0 Then ucOneOrderControl._RecomputeDiscountOnOrderItems(Item._ID)
 
             If Not g_bOnAddingFood_DoNotEditItem OrElse Button._HasForceQuestionedToppings Then
                 ucOneOrderControl._ItemPurchasedList._ucItemPurchased_Click(Item, Nothing)
