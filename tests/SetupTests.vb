@@ -299,6 +299,25 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
+    ''' Clear Receipt Folder also moves the receipts the program writes there (g_FileToASCII names
+    ''' them .TXT), which on Linux "*.txt" alone does not find (issue 25).
+    ''' </summary>
+    <Fact>
+    Public Sub ClearReceiptFolder_MovesTheProgramsOwnReceipts()
+        Dim sFolder As String = Path.Combine(Path.GetTempPath(), "receipts" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(sFolder)
+        File.WriteAllText(Path.Combine(sFolder, "receipt"), "receipt")
+        Using s As New BrabeLioSession()
+            Assert.True(g_FileToASCII(Path.Combine(sFolder, "receipt")))
+            s.Execute("UPDATE tParameter SET ParamValue = @p0 WHERE ParamName = 'sRegisterMachinePrintingFolder'", sFolder)
+            s.Main.btnUtil.PerformClick()
+            s.Main._UtilForm.btnClearReceiptFolder.PerformClick()
+        End Using
+        Assert.True(File.Exists(Path.Combine(sFolder, "binfolder", "receipt.TXT")))
+        Directory.Delete(sFolder, True)
+    End Sub
+
+    ''' <summary>
     ''' Tax Types and Tax Tables: a type with its value, a table holding it; a second type of the
     ''' same name is refused.
     ''' </summary>
@@ -618,6 +637,39 @@ Public Class SetupTests
             Click(frm.btnUser)
             frm.Close()
             Assert.Equal(1, CInt(s.Scalar("SELECT iLevel FROM tUserRight WHERE UserID = @p0 AND iRightType = 1", UserID)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A user added in Setup, given the setup right there, works at once: picked with Util, Select
+    ''' User, the Util bar opens for him with Setup open to him, without a restart (issue 25).
+    ''' </summary>
+    <Fact>
+    Public Sub Users_ANewUserWorksAtOnceWithTheRightsGiven()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmUser)(Sub(t)
+                                     t.btnAdd.PerformClick()
+                                     t.txtUserName.Text = "Maria"
+                                     t.txtsIDPassword.Text = "123"
+                                     t.btnSave.PerformClick()
+                                     SelectRow(t.grdUser, "UserName", "Maria")
+                                     AnswerNested(Of frmUserRight)(Sub(r)
+                                                                   r.chkAllowSetupAccess.Checked = True
+                                                                   r.btnSave.PerformClick()
+                                                                   r.btnClose.PerformClick()
+                                                               End Sub)
+                                     t.btnUserRights.PerformClick()
+                                     t.btnClose.PerformClick()
+                                 End Sub)
+            Click(frm.btnUser)
+            frm.Close()
+            s.Main.btnUtil.PerformClick()
+            s.Answer(Of frmPasswordSelectUser)(Sub(f) BrabeLioSession.TypeCode(f, "123"))
+            s.Main._UtilForm.btnSelectUser.PerformClick()
+            s.Main.btnUtil.PerformClick()
+            Assert.True(s.Main._UtilForm.Visible)
+            Assert.True(s.Main._UtilForm.btnSetup.Enabled)
         End Using
     End Sub
 

@@ -224,7 +224,11 @@ Partial Public Class frmKitchenDelivery
     End Sub
 
 
-    Private Sub LoadUsers()
+    ''' <summary>
+    ''' Reads the users and their rights into g_UserArray: at the start, and again after Setup's
+    ''' Users (with its rights) closes.
+    ''' </summary>
+    Friend Sub LoadUsers()
 
 
         Try

@@ -530,6 +530,7 @@ Partial Public Class frmSetup
     Private Sub btnUser_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUser.Click
         Dim frm As New frmUser
         frm.ShowDialog()
+        m_Parent.LoadUsers()
     End Sub
 
     Private Sub btnOrders_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOrders.Click

@@ -127,8 +127,10 @@ Public Class frmUtil
                             ' Only the top level is searched, so files already in binfolder are
                             ' not picked up again. If a file with the same name is already
                             ' archived, MoveFile throws. The Catch reports it and the remaining
-                            ' files stay where they are.
-                            For Each foundFile As String In My.Computer.FileSystem.GetFiles(sourceFolder, FileIO.SearchOption.SearchTopLevelOnly, "*.txt")
+                            ' files stay where they are. The receipts g_FileToASCII writes end in
+                            ' .TXT, which "*.txt" misses where names match by case; a file both
+                            ' patterns find is listed once.
+                            For Each foundFile As String In My.Computer.FileSystem.GetFiles(sourceFolder, FileIO.SearchOption.SearchTopLevelOnly, "*.txt", "*.TXT")
                                 Dim strippedFilename As String
                                 strippedFilename = System.IO.Path.GetFileName(foundFile)
                                 My.Computer.FileSystem.MoveFile(foundFile, receiptText & "\" & strippedFilename)
