@@ -62,7 +62,9 @@ Public Class frmSelectPricePOS
             m_Keyboard.Close()
             m_Keyboard.Dispose()
         End If
-        If m_frm IsNot Nothing Then m_frm.Close()
+        ' Disposed, not closed: Mono closes no window while a modal form (this one) is active, and
+        ' the keypad stayed open after its dialog.
+        If m_frm IsNot Nothing Then m_frm.Dispose()
 
     End Sub
 

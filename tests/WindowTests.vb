@@ -1,0 +1,29 @@
+Imports BrabeLio
+Imports Xunit
+
+''' <summary>
+''' Windows that open over the main window (issue 21). Which window a window manager keeps on top is
+''' checked by hand from the README's start; here, what the program's own code decides.
+''' </summary>
+<Collection("Forms")>
+Public Class WindowTests
+
+    ''' <summary>
+    ''' The floating keypad goes with its price dialog: a keypad left open lay, disabled, over the next
+    ''' dialog's keypad.
+    ''' </summary>
+    <Fact>
+    Public Sub Keypad_ClosesWithItsPriceDialog()
+        Using s As New BrabeLioSession()
+            Dim kb As frmFloatKeyboard = Nothing
+            s.Answer(Of frmSelectPricePOS)(Sub(p)
+                                               kb = p.OwnedForms.OfType(Of frmFloatKeyboard)().Single()
+                                               p.btnCancel.PerformClick()
+                                           End Sub)
+            Using frm As New frmSelectPricePOS("Select Value")
+                frm.ShowDialog()
+                Assert.False(kb.Visible)
+            End Using
+        End Using
+    End Sub
+End Class
