@@ -132,9 +132,9 @@ Public Class CustomerTests
             TypeKeys(uc.txtAreaID, "Wes")
             WaitForItem(uc.lstAreaID, "Westminster")
             TypeKeys(uc.txtAreaID, StrDup(3, ControlChars.Back))
-            Pump(1500)
+            ScreenTests.Pump(1500)
             TypeKeys(uc.txtAreaID, "W")
-            Pump(1500)
+            ScreenTests.Pump(1500)
             Assert.Equal("Westminster", String.Join(";", uc.lstAreaID.Items.Cast(Of String)()))
         End Using
     End Sub
@@ -567,17 +567,6 @@ Public Class CustomerTests
             txt.SelectionStart = txt.Text.Length
             Raise(txt, "OnKeyUp", New KeyEventArgs(If(c = ControlChars.Back, Keys.Back, Keys.None)))
         Next
-    End Sub
-
-    ''' <summary>
-    ''' Lets the windows (and the lists' timer) work for iMs milliseconds.
-    ''' </summary>
-    Private Shared Sub Pump(ByVal iMs As Integer)
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        While sw.ElapsedMilliseconds < iMs
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
     End Sub
 
     ''' <summary>

@@ -204,7 +204,7 @@ Public Class ScreenTests
     ''' <summary>
     ''' Lets the windows work for iMs milliseconds.
     ''' </summary>
-    Private Shared Sub Pump(ByVal iMs As Integer)
+    Friend Shared Sub Pump(ByVal iMs As Integer)
         Dim sw As Stopwatch = Stopwatch.StartNew()
         While sw.ElapsedMilliseconds < iMs
             Application.DoEvents()

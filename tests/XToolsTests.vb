@@ -115,10 +115,7 @@ Public Class PrintPreviewMulty20Tests
                     ctl.StartPage = iPage - 1
                     ctl.Refresh()
                     ' The X server shows the page a moment later than Refresh returns.
-                    Dim swPaint As Stopwatch = Stopwatch.StartNew()
-                    While swPaint.ElapsedMilliseconds < 300
-                        Application.DoEvents()
-                    End While
+                    ScreenTests.Pump(300)
                     Dim rct As Rectangle = ctl.RectangleToScreen(ctl.ClientRectangle)
                     lstShown.Add(New Bitmap(rct.Width, rct.Height))
                     Graphics.FromImage(lstShown.Last()).CopyFromScreen(rct.Location, Point.Empty, rct.Size)
