@@ -515,18 +515,7 @@ Public Class OrderTests
     <Fact>
     Public Sub OrderList_CompletedFromTheList_FinishesTheKitchenQueue()
         Using s As BrabeLioSession = StartShop("PrintAfterStartPreparing", "0")
-            Dim OrderID As Decimal = AddOrder(s, "Take Away")
-            Dim list As clsOrderList = s.Main.ucAllOrderListControl._OrderList
-            list._RefreshList(True)
-            list._GetItemByID(OrderID).PerformClick()
-            s.Main.btnComplete.PerformClick()
-            s.Main.TabControl1.SelectedIndex = 0
-            s.Answer(Of frmSelectOrderStatus)(Sub(frm) ClickText(frm, "Completed"))
-            list._GetItemByID(OrderID)._StatusButton.PerformClick()
-            Application.DoEvents()
-
-            Assert.Equal("", String.Join(";", s.Messages))
-            Assert.Equal("5|2", s.Scalar("SELECT CAST(iStatus AS VARCHAR(5)) + '|' + CAST((SELECT MIN(iStatus) FROM tKitchenQueue) AS VARCHAR(5)) FROM tOrder"))
+            Assert.Equal("5|2", SentToTheKitchenThenSetFromTheList(s, "Take Away", "Completed"))
         End Using
     End Sub
 
@@ -537,20 +526,28 @@ Public Class OrderTests
     <Fact>
     Public Sub OrderList_DeliveredFromPreparing_TakesTheButtonsSteps()
         Using s As BrabeLioSession = StartShop("PrintAfterStartPreparing", "0", "PrintAfterOutForDelivery", "0")
-            Dim OrderID As Decimal = AddOrder(s, "Delivery")
-            Dim list As clsOrderList = s.Main.ucAllOrderListControl._OrderList
-            list._RefreshList(True)
-            list._GetItemByID(OrderID).PerformClick()
-            s.Main.btnComplete.PerformClick()
-            s.Main.TabControl1.SelectedIndex = 0
-            s.Answer(Of frmSelectOrderStatus)(Sub(frm) ClickText(frm, "Delivered"))
-            list._GetItemByID(OrderID)._StatusButton.PerformClick()
-            Application.DoEvents()
-
-            Assert.Equal("", String.Join(";", s.Messages))
-            Assert.Equal("5|2", s.Scalar("SELECT CAST(iStatus AS VARCHAR(5)) + '|' + CAST((SELECT MIN(iStatus) FROM tKitchenQueue) AS VARCHAR(5)) FROM tOrder"))
+            Assert.Equal("5|2", SentToTheKitchenThenSetFromTheList(s, "Delivery", "Delivered"))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' An order of this type sent to the kitchen (Start Preparing), then given this status from
+    ''' the order list's status button; no message shown. Returns the order's status and its
+    ''' kitchen queue rows' lowest status ("5|2").
+    ''' </summary>
+    Private Shared Function SentToTheKitchenThenSetFromTheList(ByVal s As BrabeLioSession, ByVal sOrderType As String, ByVal sStatus As String) As String
+        Dim OrderID As Decimal = AddOrder(s, sOrderType)
+        Dim list As clsOrderList = s.Main.ucAllOrderListControl._OrderList
+        list._RefreshList(True)
+        list._GetItemByID(OrderID).PerformClick()
+        s.Main.btnComplete.PerformClick()
+        s.Main.TabControl1.SelectedIndex = 0
+        s.Answer(Of frmSelectOrderStatus)(Sub(frm) ClickText(frm, sStatus))
+        list._GetItemByID(OrderID)._StatusButton.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("", String.Join(";", s.Messages))
+        Return s.Scalar("SELECT CAST(iStatus AS VARCHAR(5)) + '|' + CAST((SELECT MIN(iStatus) FROM tKitchenQueue) AS VARCHAR(5)) FROM tOrder")
+    End Function
 
     ''' <summary>
     ''' The order list's font, size and bold chosen in Setup (Size Settings, All Order Font) are
