@@ -545,6 +545,43 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
+    ''' The picture picked for a footer Image item (Footer Lines, Data) shows in the Footer Image
+    ''' window, and again when Footer Lines is opened anew on the saved item.
+    ''' </summary>
+    <Fact>
+    Public Sub FooterImage_ShowsThePicture()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "footer" & s_Random.Next().ToString & ".jpg")
+        Using bmp As New Drawing.Bitmap(8, 8)
+            bmp.Save(sFile, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Try
+            Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
+                s.Execute("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 3, 1, 1, 0, 0, 0)")
+                Dim lShown As New List(Of Boolean)
+                ClickInSetup(s, Sub(frmS)
+                                    For Each bPick As Boolean In {True, False}
+                                        s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
+                                                                                                                s.Answer(Of frmWebFooterImage)(Sub(i) i.BeginInvoke(New Action(Sub()
+                                                                                                                                                                                     If bPick Then i.btnPicture.PerformClick()
+                                                                                                                                                                                     lShown.Add(i.pbFoodPicture.Image IsNot Nothing)
+                                                                                                                                                                                     i.btnClose.PerformClick()
+                                                                                                                                                                                 End Sub)))
+                                                                                                                frm.btnsData.PerformClick()
+                                                                                                                If bPick Then frm.btnSave.PerformClick()
+                                                                                                                frm.btnClose.PerformClick()
+                                                                                                            End Sub)))
+                                        Press(frmS.btnFooterLines)
+                                    Next
+                                End Sub)
+
+                Assert.Equal({True, True}, lShown.ToArray)
+            End Using
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' An accepted web order moved to another store (Move Order To Store), store number 8, which the
     ''' picker once ignored: the shop hands it to that store and the order leaves this one.
     ''' </summary>

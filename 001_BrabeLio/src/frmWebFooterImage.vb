@@ -37,6 +37,8 @@ Public Class frmWebFooterImage
         ' language entries apply.
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
         g_cLanguage._ProcessForm(Me)
+        ' The img folder must exist before ShowPic writes its preview file into it.
+        IO.Directory.CreateDirectory(Application.StartupPath & "\img")
         ' Each call builds a new name from the current time, and ShowPic deletes the previous temp
         ' file before writing this one.
         ShowPic(Application.StartupPath & "\img\temp_" & DateAndTime.Now.ToString("yy_MM_dd_HH_mm_sss") & ".jpg")
@@ -150,9 +152,9 @@ out:
             swImage.BaseStream.Write(ldata, 0, ldata.Length)
 
             swImage.Close()
-            ' Image.FromFile keeps the file locked until the image is disposed, so the old image
-            ' is released at the top of ShowPic before its file is deleted.
-            pbFoodPicture.Image = Image.FromFile(sFileName)
+            ' The picture is shown from its bytes (a path with backslashes cannot be opened by
+            ' Mono's GDI+).
+            pbFoodPicture.Image = Image.FromStream(New IO.MemoryStream(ldata))
             m_FoodPictureFileName = sFileName
         Catch ex As Exception
             Dim ii As Integer = 0

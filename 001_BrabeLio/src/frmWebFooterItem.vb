@@ -89,8 +89,9 @@ Public Class frmWebFooterItem
                     txtiHeight.Text = g_GetFieldText(row.Cells("iHeight").Value, "")
                     m_SelectedID = g_GetFieldDecimal(row.Cells("ID").Value)
                     ' m_sData holds the item's content as stored. Save writes it back unchanged
-                    ' unless the data editor replaced it or the type was changed.
-                    m_sData = row.Cells("sData").Value
+                    ' unless the data editor replaced it or the type was changed. It is read from the
+                    ' bound row: Mono makes no grid column for the bytes until SetGridVisuals.
+                    m_sData = CType(row.DataBoundItem, DataRowView)("sData")
 
                     m_bInitControls = False
 
