@@ -531,6 +531,30 @@ Public Class OrderTests
     End Sub
 
     ''' <summary>
+    ''' A delivery order's status picker lists the delivery statuses in their order, and its third,
+    ''' On Hold, picked there is made by the order's On Hold button: status 2.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderList_DeliveryPicker_ListsTheStatusesAndSetsOnHold()
+        Using s As BrabeLioSession = StartShop()
+            Dim OrderID As Decimal = AddOrder(s, "Delivery")
+            Dim list As clsOrderList = s.Main.ucAllOrderListControl._OrderList
+            list._RefreshList(True)
+            Dim sNames As String = ""
+            s.Answer(Of frmSelectOrderStatus)(Sub(frm)
+                                                  sNames = String.Join(",", frm._Children.Select(Function(c) c._Descr))
+                                                  frm._Children(2).PerformClick()
+                                              End Sub)
+            list._GetItemByID(OrderID)._StatusButton.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal("New Order,Preparing,On Hold,Processed,Out For Delivery,Delivered,Voided", sNames)
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal(2, CInt(s.Scalar("SELECT iStatus FROM tOrder WHERE ID = @p0", OrderID)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' An order of this type sent to the kitchen (Start Preparing), then given this status from
     ''' the order list's status button; no message shown. Returns the order's status and its
     ''' kitchen queue rows' lowest status ("5|2").

@@ -131,7 +131,7 @@ Partial Public Module mainModule
     Public Enum enumOrderStatus
         ''' <summary>
         ''' The numbers are set explicitly, so adding a member does not shift the others. The gaps
-        ''' at 11 to 17 carry no member.
+        ''' at 6, 7 and 11 to 17 carry no member.
         ''' </summary>
         Unknown = -1
 
@@ -153,8 +153,8 @@ Partial Public Module mainModule
         ''' The names the order screens also use. Those that mean a status above are that status:
         ''' an order just entered, still open at the cash desk, not yet placed or given no status
         ''' is a new order; accepted on the phone it is being prepared; ready is processed; ready
-        ''' and paid is completed (delivered); cancelled is voided. Printed and Paid, steps the
-        ''' delivery status list shows between those, take two of the free numbers.
+        ''' and paid is completed (delivered); cancelled is voided. Printed and Paid are on hold
+        ''' and out for delivery, the places they hold in the delivery status list.
         ''' </summary>
         JustEntered = NewOrder
         Incomplete = NewOrder
@@ -166,8 +166,8 @@ Partial Public Module mainModule
         Ready = Processed
         ReadyAndPaid = Delivered
         Cancelled = Voided
-        Printed = 6
-        Paid = 7
+        Printed = On_hold
+        Paid = Out_For_Delivery
 
     End Enum
 
