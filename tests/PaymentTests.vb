@@ -195,6 +195,63 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub Refund_TwoLinesOfThree_BothListsShowDescrAndTotalAfterEachMove()
+        Using s As BrabeLioSession = StartShop()
+            Dim OrderID As Decimal = AddPaidOrder(s, "Pepperoni", 9.5D)
+            For Each sFood As String In {"Cola", "Salad"}
+                s.Execute("INSERT INTO tFood (Descr, FoodGroupID, sNo, TaxTableID) SELECT @p0, MAX(ID), '', (SELECT MAX(ID) FROM tTaxTable) FROM tFoodGroup", sFood)
+                s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote) SELECT @p0, MAX(ID), 1, @p1, 0, @p1, @p1, 2, '' FROM tFood", OrderID, If(sFood = "Cola", 2D, 4D))
+            Next
+
+            s.Answer(Of frmSelectOrder)(Sub(frm)
+                                            frm.grdOrder.Rows(0).Selected = True
+                                            frm.btnNext.PerformClick()
+                                        End Sub)
+            s.Answer(Of frmSelectOrderDetail)(Sub(frm)
+                                                  ' A column is shown where the grid gives it room on the screen.
+                                                  Dim AssertShown = Sub()
+                                                                        For Each grd As DataGridView In {frm.grdOrderDetail, frm.grdOrderDetailSelected}
+                                                                            For Each sColumn As String In {"FoodDescr", "dTotal"}
+                                                                                Assert.True(grd.Columns(sColumn).Visible, grd.Name & " " & sColumn)
+                                                                                Assert.True(grd.GetColumnDisplayRectangle(grd.Columns(sColumn).Index, False).Width > 0, grd.Name & " " & sColumn)
+                                                                            Next
+                                                                        Next
+                                                                    End Sub
+                                                  Dim Pick = Sub(grd As DataGridView, sFood As String) grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("FoodDescr").Value).EndsWith(sFood)).Cells("FoodDescr")
+                                                  Pick(frm.grdOrderDetail, "Pepperoni")
+                                                  frm.btnAdd.PerformClick()
+                                                  AssertShown()
+                                                  Pick(frm.grdOrderDetailSelected, "Pepperoni")
+                                                  frm.btnRemove.PerformClick()
+                                                  AssertShown()
+                                                  frm.btnAddAll.PerformClick()
+                                                  AssertShown()
+                                                  frm.btnRemoveAll.PerformClick()
+                                                  AssertShown()
+                                                  For Each sFood As String In {"Pepperoni", "Cola"}
+                                                      Pick(frm.grdOrderDetail, sFood)
+                                                      frm.btnAdd.PerformClick()
+                                                      AssertShown()
+                                                  Next
+                                                  frm.btnNext.PerformClick()
+                                              End Sub)
+            s.Answer(Of frmSelectPaymentTypeNew)(Sub(frm) frm.UcPaymentConsole1.btnCash.PerformClick())
+            s.Answer(Of frmSelectUser)(Sub(frm) TypeUserCode(frm, BrabeLioSession.s_sAdminCode))
+            s.Answer(Of frmMoneyMove)(Sub(frm) frm.BeginInvoke(New MethodInvoker(Sub()
+                                                                                     frm.btnAdd.PerformClick()
+                                                                                     frm.btnClose.PerformClick()
+                                                                                 End Sub)))
+            s.Main.btnUtil.PerformClick()
+            s.Main._UtilForm.btnMoneyMove.PerformClick()
+
+            Dim RefundID As Decimal = CDec(s.Scalar("SELECT OrderID FROM tMoneyMove WHERE LinkOrderID = @p0", OrderID))
+            ' Pepperoni 9.50 and Cola 2.00 are the only two of the three lines that make 11.50.
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
+            Assert.Equal(11.5D, CDec(s.Scalar("SELECT SUM(dTotal) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Adjustment_WithASupplier_IsListedWithItsMemoAndAmount()
         Using s As BrabeLioSession = StartShop()
             s.Execute("INSERT INTO tPersonSupplier (sName, IsDeleted) VALUES ('Fish Market', 0)")

@@ -101,6 +101,7 @@ Public Class frmSelectOrderDetail
             Dim rowTarget As DataRow = _DataSelected._DataSet.Tables(0).NewRow
 
             If rowFind IsNot Nothing AndAlso rowTarget IsNot Nothing Then
+                BindGrids(False)
                 CopyData(rowFind, rowTarget)
                 _DataSelected._DataSet.Tables(0).Rows.Add(rowTarget)
                 ' Delete comes after CopyData because a deleted row's current values can no longer
@@ -108,6 +109,7 @@ Public Class frmSelectOrderDetail
                 rowFind.Delete()
                 m_Data._DataSet.AcceptChanges()
                 _DataSelected._DataSet.AcceptChanges()
+                BindGrids(True)
                 If m_bRecomputeTotal = False Then
                     ' txtTotal takes values from 0 to 9999999, and a Value outside that range
                     ' throws ArgumentOutOfRangeException. Example: 12.50 plus a 4.00 line gives
@@ -142,11 +144,13 @@ Public Class frmSelectOrderDetail
             Dim rowTarget As DataRow = m_Data._DataSet.Tables(0).NewRow
 
             If rowFind IsNot Nothing AndAlso rowTarget IsNot Nothing Then
+                BindGrids(False)
                 CopyData(rowFind, rowTarget)
                 m_Data._DataSet.Tables(0).Rows.Add(rowTarget)
                 rowFind.Delete()
                 m_Data._DataSet.AcceptChanges()
                 _DataSelected._DataSet.AcceptChanges()
+                BindGrids(True)
                 If m_bRecomputeTotal = False Then
                     ' The removed line's amount comes off the running total, e.g. 16.50 minus 4.00
                     ' gives 12.50.
@@ -174,6 +178,7 @@ Public Class frmSelectOrderDetail
 
         ' Each pass takes row 0 and removes it through Delete plus AcceptChanges; without
         ' AcceptChanges the deleted row would stay counted in Rows and the loop would never end.
+        BindGrids(False)
         While m_Data._DataSet.Tables(0).Rows.Count > 0
             rowFind = m_Data._DataSet.Tables(0).Rows(0)
             rowTarget = _DataSelected._DataSet.Tables(0).NewRow
@@ -190,6 +195,7 @@ Public Class frmSelectOrderDetail
             End If
 
         End While
+        BindGrids(True)
 
         If m_bRecomputeTotal Then
             txtTotal.Value = 0
@@ -207,6 +213,7 @@ Public Class frmSelectOrderDetail
         Dim rowTarget As DataRow
         Dim lSelectedID As Decimal = 0
 
+        BindGrids(False)
         While _DataSelected._DataSet.Tables(0).Rows.Count > 0
             rowFind = _DataSelected._DataSet.Tables(0).Rows(0)
             rowTarget = m_Data._DataSet.Tables(0).NewRow
@@ -219,6 +226,7 @@ Public Class frmSelectOrderDetail
                 _DataSelected._DataSet.AcceptChanges()
             End If
         End While
+        BindGrids(True)
 
         ' With no selected rows left, the total is zero.
         txtTotal.Value = 0
@@ -296,6 +304,20 @@ Public Class frmSelectOrderDetail
         grdOrderDetailSelected.DataSource = m_clsDataManagerSelected.p_DataSet.Tables(0)
         m_clsDataManagerSelected.SetGridVisuals(grdOrderDetailSelected)
 
+    End Sub
+    '-------------------------------------------------------------------------
+    ''' <summary>
+    ''' Unbinds both grids before a move (False) and binds and lays them out again after it (True), as
+    ''' InitTable does at Load. Mono scrolls a bound grid to its current cell at each row added or
+    ''' deleted, counting the hidden columns as shown: it scrolled past Descr and Total, or back.
+    ''' </summary>
+    Private Sub BindGrids(ByVal bBind As Boolean)
+        grdOrderDetail.DataSource = If(bBind, m_clsDataManager.p_DataSet.Tables(0), Nothing)
+        grdOrderDetailSelected.DataSource = If(bBind, m_clsDataManagerSelected.p_DataSet.Tables(0), Nothing)
+        If bBind Then
+            m_clsDataManager.SetGridVisuals(grdOrderDetail)
+            m_clsDataManagerSelected.SetGridVisuals(grdOrderDetailSelected)
+        End If
     End Sub
     '-------------------------------------------------------------------------
     Private Function PrepareDataset(ByVal ds As DataSet, ByRef clsDataManager As clsManageData, ByVal the_grd As DataGridView) As Boolean
