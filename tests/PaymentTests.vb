@@ -207,13 +207,13 @@ Public Class PaymentTests
                                             frm.grdOrder.Rows(0).Selected = True
                                             frm.btnNext.PerformClick()
                                         End Sub)
+            ' A column is shown where the grid gives it room on the screen; those not shown are listed.
+            Dim lHidden As New List(Of String)
             s.Answer(Of frmSelectOrderDetail)(Sub(frm)
-                                                  ' A column is shown where the grid gives it room on the screen.
                                                   Dim AssertShown = Sub()
                                                                         For Each grd As DataGridView In {frm.grdOrderDetail, frm.grdOrderDetailSelected}
                                                                             For Each sColumn As String In {"FoodDescr", "dTotal"}
-                                                                                Assert.True(grd.Columns(sColumn).Visible, grd.Name & " " & sColumn)
-                                                                                Assert.True(grd.GetColumnDisplayRectangle(grd.Columns(sColumn).Index, False).Width > 0, grd.Name & " " & sColumn)
+                                                                                If Not grd.Columns(sColumn).Visible OrElse grd.GetColumnDisplayRectangle(grd.Columns(sColumn).Index, False).Width = 0 Then lHidden.Add(grd.Name & " " & sColumn)
                                                                             Next
                                                                         Next
                                                                     End Sub
@@ -244,6 +244,7 @@ Public Class PaymentTests
             s.Main.btnUtil.PerformClick()
             s.Main._UtilForm.btnMoneyMove.PerformClick()
 
+            Assert.Empty(lHidden)
             Dim RefundID As Decimal = CDec(s.Scalar("SELECT OrderID FROM tMoneyMove WHERE LinkOrderID = @p0", OrderID))
             ' Pepperoni 9.50 and Cola 2.00 are the only two of the three lines that make 11.50.
             Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
