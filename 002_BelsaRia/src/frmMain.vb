@@ -272,9 +272,13 @@ Public Class frmMain
 
     ''' <summary>
     ''' Shows a logged message at the top of the window's log, as StripPhoneNumber does.
+    ''' The read and close threads log through it too: the lock keeps two threads from rewriting the
+    ''' text at once (under Mono that crashed the program with a stack overflow).
     ''' </summary>
     Public Sub _Debug(ByVal sTmp As String)
-        TextBox1.Text = sTmp & vbCrLf & TextBox1.Text
+        SyncLock TextBox1
+            TextBox1.Text = sTmp & vbCrLf & TextBox1.Text
+        End SyncLock
     End Sub
 
     ''' <summary>
