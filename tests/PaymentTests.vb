@@ -198,10 +198,8 @@ Public Class PaymentTests
     Public Sub Refund_TwoLinesOfThree_BothListsShowDescrAndTotalAfterEachMove()
         Using s As BrabeLioSession = StartShop()
             Dim OrderID As Decimal = AddPaidOrder(s, "Pepperoni", 9.5D)
-            For Each sFood As String In {"Cola", "Salad"}
-                s.Execute("INSERT INTO tFood (Descr, FoodGroupID, sNo, TaxTableID) SELECT @p0, MAX(ID), '', (SELECT MAX(ID) FROM tTaxTable) FROM tFoodGroup", sFood)
-                s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote) SELECT @p0, MAX(ID), 1, @p1, 0, @p1, @p1, 2, '' FROM tFood", OrderID, If(sFood = "Cola", 2D, 4D))
-            Next
+            AddLine(s, OrderID, "Cola", 2D, 2)
+            AddLine(s, OrderID, "Salad", 4D, 2)
 
             s.Answer(Of frmSelectOrder)(Sub(frm)
                                             frm.grdOrder.Rows(0).Selected = True
@@ -328,15 +326,22 @@ Public Class PaymentTests
             s.Execute("INSERT INTO tOrderType (Descr, iOrderDestination) VALUES ('Take Away', 1)")
             s.Execute("INSERT INTO tFoodGroup (Descr, bActive) VALUES ('Grill', 1)")
         End If
-        s.Execute("INSERT INTO tFood (Descr, FoodGroupID, sNo, TaxTableID) SELECT @p0, MAX(ID), '', (SELECT MAX(ID) FROM tTaxTable) FROM tFoodGroup", sFood)
         Dim dOrderNo As Decimal = CDec(s.Scalar("SELECT COUNT(*) FROM tOrder")) + 1
         s.Execute("INSERT INTO tOrder (OrderDateNo, OrderNo, dtTime, UserID, iStatus, OrderTypeID, dTotalExVAT, dTotalIncVAT, dFinalTotal, sComments) " &
                   "SELECT @p0, @p1, @p2, 1, @p3, MAX(ID), @p4, @p4, @p4, '' FROM tOrderType WHERE Descr = 'Take Away'", dDateNo, dOrderNo, Now, iStatus, dTotal)
         Dim OrderID As Decimal = CDec(s.Scalar("SELECT MAX(ID) FROM tOrder"))
-        s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote) " &
-                  "SELECT @p0, MAX(ID), 1, @p1, 0, @p1, @p1, 1, '' FROM tFood", OrderID, dTotal)
+        AddLine(s, OrderID, sFood, dTotal, 1)
         Return OrderID
     End Function
+
+    ''' <summary>
+    ''' A new food of the newest group, and one piece of it at this place of the order.
+    ''' </summary>
+    Private Shared Sub AddLine(ByVal s As BrabeLioSession, ByVal OrderID As Decimal, ByVal sFood As String, ByVal dTotal As Decimal, ByVal iOrder As Integer)
+        s.Execute("INSERT INTO tFood (Descr, FoodGroupID, sNo, TaxTableID) SELECT @p0, MAX(ID), '', (SELECT MAX(ID) FROM tTaxTable) FROM tFoodGroup", sFood)
+        s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote) " &
+                  "SELECT @p0, MAX(ID), 1, @p1, 0, @p1, @p1, @p2, '' FROM tFood", OrderID, dTotal, iOrder)
+    End Sub
 
     ''' <summary>
     ''' Clicks the order in the main screen's order list, which opens it on the current order tab.

@@ -470,15 +470,23 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
+    ''' A small picture in the temp folder, for a footer Image item to be given through the file dialog.
+    ''' </summary>
+    Private Shared Function NewFooterPicture() As String
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "footer" & s_Random.Next().ToString & ".jpg")
+        Using bmp As New Drawing.Bitmap(8, 8)
+            bmp.Save(sFile, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Return sFile
+    End Function
+
+    ''' <summary>
     ''' A footer item of type Image given its picture (Footer Lines, Data) reaches the shop with
     ''' Synch, byte for byte.
     ''' </summary>
     <Fact>
     Public Sub FooterImage_SynchSendsThePicture()
-        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "footer" & s_Random.Next().ToString & ".jpg")
-        Using bmp As New Drawing.Bitmap(8, 8)
-            bmp.Save(sFile, Drawing.Imaging.ImageFormat.Jpeg)
-        End Using
+        Dim sFile As String = NewFooterPicture()
         Try
             Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
                 Dim dItem As Decimal = CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 3, 1, 1, 0, 0, 0); SELECT SCOPE_IDENTITY()"))
@@ -511,10 +519,7 @@ Public Class WebTests
     ''' </summary>
     <Fact>
     Public Sub FooterImage_OfANewItem_LandsInTheNewRow()
-        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "footer" & s_Random.Next().ToString & ".jpg")
-        Using bmp As New Drawing.Bitmap(8, 8)
-            bmp.Save(sFile, Drawing.Imaging.ImageFormat.Jpeg)
-        End Using
+        Dim sFile As String = NewFooterPicture()
         Try
             Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
                 Dim sTitle As String = "Logo " & s_Random.Next(1, 999999).ToString
@@ -550,10 +555,7 @@ Public Class WebTests
     ''' </summary>
     <Fact>
     Public Sub FooterImage_ShowsThePicture()
-        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "footer" & s_Random.Next().ToString & ".jpg")
-        Using bmp As New Drawing.Bitmap(8, 8)
-            bmp.Save(sFile, Drawing.Imaging.ImageFormat.Jpeg)
-        End Using
+        Dim sFile As String = NewFooterPicture()
         Try
             Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
                 s.Execute("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 3, 1, 1, 0, 0, 0)")
