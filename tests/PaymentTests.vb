@@ -205,17 +205,9 @@ Public Class PaymentTests
                                             frm.grdOrder.Rows(0).Selected = True
                                             frm.btnNext.PerformClick()
                                         End Sub)
-            ' A column is shown where the grid gives it room on the screen; those not shown are listed.
             Dim lHidden As New List(Of String)
             s.Answer(Of frmSelectOrderDetail)(Sub(frm)
-                                                  Dim AssertShown = Sub()
-                                                                        For Each grd As DataGridView In {frm.grdOrderDetail, frm.grdOrderDetailSelected}
-                                                                            For Each sColumn As String In {"FoodDescr", "dTotal"}
-                                                                                If Not grd.Columns(sColumn).Visible OrElse grd.GetColumnDisplayRectangle(grd.Columns(sColumn).Index, False).Width = 0 Then lHidden.Add(grd.Name & " " & sColumn)
-                                                                            Next
-                                                                        Next
-                                                                    End Sub
-                                                  Dim Pick = Sub(grd As DataGridView, sFood As String) grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("FoodDescr").Value).EndsWith(sFood)).Cells("FoodDescr")
+                                                  Dim AssertShown = Sub() ListHidden(frm, lHidden)
                                                   Pick(frm.grdOrderDetail, "Pepperoni")
                                                   frm.btnAdd.PerformClick()
                                                   AssertShown()
@@ -247,6 +239,51 @@ Public Class PaymentTests
             ' Pepperoni 9.50 and Cola 2.00 are the only two of the three lines that make 11.50.
             Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
             Assert.Equal(11.5D, CDec(s.Scalar("SELECT SUM(dTotal) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Refund_EditedLineAmount_BothListsKeepDescrAndTotalAndTheRefundHasIt()
+        Using s As BrabeLioSession = StartShop()
+            Dim OrderID As Decimal = AddPaidOrder(s, "Margherita", 8.5D)
+            AddLine(s, OrderID, "Pepperoni", 10.25D, 2)
+            AddLine(s, OrderID, "Cola", 2.4D, 2)
+
+            s.Answer(Of frmSelectOrder)(Sub(frm)
+                                            frm.grdOrder.Rows(0).Selected = True
+                                            frm.btnNext.PerformClick()
+                                        End Sub)
+            Dim lHidden As New List(Of String)
+            s.Answer(Of frmSelectOrderDetail)(Sub(frm)
+                                                  For Each sFood As String In {"Pepperoni", "Cola"}
+                                                      Pick(frm.grdOrderDetail, sFood)
+                                                      frm.btnAdd.PerformClick()
+                                                  Next
+                                                  ' Cola's amount is set to 2.00 and confirmed; Pepperoni's dialog is cancelled.
+                                                  s.Answer(Of frmSelectPrice)(Sub(p)
+                                                                                  p.txtdPrice.Value = 2D
+                                                                                  p.btnReturnSelected.PerformClick()
+                                                                              End Sub)
+                                                  ClickLine(frm.grdOrderDetailSelected, "Cola")
+                                                  ListHidden(frm, lHidden)
+                                                  s.Answer(Of frmSelectPrice)(Sub(p) p.btnCancel.PerformClick())
+                                                  ClickLine(frm.grdOrderDetailSelected, "Pepperoni")
+                                                  ListHidden(frm, lHidden)
+                                                  Assert.Equal(12.25D, frm.txtTotal.Value)
+                                                  frm.btnNext.PerformClick()
+                                              End Sub)
+            s.Answer(Of frmSelectPaymentTypeNew)(Sub(frm) frm.UcPaymentConsole1.btnCash.PerformClick())
+            s.Answer(Of frmSelectUser)(Sub(frm) TypeUserCode(frm, BrabeLioSession.s_sAdminCode))
+            s.Answer(Of frmMoneyMove)(Sub(frm) frm.BeginInvoke(New MethodInvoker(Sub()
+                                                                                     frm.btnAdd.PerformClick()
+                                                                                     frm.btnClose.PerformClick()
+                                                                                 End Sub)))
+            s.Main.btnUtil.PerformClick()
+            s.Main._UtilForm.btnMoneyMove.PerformClick()
+
+            Assert.Empty(lHidden)
+            Dim RefundID As Decimal = CDec(s.Scalar("SELECT OrderID FROM tMoneyMove WHERE LinkOrderID = @p0", OrderID))
+            Assert.Equal(12.25D, CDec(s.Scalar("SELECT SUM(dTotal) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
         End Using
     End Sub
 
@@ -341,6 +378,36 @@ Public Class PaymentTests
         s.Execute("INSERT INTO tFood (Descr, FoodGroupID, sNo, TaxTableID) SELECT @p0, MAX(ID), '', (SELECT MAX(ID) FROM tTaxTable) FROM tFoodGroup", sFood)
         s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote) " &
                   "SELECT @p0, MAX(ID), 1, @p1, 0, @p1, @p1, @p2, '' FROM tFood", OrderID, dTotal, iOrder)
+    End Sub
+
+    ''' <summary>
+    ''' Makes the line of this food the current one in a list of Select Order Detail.
+    ''' </summary>
+    Private Shared Sub Pick(ByVal grd As DataGridView, ByVal sFood As String)
+        grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("FoodDescr").Value).EndsWith(sFood)).Cells("FoodDescr")
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the line of this food in a list as the user does: pressed and let go on its Descr.
+    ''' </summary>
+    Private Shared Sub ClickLine(ByVal grd As DataGridView, ByVal sFood As String)
+        Dim r As Rectangle = grd.GetCellDisplayRectangle(grd.Columns("FoodDescr").Index, grd.Rows.Cast(Of DataGridViewRow).First(Function(row) CStr(row.Cells("FoodDescr").Value).EndsWith(sFood)).Index, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each sName As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grd, {e})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Adds to the list each Descr and Total column of Select Order Detail's two lists that the grid
+    ''' gives no room on the screen.
+    ''' </summary>
+    Private Shared Sub ListHidden(ByVal frm As frmSelectOrderDetail, ByVal lHidden As List(Of String))
+        For Each grd As DataGridView In {frm.grdOrderDetail, frm.grdOrderDetailSelected}
+            For Each sColumn As String In {"FoodDescr", "dTotal"}
+                If Not grd.Columns(sColumn).Visible OrElse grd.GetColumnDisplayRectangle(grd.Columns(sColumn).Index, False).Width = 0 Then lHidden.Add(grd.Name & " " & sColumn)
+            Next
+        Next
     End Sub
 
     ''' <summary>

@@ -53,6 +53,7 @@ Public Class frmSelectOrderDetail
                 frmSelPrice._PriceDescr = "Total"
                 frmSelPrice._Price = g_GetFieldDecimal(rowFind("dTotal"))
                 frmSelPrice.ShowDialog()
+                BindGrids(False)
 
                 ' The row changes only when the price dialog is confirmed and the new amount
                 ' differs.
@@ -70,6 +71,7 @@ Public Class frmSelectOrderDetail
                 ' Commits the edit so the selected table holds no pending changes, matching its
                 ' state after each move.
                 _DataSelected._DataSet.AcceptChanges()
+                BindGrids(True)
             End If
         End If
 
@@ -307,9 +309,10 @@ Public Class frmSelectOrderDetail
     End Sub
     '-------------------------------------------------------------------------
     ''' <summary>
-    ''' Unbinds both grids before a move (False) and binds and lays them out again after it (True), as
-    ''' InitTable does at Load. Mono scrolls a bound grid to its current cell at each row added or
-    ''' deleted, counting the hidden columns as shown: it scrolled past Descr and Total, or back.
+    ''' Unbinds both grids before a move or an amount's edit (False) and binds and lays them out again
+    ''' after it (True), as InitTable does at Load. Mono scrolls a bound grid to its current cell at each
+    ''' row added, deleted or accepted, counting the hidden columns as shown: it scrolled past Descr and
+    ''' Total, or back.
     ''' </summary>
     Private Sub BindGrids(ByVal bBind As Boolean)
         grdOrderDetail.DataSource = If(bBind, m_clsDataManager.p_DataSet.Tables(0), Nothing)
