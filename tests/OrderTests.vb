@@ -439,6 +439,32 @@ Public Class OrderTests
     End Sub
 
     ''' <summary>
+    ''' The status buttons keep the places the current order's tab gives them beside the description,
+    ''' however many orders are made and however often the order list and the current order are shown
+    ''' in turn.
+    ''' </summary>
+    <Fact>
+    Public Sub StatusButtons_KeepTheirPlacesBesideTheDescription()
+        Using s As BrabeLioSession = StartShop()
+            For i As Integer = 1 To 4
+                NewOrder(s, "Delivery")
+                Food(s, "Cola").PerformClick()
+                s.Main.TabControl1.SelectedIndex = 0
+                Application.DoEvents()
+                s.Main.TabControl1.SelectedIndex = 1
+                Application.DoEvents()
+            Next
+
+            Dim lbl As TextBox = s.Main.lblOneOrderLowerDescr
+            Dim x As Integer = lbl.Right + 2
+            Dim h As Integer = s.Main.btnComplete.Height
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal(x & "," & lbl.Top & "|" & x & "," & (lbl.Bottom - (h + 2) * 2) & "|" & x & "," & (lbl.Bottom - h),
+                         String.Join("|", {s.Main.btnComplete, s.Main.btnComplete2, s.Main.btnComplete3}.Select(Function(b) b.Left & "," & b.Top)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A delivery order whose customer has no phone does not go to the kitchen.
     ''' </summary>
     <Fact>
