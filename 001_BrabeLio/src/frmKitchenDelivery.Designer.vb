@@ -246,7 +246,6 @@ Partial Class frmKitchenDelivery
         Me.tpCurrentOrder.ImageIndex = 1
         Me.tpCurrentOrder.Location = New System.Drawing.Point(4, 55)
         Me.tpCurrentOrder.Name = "tpCurrentOrder"
-        Me.tpCurrentOrder.Padding = New System.Windows.Forms.Padding(3)
         Me.tpCurrentOrder.Size = New System.Drawing.Size(460, 445)
         Me.tpCurrentOrder.TabIndex = 0
         Me.tpCurrentOrder.Text = " "
