@@ -568,6 +568,58 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
+    ''' Money Types, Delivery Fees, Tax Types, Users, Variations, Metrics and Suppliers: after Add New
+    ''' and Cancel, a row changed and saved is updated, no row added (issue 35).
+    ''' </summary>
+    <Fact>
+    Public Sub SetupLists_AddNewThenCancel_TheNextSaveUpdatesTheRow()
+        Using s As New BrabeLioSession()
+            s.Execute("INSERT INTO tMoneyType (Descr, dAmount) VALUES ('Note 10', 10), ('Note 20', 20); " &
+                      "INSERT INTO tDeliveryFee (Amount) VALUES (2), (3); " &
+                      "INSERT INTO tTaxType (Descr, dValue) VALUES ('VAT 24', 24), ('VAT 13', 13); " &
+                      "INSERT INTO tUser (UserName, sIDPassword) VALUES ('Ann', '333'), ('Bob', '222'); " &
+                      "INSERT INTO tVariation (Descr) VALUES ('Normal'), ('Large'); " &
+                      "INSERT INTO tMetric (Descr) VALUES ('Kilo'), ('Litre'); " &
+                      "INSERT INTO tPersonSupplier (sName) VALUES ('Flour Mill'), ('Dairy')")
+            Dim frm As frmSetup = OpenSetup(s)
+            frm.cmbPostCodeCountry.SelectedItem = "USA"
+            Dim Edit = Sub(t As Form, grd As DataGridView, sColumn As String, oValue As Object, SetField As Action)
+                           For Each sButton As String In {"btnAdd", "btnCancel"}
+                               CType(t.Controls.Find(sButton, True)(0), Button).PerformClick()
+                           Next
+                           SelectRow(grd, sColumn, oValue)
+                           SetField()
+                           For Each sButton As String In {"btnSave", "btnClose"}
+                               CType(t.Controls.Find(sButton, True)(0), Button).PerformClick()
+                           Next
+                       End Sub
+            AnswerNested(Of frmMoneyType)(Sub(t) Edit(t, t.grdMoneyType, "Descr", "Note 10", Sub() t.txtdAmount.Value = 15))
+            Click(frm.btnMoneyType)
+            AnswerNested(Of frmDeliveryFee)(Sub(t) Edit(t, t.grdDeliveryFee, "ID", s.Scalar("SELECT ID FROM tDeliveryFee WHERE Amount = 2"), Sub() t.txtAmount.Value = 2.5D))
+            Click(frm.btnDeliveryFee)
+            AnswerNested(Of frmTaxType)(Sub(t) Edit(t, t.grdTaxType, "Descr", "VAT 24", Sub() t.txtdValue.Value = 23))
+            Click(frm.btnTaxType)
+            AnswerNested(Of frmUser)(Sub(t) Edit(t, t.grdUser, "UserName", "Bob", Sub() t.txtUserName.Text = "Bobby"))
+            Click(frm.btnUser)
+            AnswerNested(Of frmVariation)(Sub(t) Edit(t, t.grdVariation, "Descr", "Normal", Sub() t.txtDescr.Text = "Regular"))
+            Click(frm.btnVariation)
+            AnswerNested(Of frmMetric)(Sub(t) Edit(t, t.grdMetric, "Descr", "Kilo", Sub() t.txtDescr.Text = "Kg"))
+            Click(frm.btnMetric)
+            AnswerNested(Of frmPersonSupplier)(Sub(t) Edit(t, t.grdPersonSupplier, "sName", "Flour Mill", Sub() t.txtsName.Text = "Mill"))
+            Click(frm.btnSupplier)
+            frm.Close()
+            Dim Rows = Function(sFrom As String) CInt(s.Scalar("SELECT COUNT(*) FROM " & sFrom))
+            Assert.Equal({2, 1}, {Rows("tMoneyType"), Rows("tMoneyType WHERE Descr = 'Note 10' AND dAmount = 15")})
+            Assert.Equal({2, 1}, {Rows("tDeliveryFee"), Rows("tDeliveryFee WHERE Amount = 2.5")})
+            Assert.Equal({2, 1}, {Rows("tTaxType"), Rows("tTaxType WHERE Descr = 'VAT 24' AND dValue = 23")})
+            Assert.Equal({3, 1}, {Rows("tUser"), Rows("tUser WHERE UserName = 'Bobby' AND sIDPassword = '222'")})
+            Assert.Equal({2, 1}, {Rows("tVariation"), Rows("tVariation WHERE Descr = 'Regular'")})
+            Assert.Equal({2, 1}, {Rows("tMetric"), Rows("tMetric WHERE Descr = 'Kg'")})
+            Assert.Equal({2, 1}, {Rows("tPersonSupplier"), Rows("tPersonSupplier WHERE sName = 'Mill'")})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Tables: an area with its tables and seats; a second area of the same name is refused.
     ''' </summary>
     <Fact>

@@ -171,6 +171,7 @@ Public Class frmDeliveryFee
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         grdPropertyType_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)
     End Sub

@@ -140,6 +140,7 @@ Public Class frmMetric
         txtDescr.Focus()
     End Sub
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' Cancel discards the typed text by reloading it from the selected row.
         grdPropertyType_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)

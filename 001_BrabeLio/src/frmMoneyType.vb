@@ -190,6 +190,7 @@ Public Class frmMoneyType
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' Cancel reloads the fields from the selected row by reusing the selection handler.
         grdMoneyType_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)

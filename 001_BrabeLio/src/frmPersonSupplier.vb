@@ -231,7 +231,7 @@ Public Class frmPersonSupplier
 
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
-
+        m_bInsertMode = False
         ' Reloads the selected row's name, dropping any typed text.
         grdPersonSupplier_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)

@@ -195,6 +195,7 @@ Public Class frmTaxType
         m_bInitControls = False
     End Sub
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' Cancel discards typed changes by re-reading the selected grid row.
         grdTaxType_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)

@@ -429,6 +429,7 @@ Public Class frmUser
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         grdUser_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)
     End Sub

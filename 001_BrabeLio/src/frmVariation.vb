@@ -187,6 +187,7 @@ Public Class frmVariation
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' Reloads the text from the selected row. The TextChanged this raises does not re-enter
         ' edit mode.
         grdVariation_SelectionChanged(Me, Nothing)
