@@ -641,6 +641,59 @@ Public Class CatalogueTests
     End Sub
 
     ''' <summary>
+    ''' Add New then Cancel in a food's variations and toppings (frmFood) and the materials (frmDB):
+    ''' the next edit of a row and Save update that row and add none.
+    ''' </summary>
+    <Fact>
+    Public Sub CatalogueLists_AddNewCancelThenEditUpdatesTheRow()
+        Using s As New BrabeLioSession
+            Dim ID As Decimal = AddFoodWithVariations(s)
+            Dim CheeseID As Decimal = AddMaterial(s, "Cheese")
+            AddMaterial(s, "Tomato")
+            s.Execute("INSERT INTO tTopping (FoodID, MaterialID, MetricID, dQty, dPrice) SELECT @p0, MaterialID, MetricID, 1, 1 FROM tMaterialMetric", ID)
+
+            Using frm As frmFood = Open(New frmFood(ID, 0, Nothing))
+                Answer(Of frmFoodVariation)(Sub(f)
+                                                f.btnAdd.PerformClick()
+                                                f.btnCancel.PerformClick()
+                                                SelectRow(f.grdFoodVariation, "VariationDescr", "Small")
+                                                f.txtdPrice.Value = 6D
+                                                f.btnSave.PerformClick()
+                                                f.Close()
+                                            End Sub)
+                Press(frm.btnEditVariation)
+                Answer(Of frmTopping)(Sub(f)
+                                          f.btnAdd.PerformClick()
+                                          f.btnCancel.PerformClick()
+                                          SelectRow(f.grdTopping, "MaterialDescr", "Cheese")
+                                          f.txtdPrice.Value = 2D
+                                          f.btnSave.PerformClick()
+                                          f.Close()
+                                      End Sub)
+                Press(frm.btnEditTopping)
+            End Using
+            Using frm As frmDB = Open(New frmDB())
+                Answer(Of frmMaterial)(Sub(f)
+                                           f.btnAdd.PerformClick()
+                                           f.btnCancel.PerformClick()
+                                           SelectRow(f.grdMaterial, "Descr", "Cheese")
+                                           f.txtDescr.Text = "Mozzarella"
+                                           f.btnSave.PerformClick()
+                                           f.btnClose.PerformClick()
+                                       End Sub)
+                frm.btnMaterial.PerformClick()
+            End Using
+
+            Assert.Equal(6D, CDec(s.Scalar("SELECT fv.dPrice FROM tFoodVariation fv JOIN tVariation v ON v.ID = fv.VariationID WHERE fv.FoodID = @p0 AND v.Descr = 'Small'", ID)))
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tFoodVariation WHERE FoodID = @p0 AND IsDeleted = 0", ID)))
+            Assert.Equal(2D, CDec(s.Scalar("SELECT dPrice FROM tTopping WHERE FoodID = @p0 AND MaterialID = @p1", ID, CheeseID)))
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tTopping WHERE FoodID = @p0 AND IsDeleted = 0", ID)))
+            Assert.Equal("Mozzarella", s.Scalar("SELECT Descr FROM tMaterial WHERE ID = @p0", CheeseID))
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tMaterial WHERE IsDeleted = 0")))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' frmFoodGroup's Add Bundle Item: a new bundle food opens in frmBundle (name and price saved);
     ''' Add Food Range opens frmBundleDetail, where a group's food variation joins the range once
     ''' (adding it again changes nothing).

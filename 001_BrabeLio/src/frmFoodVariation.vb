@@ -363,6 +363,7 @@ Public Class frmFoodVariation
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' Cancel reloads the inputs from the selected row, discarding unsaved edits.
         grdFoodVariation_SelectionChanged(Me, Nothing)
 

@@ -234,6 +234,7 @@ Public Class frmMaterial
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' Re-reads the selected row to restore the description and metric as stored.
         Call grdMaterial_SelectionChanged(Me, Nothing)
         Call EnableControlsForEditMode(False)

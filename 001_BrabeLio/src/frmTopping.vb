@@ -419,6 +419,7 @@ Public Class frmTopping
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' Re-running the selection handler reloads the fields from the selected row and discards
         ' unsaved edits. The handler does not use e.
         grdTopping_SelectionChanged(Me, Nothing)
