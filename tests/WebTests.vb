@@ -550,6 +550,30 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
+    ''' Footer Lines: Add New Item then Cancel, and the next edit of an item and Save update that
+    ''' item and add none.
+    ''' </summary>
+    <Fact>
+    Public Sub FooterItem_AddNewCancelThenEditUpdatesTheItem()
+        Using s As BrabeLioSession = StartWeb()
+            Dim dLogo As Decimal = CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 2, 1, 1, 0, 0, 0); SELECT SCOPE_IDENTITY()"))
+            s.Execute("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Page', 2, 1, 2, 0, 0, 0)")
+            s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
+                                                                                    frm.btnAdd.PerformClick()
+                                                                                    frm.btnCancel.PerformClick()
+                                                                                    frm.grdWebFooterItem.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("ID").Value) = dLogo).Selected = True
+                                                                                    frm.txtiHeight.Value = 1
+                                                                                    frm.btnSave.PerformClick()
+                                                                                    frm.btnClose.PerformClick()
+                                                                                End Sub)))
+            ClickInSetup(s, Sub(frmS) Press(frmS.btnFooterLines))
+
+            Assert.Equal(1, CInt(s.Scalar("SELECT iHeight FROM tWebFooterItem WHERE ID = @p0", dLogo)))
+            Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tWebFooterItem WHERE IsDeleted = 0")))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The picture picked for a footer Image item (Footer Lines, Data) shows in the Footer Image
     ''' window, and again when Footer Lines is opened anew on the saved item.
     ''' </summary>

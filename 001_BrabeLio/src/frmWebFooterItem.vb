@@ -369,6 +369,7 @@ Public Class frmWebFooterItem
 
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        m_bInsertMode = False
         ' The selected row's values are reloaded by calling the selection handler directly.
         grdWebFooterItem_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)
