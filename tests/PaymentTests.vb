@@ -201,41 +201,27 @@ Public Class PaymentTests
             AddLine(s, OrderID, "Cola", 2D, 2)
             AddLine(s, OrderID, "Salad", 4D, 2)
 
-            s.Answer(Of frmSelectOrder)(Sub(frm)
-                                            frm.grdOrder.Rows(0).Selected = True
-                                            frm.btnNext.PerformClick()
-                                        End Sub)
             Dim lHidden As New List(Of String)
-            s.Answer(Of frmSelectOrderDetail)(Sub(frm)
-                                                  Dim AssertShown = Sub() ListHidden(frm, lHidden)
-                                                  Pick(frm.grdOrderDetail, "Pepperoni")
-                                                  frm.btnAdd.PerformClick()
-                                                  AssertShown()
-                                                  Pick(frm.grdOrderDetailSelected, "Pepperoni")
-                                                  frm.btnRemove.PerformClick()
-                                                  AssertShown()
-                                                  frm.btnAddAll.PerformClick()
-                                                  AssertShown()
-                                                  frm.btnRemoveAll.PerformClick()
-                                                  AssertShown()
-                                                  For Each sFood As String In {"Pepperoni", "Cola"}
-                                                      Pick(frm.grdOrderDetail, sFood)
-                                                      frm.btnAdd.PerformClick()
-                                                      AssertShown()
-                                                  Next
-                                                  frm.btnNext.PerformClick()
-                                              End Sub)
-            s.Answer(Of frmSelectPaymentTypeNew)(Sub(frm) frm.UcPaymentConsole1.btnCash.PerformClick())
-            s.Answer(Of frmSelectUser)(Sub(frm) TypeUserCode(frm, BrabeLioSession.s_sAdminCode))
-            s.Answer(Of frmMoneyMove)(Sub(frm) frm.BeginInvoke(New MethodInvoker(Sub()
-                                                                                     frm.btnAdd.PerformClick()
-                                                                                     frm.btnClose.PerformClick()
-                                                                                 End Sub)))
-            s.Main.btnUtil.PerformClick()
-            s.Main._UtilForm.btnMoneyMove.PerformClick()
+            Dim RefundID As Decimal = Refund(s, OrderID, Sub(frm)
+                                                             Dim AssertShown = Sub() ListHidden(frm, lHidden)
+                                                             Pick(frm.grdOrderDetail, "Pepperoni")
+                                                             frm.btnAdd.PerformClick()
+                                                             AssertShown()
+                                                             Pick(frm.grdOrderDetailSelected, "Pepperoni")
+                                                             frm.btnRemove.PerformClick()
+                                                             AssertShown()
+                                                             frm.btnAddAll.PerformClick()
+                                                             AssertShown()
+                                                             frm.btnRemoveAll.PerformClick()
+                                                             AssertShown()
+                                                             For Each sFood As String In {"Pepperoni", "Cola"}
+                                                                 Pick(frm.grdOrderDetail, sFood)
+                                                                 frm.btnAdd.PerformClick()
+                                                                 AssertShown()
+                                                             Next
+                                                         End Sub)
 
             Assert.Empty(lHidden)
-            Dim RefundID As Decimal = CDec(s.Scalar("SELECT OrderID FROM tMoneyMove WHERE LinkOrderID = @p0", OrderID))
             ' Pepperoni 9.50 and Cola 2.00 are the only two of the three lines that make 11.50.
             Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
             Assert.Equal(11.5D, CDec(s.Scalar("SELECT SUM(dTotal) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
@@ -249,40 +235,26 @@ Public Class PaymentTests
             AddLine(s, OrderID, "Pepperoni", 10.25D, 2)
             AddLine(s, OrderID, "Cola", 2.4D, 2)
 
-            s.Answer(Of frmSelectOrder)(Sub(frm)
-                                            frm.grdOrder.Rows(0).Selected = True
-                                            frm.btnNext.PerformClick()
-                                        End Sub)
             Dim lHidden As New List(Of String)
-            s.Answer(Of frmSelectOrderDetail)(Sub(frm)
-                                                  For Each sFood As String In {"Pepperoni", "Cola"}
-                                                      Pick(frm.grdOrderDetail, sFood)
-                                                      frm.btnAdd.PerformClick()
-                                                  Next
-                                                  ' Cola's amount is set to 2.00 and confirmed; Pepperoni's dialog is cancelled.
-                                                  s.Answer(Of frmSelectPrice)(Sub(p)
-                                                                                  p.txtdPrice.Value = 2D
-                                                                                  p.btnReturnSelected.PerformClick()
-                                                                              End Sub)
-                                                  ClickLine(frm.grdOrderDetailSelected, "Cola")
-                                                  ListHidden(frm, lHidden)
-                                                  s.Answer(Of frmSelectPrice)(Sub(p) p.btnCancel.PerformClick())
-                                                  ClickLine(frm.grdOrderDetailSelected, "Pepperoni")
-                                                  ListHidden(frm, lHidden)
-                                                  Assert.Equal(12.25D, frm.txtTotal.Value)
-                                                  frm.btnNext.PerformClick()
-                                              End Sub)
-            s.Answer(Of frmSelectPaymentTypeNew)(Sub(frm) frm.UcPaymentConsole1.btnCash.PerformClick())
-            s.Answer(Of frmSelectUser)(Sub(frm) TypeUserCode(frm, BrabeLioSession.s_sAdminCode))
-            s.Answer(Of frmMoneyMove)(Sub(frm) frm.BeginInvoke(New MethodInvoker(Sub()
-                                                                                     frm.btnAdd.PerformClick()
-                                                                                     frm.btnClose.PerformClick()
-                                                                                 End Sub)))
-            s.Main.btnUtil.PerformClick()
-            s.Main._UtilForm.btnMoneyMove.PerformClick()
+            Dim RefundID As Decimal = Refund(s, OrderID, Sub(frm)
+                                                             For Each sFood As String In {"Pepperoni", "Cola"}
+                                                                 Pick(frm.grdOrderDetail, sFood)
+                                                                 frm.btnAdd.PerformClick()
+                                                             Next
+                                                             ' Cola's amount is set to 2.00 and confirmed; Pepperoni's dialog is cancelled.
+                                                             s.Answer(Of frmSelectPrice)(Sub(p)
+                                                                                             p.txtdPrice.Value = 2D
+                                                                                             p.btnReturnSelected.PerformClick()
+                                                                                         End Sub)
+                                                             ClickLine(frm.grdOrderDetailSelected, "Cola")
+                                                             ListHidden(frm, lHidden)
+                                                             s.Answer(Of frmSelectPrice)(Sub(p) p.btnCancel.PerformClick())
+                                                             ClickLine(frm.grdOrderDetailSelected, "Pepperoni")
+                                                             ListHidden(frm, lHidden)
+                                                             Assert.Equal(12.25D, frm.txtTotal.Value)
+                                                         End Sub)
 
             Assert.Empty(lHidden)
-            Dim RefundID As Decimal = CDec(s.Scalar("SELECT OrderID FROM tMoneyMove WHERE LinkOrderID = @p0", OrderID))
             Assert.Equal(12.25D, CDec(s.Scalar("SELECT SUM(dTotal) FROM tOrderLine WHERE OrderID = @p0", RefundID)))
         End Using
     End Sub
@@ -379,6 +351,30 @@ Public Class PaymentTests
         s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote) " &
                   "SELECT @p0, MAX(ID), 1, @p1, 0, @p1, @p1, @p2, '' FROM tFood", OrderID, dTotal, iOrder)
     End Sub
+
+    ''' <summary>
+    ''' Util bar > Money Move > Add New Refund of the order: PickLines moves its lines in Select Order
+    ''' Detail, then Next, cash and the admin's code; returns the refund's order ID.
+    ''' </summary>
+    Private Shared Function Refund(ByVal s As BrabeLioSession, ByVal OrderID As Decimal, ByVal PickLines As Action(Of frmSelectOrderDetail)) As Decimal
+        s.Answer(Of frmSelectOrder)(Sub(frm)
+                                        frm.grdOrder.Rows(0).Selected = True
+                                        frm.btnNext.PerformClick()
+                                    End Sub)
+        s.Answer(Of frmSelectOrderDetail)(Sub(frm)
+                                              PickLines(frm)
+                                              frm.btnNext.PerformClick()
+                                          End Sub)
+        s.Answer(Of frmSelectPaymentTypeNew)(Sub(frm) frm.UcPaymentConsole1.btnCash.PerformClick())
+        s.Answer(Of frmSelectUser)(Sub(frm) TypeUserCode(frm, BrabeLioSession.s_sAdminCode))
+        s.Answer(Of frmMoneyMove)(Sub(frm) frm.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 frm.btnAdd.PerformClick()
+                                                                                 frm.btnClose.PerformClick()
+                                                                             End Sub)))
+        s.Main.btnUtil.PerformClick()
+        s.Main._UtilForm.btnMoneyMove.PerformClick()
+        Return CDec(s.Scalar("SELECT OrderID FROM tMoneyMove WHERE LinkOrderID = @p0", OrderID))
+    End Function
 
     ''' <summary>
     ''' Makes the line of this food the current one in a list of Select Order Detail.
