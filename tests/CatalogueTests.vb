@@ -653,34 +653,13 @@ Public Class CatalogueTests
             s.Execute("INSERT INTO tTopping (FoodID, MaterialID, MetricID, dQty, dPrice) SELECT @p0, MaterialID, MetricID, 1, 1 FROM tMaterialMetric", ID)
 
             Using frm As frmFood = Open(New frmFood(ID, 0, Nothing))
-                Answer(Of frmFoodVariation)(Sub(f)
-                                                f.btnAdd.PerformClick()
-                                                f.btnCancel.PerformClick()
-                                                SelectRow(f.grdFoodVariation, "VariationDescr", "Small")
-                                                f.txtdPrice.Value = 6D
-                                                f.btnSave.PerformClick()
-                                                f.Close()
-                                            End Sub)
+                Answer(Of frmFoodVariation)(Sub(f) SetupTests.AddNewCancelThenEdit(f, f.grdFoodVariation, "VariationDescr", "Small", Sub() f.txtdPrice.Value = 6D))
                 Press(frm.btnEditVariation)
-                Answer(Of frmTopping)(Sub(f)
-                                          f.btnAdd.PerformClick()
-                                          f.btnCancel.PerformClick()
-                                          SelectRow(f.grdTopping, "MaterialDescr", "Cheese")
-                                          f.txtdPrice.Value = 2D
-                                          f.btnSave.PerformClick()
-                                          f.Close()
-                                      End Sub)
+                Answer(Of frmTopping)(Sub(f) SetupTests.AddNewCancelThenEdit(f, f.grdTopping, "MaterialDescr", "Cheese", Sub() f.txtdPrice.Value = 2D))
                 Press(frm.btnEditTopping)
             End Using
             Using frm As frmDB = Open(New frmDB())
-                Answer(Of frmMaterial)(Sub(f)
-                                           f.btnAdd.PerformClick()
-                                           f.btnCancel.PerformClick()
-                                           SelectRow(f.grdMaterial, "Descr", "Cheese")
-                                           f.txtDescr.Text = "Mozzarella"
-                                           f.btnSave.PerformClick()
-                                           f.btnClose.PerformClick()
-                                       End Sub)
+                Answer(Of frmMaterial)(Sub(f) SetupTests.AddNewCancelThenEdit(f, f.grdMaterial, "Descr", "Cheese", Sub() f.txtDescr.Text = "Mozzarella"))
                 frm.btnMaterial.PerformClick()
             End Using
 

@@ -52,6 +52,21 @@ Public Class SetupTests
         Throw New ArgumentException(sColumn & " = " & CStr(oValue) & " not in " & grd.Name)
     End Sub
 
+    ''' <summary>
+    ''' In a list form: Add New and Cancel, then the row whose sColumn is oValue selected, SetField and
+    ''' Save; the form is closed.
+    ''' </summary>
+    Friend Shared Sub AddNewCancelThenEdit(ByVal t As Form, ByVal grd As DataGridView, ByVal sColumn As String, ByVal oValue As Object, ByVal SetField As Action)
+        For Each sButton As String In {"btnAdd", "btnCancel"}
+            CType(t.Controls.Find(sButton, True)(0), Button).PerformClick()
+        Next
+        SelectRow(grd, sColumn, oValue)
+        SetField()
+        For Each sButton As String In {"btnSave", "btnClose"}
+            CType(t.Controls.Find(sButton, True)(0), Button).PerformClick()
+        Next
+    End Sub
+
     Private Shared Function FindText(ByVal parent As Control, ByVal sText As String) As Control
         For Each c As Control In parent.Controls
             If c.Text = sText Then Return c
@@ -583,29 +598,19 @@ Public Class SetupTests
                       "INSERT INTO tPersonSupplier (sName) VALUES ('Flour Mill'), ('Dairy')")
             Dim frm As frmSetup = OpenSetup(s)
             frm.cmbPostCodeCountry.SelectedItem = "USA"
-            Dim Edit = Sub(t As Form, grd As DataGridView, sColumn As String, oValue As Object, SetField As Action)
-                           For Each sButton As String In {"btnAdd", "btnCancel"}
-                               CType(t.Controls.Find(sButton, True)(0), Button).PerformClick()
-                           Next
-                           SelectRow(grd, sColumn, oValue)
-                           SetField()
-                           For Each sButton As String In {"btnSave", "btnClose"}
-                               CType(t.Controls.Find(sButton, True)(0), Button).PerformClick()
-                           Next
-                       End Sub
-            AnswerNested(Of frmMoneyType)(Sub(t) Edit(t, t.grdMoneyType, "Descr", "Note 10", Sub() t.txtdAmount.Value = 15))
+            AnswerNested(Of frmMoneyType)(Sub(t) AddNewCancelThenEdit(t, t.grdMoneyType, "Descr", "Note 10", Sub() t.txtdAmount.Value = 15))
             Click(frm.btnMoneyType)
-            AnswerNested(Of frmDeliveryFee)(Sub(t) Edit(t, t.grdDeliveryFee, "ID", s.Scalar("SELECT ID FROM tDeliveryFee WHERE Amount = 2"), Sub() t.txtAmount.Value = 2.5D))
+            AnswerNested(Of frmDeliveryFee)(Sub(t) AddNewCancelThenEdit(t, t.grdDeliveryFee, "ID", s.Scalar("SELECT ID FROM tDeliveryFee WHERE Amount = 2"), Sub() t.txtAmount.Value = 2.5D))
             Click(frm.btnDeliveryFee)
-            AnswerNested(Of frmTaxType)(Sub(t) Edit(t, t.grdTaxType, "Descr", "VAT 24", Sub() t.txtdValue.Value = 23))
+            AnswerNested(Of frmTaxType)(Sub(t) AddNewCancelThenEdit(t, t.grdTaxType, "Descr", "VAT 24", Sub() t.txtdValue.Value = 23))
             Click(frm.btnTaxType)
-            AnswerNested(Of frmUser)(Sub(t) Edit(t, t.grdUser, "UserName", "Bob", Sub() t.txtUserName.Text = "Bobby"))
+            AnswerNested(Of frmUser)(Sub(t) AddNewCancelThenEdit(t, t.grdUser, "UserName", "Bob", Sub() t.txtUserName.Text = "Bobby"))
             Click(frm.btnUser)
-            AnswerNested(Of frmVariation)(Sub(t) Edit(t, t.grdVariation, "Descr", "Normal", Sub() t.txtDescr.Text = "Regular"))
+            AnswerNested(Of frmVariation)(Sub(t) AddNewCancelThenEdit(t, t.grdVariation, "Descr", "Normal", Sub() t.txtDescr.Text = "Regular"))
             Click(frm.btnVariation)
-            AnswerNested(Of frmMetric)(Sub(t) Edit(t, t.grdMetric, "Descr", "Kilo", Sub() t.txtDescr.Text = "Kg"))
+            AnswerNested(Of frmMetric)(Sub(t) AddNewCancelThenEdit(t, t.grdMetric, "Descr", "Kilo", Sub() t.txtDescr.Text = "Kg"))
             Click(frm.btnMetric)
-            AnswerNested(Of frmPersonSupplier)(Sub(t) Edit(t, t.grdPersonSupplier, "sName", "Flour Mill", Sub() t.txtsName.Text = "Mill"))
+            AnswerNested(Of frmPersonSupplier)(Sub(t) AddNewCancelThenEdit(t, t.grdPersonSupplier, "sName", "Flour Mill", Sub() t.txtsName.Text = "Mill"))
             Click(frm.btnSupplier)
             frm.Close()
             Dim Rows = Function(sFrom As String) CInt(s.Scalar("SELECT COUNT(*) FROM " & sFrom))

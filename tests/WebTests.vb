@@ -481,6 +481,13 @@ Public Class WebTests
     End Function
 
     ''' <summary>
+    ''' A footer item in column 1, of height 0 and not dirty; returns its ID.
+    ''' </summary>
+    Private Shared Function AddFooterItem(ByVal s As BrabeLioSession, ByVal sTitle As String, ByVal iType As Integer, ByVal iRow As Integer) As Decimal
+        Return CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES (@p0, @p1, 1, @p2, 0, 0, 0); SELECT SCOPE_IDENTITY()", sTitle, iType, iRow))
+    End Function
+
+    ''' <summary>
     ''' A footer item of type Image given its picture (Footer Lines, Data) reaches the shop with
     ''' Synch, byte for byte.
     ''' </summary>
@@ -489,7 +496,7 @@ Public Class WebTests
         Dim sFile As String = NewFooterPicture()
         Try
             Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
-                Dim dItem As Decimal = CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 3, 1, 1, 0, 0, 0); SELECT SCOPE_IDENTITY()"))
+                Dim dItem As Decimal = AddFooterItem(s, "Logo", 3, 1)
                 s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
                                                                                         frm.grdWebFooterItem.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("ID").Value) = dItem).Selected = True
                                                                                         s.Answer(Of frmWebFooterImage)(Sub(i) i.BeginInvoke(New Action(Sub()
@@ -523,7 +530,7 @@ Public Class WebTests
         Try
             Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
                 Dim sTitle As String = "Logo " & s_Random.Next(1, 999999).ToString
-                Dim dPage As Decimal = CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Page', 1, 1, 1, 0, 0, 0); SELECT SCOPE_IDENTITY()"))
+                Dim dPage As Decimal = AddFooterItem(s, "Page", 1, 1)
                 s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
                                                                                         frm.grdWebFooterItem.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("ID").Value) = dPage).Selected = True
                                                                                         frm.btnAdd.PerformClick()
@@ -556,16 +563,9 @@ Public Class WebTests
     <Fact>
     Public Sub FooterItem_AddNewCancelThenEditUpdatesTheItem()
         Using s As BrabeLioSession = StartWeb()
-            Dim dLogo As Decimal = CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 2, 1, 1, 0, 0, 0); SELECT SCOPE_IDENTITY()"))
-            s.Execute("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Page', 2, 1, 2, 0, 0, 0)")
-            s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
-                                                                                    frm.btnAdd.PerformClick()
-                                                                                    frm.btnCancel.PerformClick()
-                                                                                    frm.grdWebFooterItem.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("ID").Value) = dLogo).Selected = True
-                                                                                    frm.txtiHeight.Value = 1
-                                                                                    frm.btnSave.PerformClick()
-                                                                                    frm.btnClose.PerformClick()
-                                                                                End Sub)))
+            Dim dLogo As Decimal = AddFooterItem(s, "Logo", 2, 1)
+            AddFooterItem(s, "Page", 2, 2)
+            s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub() SetupTests.AddNewCancelThenEdit(frm, frm.grdWebFooterItem, "ID", dLogo, Sub() frm.txtiHeight.Value = 1))))
             ClickInSetup(s, Sub(frmS) Press(frmS.btnFooterLines))
 
             Assert.Equal(1, CInt(s.Scalar("SELECT iHeight FROM tWebFooterItem WHERE ID = @p0", dLogo)))
@@ -582,7 +582,7 @@ Public Class WebTests
         Dim sFile As String = NewFooterPicture()
         Try
             Using s As BrabeLioSession = StartWeb(), dialogs As New SmallModalAnswers With {.FileName = sFile}
-                s.Execute("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES ('Logo', 3, 1, 1, 0, 0, 0)")
+                AddFooterItem(s, "Logo", 3, 1)
                 Dim lShown As New List(Of Boolean)
                 ClickInSetup(s, Sub(frmS)
                                     For Each bPick As Boolean In {True, False}
