@@ -625,6 +625,54 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
+    ''' Tax Types: a typed value dropped by Cancel, by Add New and Cancel, or by a refused duplicate is
+    ''' not stored by the next change of the name alone, which keeps the value the box shows; a typed
+    ''' value is stored (issue 39).
+    ''' </summary>
+    <Fact>
+    Public Sub TaxTypes_ARenameAfterADroppedValue_StoresTheShownValue()
+        Using s As New BrabeLioSession()
+            s.Execute("INSERT INTO tTaxType (Descr, dValue) VALUES ('VAT 24', 24), ('VAT 13', 13)")
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmTaxType)(Sub(t)
+                                            ' Key by key into the box, as the keyboard types, then out of it to the button.
+                                            Dim TypeThenClick = Sub(sValue As String, btn As Button)
+                                                                    t.txtdValue.Focus()
+                                                                    For i As Integer = 1 To sValue.Length
+                                                                        t.txtdValue.Controls.OfType(Of TextBox)().First().Text = sValue.Substring(0, i)
+                                                                    Next
+                                                                    btn.Focus()
+                                                                    btn.PerformClick()
+                                                                End Sub
+                                            Dim Rename = Sub(sName As String)
+                                                             t.txtDescr.Text = sName
+                                                             t.btnSave.PerformClick()
+                                                         End Sub
+                                            SelectRow(t.grdTaxType, "Descr", "VAT 24")
+                                            TypeThenClick("20", t.btnCancel)
+                                            Rename("VAT 24a")
+                                            ' After a Save the first row, VAT 13, is selected.
+                                            t.btnAdd.PerformClick()
+                                            t.txtDescr.Text = "Junk"
+                                            TypeThenClick("7", t.btnCancel)
+                                            Rename("VAT 13a")
+                                            t.btnAdd.PerformClick()
+                                            t.txtDescr.Text = "vat 13a "
+                                            TypeThenClick("5", t.btnSave)
+                                            Rename("VAT 13b")
+                                            t.btnAdd.PerformClick()
+                                            t.txtDescr.Text = "VAT 6"
+                                            TypeThenClick("6", t.btnSave)
+                                            t.btnClose.PerformClick()
+                                        End Sub)
+            Click(frm.btnTaxType)
+            frm.Close()
+            Dim Value = Function(sDescr As String) CDec(s.Scalar("SELECT dValue FROM tTaxType WHERE Descr = @p0", sDescr))
+            Assert.Equal({24D, 13D, 6D}, {Value("VAT 24a"), Value("VAT 13b"), Value("VAT 6")})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Tables: an area with its tables and seats; a second area of the same name is refused.
     ''' </summary>
     <Fact>

@@ -56,7 +56,7 @@ Public Class frmTaxType
             If Not oRow Is Nothing Then
                 Try
                     m_bInitControls = True
-                    txtdValue.Text = g_GetFieldText(oRow.Cells("dValue").Value, "")
+                    txtdValue.Value = g_GetFieldDecimal(oRow.Cells("dValue").Value)
                     txtDescr.Text = g_GetFieldText(oRow.Cells("Descr").Value, "")
                     m_SelectedID = g_GetFieldDecimal(oRow.Cells("ID").Value)
                     m_bInitControls = False
