@@ -481,10 +481,10 @@ Public Class WebTests
     End Function
 
     ''' <summary>
-    ''' A footer item in column 1, of height 0 and not dirty; returns its ID.
+    ''' A footer item in column 1, of height iHeight (0 if none given) and not dirty; returns its ID.
     ''' </summary>
-    Private Shared Function AddFooterItem(ByVal s As BrabeLioSession, ByVal sTitle As String, ByVal iType As Integer, ByVal iRow As Integer) As Decimal
-        Return CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES (@p0, @p1, 1, @p2, 0, 0, 0); SELECT SCOPE_IDENTITY()", sTitle, iType, iRow))
+    Private Shared Function AddFooterItem(ByVal s As BrabeLioSession, ByVal sTitle As String, ByVal iType As Integer, ByVal iRow As Integer, Optional ByVal iHeight As Integer = 0) As Decimal
+        Return CDec(s.Scalar("INSERT INTO tWebFooterItem (sTitle, iType, iColumn, iRow, iHeight, IsDirty, IsDeleted) VALUES (@p0, @p1, 1, @p2, @p3, 0, 0); SELECT SCOPE_IDENTITY()", sTitle, iType, iRow, iHeight))
     End Function
 
     ''' <summary>
@@ -570,6 +570,26 @@ Public Class WebTests
 
             Assert.Equal(1, CInt(s.Scalar("SELECT iHeight FROM tWebFooterItem WHERE ID = @p0", dLogo)))
             Assert.Equal(2, CInt(s.Scalar("SELECT COUNT(*) FROM tWebFooterItem WHERE IsDeleted = 0")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Footer Lines: an edit of the title alone and Save keep the height the box shows, on the item
+    ''' selected at opening and on one selected after others.
+    ''' </summary>
+    <Fact>
+    Public Sub FooterItem_TitleEditKeepsTheShownHeight()
+        Using s As BrabeLioSession = StartWeb()
+            Dim dAbout As Decimal = AddFooterItem(s, "About Us", 2, 1, 100)
+            Dim dHours As Decimal = AddFooterItem(s, "Opening Hours", 2, 2, 60)
+            s.Answer(Of frmWebFooterItem)(Sub(frm) frm.BeginInvoke(New Action(Sub()
+                                                                                    frm.txtsTitle.Text = "About"
+                                                                                    frm.btnSave.PerformClick()
+                                                                                    SetupTests.AddNewCancelThenEdit(frm, frm.grdWebFooterItem, "ID", dHours, Sub() frm.txtsTitle.Text = "Hours")
+                                                                                End Sub)))
+            ClickInSetup(s, Sub(frmS) Press(frmS.btnFooterLines))
+
+            Assert.Equal({100, 60}, {CInt(s.Scalar("SELECT iHeight FROM tWebFooterItem WHERE ID = @p0", dAbout)), CInt(s.Scalar("SELECT iHeight FROM tWebFooterItem WHERE ID = @p0", dHours))})
         End Using
     End Sub
 

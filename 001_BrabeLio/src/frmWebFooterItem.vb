@@ -86,7 +86,7 @@ Public Class frmWebFooterItem
                     cmbiColumn.Text = g_GetFieldInteger(row.Cells("iColumn").Value).ToString
                     cmbiRow.Text = g_GetFieldInteger(row.Cells("iRow").Value).ToString
                     txtsTitle.Text = g_GetFieldText(row.Cells("sTitle").Value, "")
-                    txtiHeight.Text = g_GetFieldText(row.Cells("iHeight").Value, "")
+                    txtiHeight.Value = g_GetFieldInteger(row.Cells("iHeight").Value)
                     m_SelectedID = g_GetFieldDecimal(row.Cells("ID").Value)
                     ' m_sData holds the item's content as stored. Save writes it back unchanged
                     ' unless the data editor replaced it or the type was changed. It is read from the
