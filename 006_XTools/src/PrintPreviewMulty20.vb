@@ -68,6 +68,7 @@ Public Class PrintPreviewMulty20
     Private m_iMaxNoPrintingPage As Integer = -1
     Public m_FooterStringLine As String = ""
     Public _bCreateImageOfPrintRender As Boolean
+    Private m_bImagesPending As Boolean
     Public _sFullPathOfCreatedImage_NoExtention As String = "c:\temp\img"
 
     Public Property DetailListSum() As String
@@ -767,6 +768,7 @@ ExitlabelEX:
             ' The preview shows no page before the whole document is laid out, so the pictures are
             ' taken once the last page is done and this render has returned.
             If _bCreateImageOfPrintRender AndAlso Not ev.HasMorePages Then
+                m_bImagesPending = True
                 Me.BeginInvoke(New MethodInvoker(AddressOf CreateImagesOfPrintRender))
             End If
         Catch ex As Exception
@@ -775,9 +777,13 @@ ExitlabelEX:
     End Sub
     ''' <summary>
     ''' Shows each rendered page in the preview in turn and saves its picture under its own page
-    ''' number. Example: "c:\temp\img" becomes "c:\temp\img1.jpg" for page 1.
+    ''' number. Example: "c:\temp\img" becomes "c:\temp\img1.jpg" for page 1. The window manager
+    ''' maximizes the window in its own time, at times after the render: until the window covers
+    ''' the screen the pictures wait for its next resize.
     ''' </summary>
-    Private Sub CreateImagesOfPrintRender()
+    Private Sub CreateImagesOfPrintRender() Handles Me.Resize
+        If Not m_bImagesPending OrElse Me.Width < Screen.FromControl(Me).WorkingArea.Width Then Exit Sub
+        m_bImagesPending = False
         Dim capture As clsScreenCapture = New clsScreenCapture
         For iPage As Integer = 1 To m_iCurrentPageNumber
             PrintPreviewControl.StartPage = iPage - 1
