@@ -831,6 +831,9 @@ Public Class CatalogueTests
         Using s As New BrabeLioSession
             Dim GroupID As Decimal = AddGroup(s, "Pizzas", "Margherita")
             s.Execute("INSERT INTO tPerson (ID) VALUES (2); INSERT INTO tUser (ID, UserName, sPassword, sIDPassword, PersonID) VALUES (2, 'Waiter', '1111', '111', 2)")
+            ' The running program learns of the new user as after Setup's Users (the Util bar's rights
+            ' read it when the window manager activates the bar late, after Select User).
+            s.Main.LoadUsers()
             For Each UserID As Integer In {1, 2}
                 s.Execute("INSERT INTO tFoodGroupUser (FoodGroupID, UserID, iColumn, iOrder, iColor, iCatalogStyle) VALUES (@p0, @p1, 1, 1, 0, @p2)", GroupID, UserID, CInt(g_eRunningStyle))
             Next
