@@ -12,11 +12,11 @@ Partial Public Class frmDayClose
 		Try
 			Dim lstPrintLines As New List(Of clsPrintLine)
 			Dim sDashes As String
-			Dim x01 As DataRow
+			Dim drOrder As DataRow
 			Dim i As Integer
 			Dim strSQL As String = ""
 			Dim FirstOrderID As String = ""
-			Dim y01 As clsData
+			Dim cData As clsData
 
 			Dim dTotalCancelGrand As Decimal = 0
 			Dim dTotalGrand As Decimal = 0
@@ -71,7 +71,7 @@ Partial Public Class frmDayClose
 			For i = 1 To g_iCharactersPerPrintingLine
 				sDashes = sDashes & "-"
 			Next
-			y01 = New clsData
+			cData = New clsData
 			g_DBParameter.GetDBParameter("FirstID_OfLastClose", FirstOrderID, "0", False, False)
 			Dim sOrderDateNo As String
 
@@ -119,7 +119,7 @@ Partial Public Class frmDayClose
 							Select t.tMoneyMove.OrderID, t.iType, t.dAmount, t.dChange
 							Order By OrderID
 
-			y01._AddTable(strSQL, "tOrder", "OrderNo")
+			cData._AddTable(strSQL, "tOrder", "OrderNo")
 
 			lstPrintLines.Add(New clsPrintLine("", 0, False, False, 10, 2, 0))
 			lstPrintLines.Add(New clsPrintLine("", 0, False, False, 10, 2, 0))
@@ -133,11 +133,11 @@ Partial Public Class frmDayClose
 			lstPrintLines.Add(New clsPrintLine(sDashes, 0, False, False, 10, 2, 0))
 
 
-			For Each x01 In y01._DataSet.Tables(0).Rows
+			For Each drOrder In cData._DataSet.Tables(0).Rows
 				Dim tmp_Time As Date
 				' A missing order time prints as the current time.
-				tmp_Time = g_GetFieldDate(x01("dtTime"), Now)
-				iTypeMoneyMove = g_GetFieldInteger(x01("iType"))
+				tmp_Time = g_GetFieldDate(drOrder("dtTime"), Now)
+				iTypeMoneyMove = g_GetFieldInteger(drOrder("iType"))
 
 
 				' On a type change, the open section is closed and printed before the new header,
@@ -153,28 +153,28 @@ Partial Public Class frmDayClose
 						If dTotalRec > 0 Then
 							Dim dTotalRecByType As Decimal = 0
 							Dim dTotalCancelByType As Decimal = 0
-							Dim s111 As String = ""
+							Dim sPaymentName As String = ""
 
 							lstPrintLines.Add(New clsPrintLine("NORMAL", 1, False, False, 10, 2, 0))
 
 							For i = 0 To 4
 								Select Case i
 									Case 0
-										s111 = "Cash"
+										sPaymentName = "Cash"
 									Case 1
-										s111 = "Credit Card"
+										sPaymentName = "Credit Card"
 									Case 2
-										s111 = "Debit Card"
+										sPaymentName = "Debit Card"
 									Case 3
-										s111 = "Check"
+										sPaymentName = "Check"
 									Case 4
-										s111 = "Gift Card"
+										sPaymentName = "Gift Card"
 								End Select
 
 								' Only positive slots are printed and moved into the grand lists.
 								' A slot is cleared only after it has been added there.
 								If lrGRecMoneyMove(i) > 0 Then
-									lstPrintLines.Add(New clsPrintLine("  " & s111 & " = " & lrGRecMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
+									lstPrintLines.Add(New clsPrintLine("  " & sPaymentName & " = " & lrGRecMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
 									dTotalRecByType += lrGRecMoneyMove(i)
 									lrGRecMoneyMoveGrand(i) += lrGRecMoneyMove(i)
 									lrGRecMoneyMove(i) = 0
@@ -196,19 +196,19 @@ Partial Public Class frmDayClose
 							For i = 0 To 4
 								Select Case i
 									Case 0
-										s111 = "Cash"
+										sPaymentName = "Cash"
 									Case 1
-										s111 = "Credit Card"
+										sPaymentName = "Credit Card"
 									Case 2
-										s111 = "Debit Card"
+										sPaymentName = "Debit Card"
 									Case 3
-										s111 = "Check"
+										sPaymentName = "Check"
 									Case 4
-										s111 = "Gift Card"
+										sPaymentName = "Gift Card"
 								End Select
 
 								If lrCancelMoneyMove(i) > 0 Then
-									lstPrintLines.Add(New clsPrintLine("  " & s111 & " = " & lrCancelMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
+									lstPrintLines.Add(New clsPrintLine("  " & sPaymentName & " = " & lrCancelMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
 									dTotalRecByType += lrCancelMoneyMove(i)
 									lrCancelMoneyMoveGrand(i) += lrCancelMoneyMove(i)
 									lrCancelMoneyMove(i) = 0
@@ -235,26 +235,26 @@ Partial Public Class frmDayClose
 						lstPrintLines.Add(New clsPrintLine(sDashes, 0, False, False, 10, 2, 0))
 					End If
 
-					lstPrintLines.Add(New clsPrintLine(g_GetFieldText(x01("OrderTypeDescr"), ""), 1, True, False, 12, 2, 0))
+					lstPrintLines.Add(New clsPrintLine(g_GetFieldText(drOrder("OrderTypeDescr"), ""), 1, True, False, 12, 2, 0))
 					lstPrintLines.Add(New clsPrintLine("--------------", 1, False, False, 12, 2, 0))
 					iTypeOrder = iTypeMoneyMove
 				End If
 
 				' Status 8 orders are listed as cancelled and kept out of totals, counts and
 				' payment sums.
-				If g_GetFieldInteger(x01("iStatus")) = 8 Then
+				If g_GetFieldInteger(drOrder("iStatus")) = 8 Then
 					lstPrintLines.Add(New clsPrintLine(
-						g_GetFieldText(x01("Descr"), "") & " " & g_GetFieldText(x01("sHouseNumber"), "") & "|" & g_GetFieldDecimal(x01("OrderNo")).ToString("####0") & " (" & tmp_Time.ToString("HH:mm") & ") ..-CANCEL-",
+						g_GetFieldText(drOrder("Descr"), "") & " " & g_GetFieldText(drOrder("sHouseNumber"), "") & "|" & g_GetFieldDecimal(drOrder("OrderNo")).ToString("####0") & " (" & tmp_Time.ToString("HH:mm") & ") ..-CANCEL-",
 						2, True, False, 8, 2, 0))
 				Else
 					If Not qOrdersByType Is Nothing Then
 						For Each item In qOrdersByType
 							' Payments are matched on tOrder.ID, not on OrderNo.
-							If item.OrderID = g_GetFieldDecimal(x01("ID")) Then
+							If item.OrderID = g_GetFieldDecimal(drOrder("ID")) Then
 								' iGRec 1 sends the net payment to the paid lists, and any other
 								' value sends it to the unpaid lists. For example, amount 50.00
 								' with change 7.50 adds 42.50.
-								If g_GetFieldInteger(x01("iGRec")) = 1 Then
+								If g_GetFieldInteger(drOrder("iGRec")) = 1 Then
 									lrGRecMoneyMove(item.iType) += g_GetFieldDecimal(item.dAmount) - g_GetFieldDecimal(item.dChange)
 								Else
 									lrCancelMoneyMove(item.iType) += g_GetFieldDecimal(item.dAmount) - g_GetFieldDecimal(item.dChange)
@@ -265,11 +265,11 @@ Partial Public Class frmDayClose
 					End If
 
 					lstPrintLines.Add(New clsPrintLine(
-						g_GetFieldText(x01("Descr"), "") & " " & g_GetFieldText(x01("sHouseNumber"), "") & "|" & g_GetFieldDecimal(x01("OrderNo")).ToString("####0") & " (" & tmp_Time.ToString("HH:mm") & ") ....." & g_GetFieldDecimal(x01("dFinalTotal")).ToString("#,###,##0.00"),
+						g_GetFieldText(drOrder("Descr"), "") & " " & g_GetFieldText(drOrder("sHouseNumber"), "") & "|" & g_GetFieldDecimal(drOrder("OrderNo")).ToString("####0") & " (" & tmp_Time.ToString("HH:mm") & ") ....." & g_GetFieldDecimal(drOrder("dFinalTotal")).ToString("#,###,##0.00"),
 						2, True, False, 8, 2, 0))
 
-					dTotalGrand += g_GetFieldDecimal(x01("dFinalTotal"))
-					dTotalRec += g_GetFieldDecimal(x01("dFinalTotal"))
+					dTotalGrand += g_GetFieldDecimal(drOrder("dFinalTotal"))
+					dTotalRec += g_GetFieldDecimal(drOrder("dFinalTotal"))
 
 					LOrderCount += 1
 					LGrandCount += 1
@@ -285,26 +285,26 @@ Partial Public Class frmDayClose
 				If dTotalRec > 0 Then
 					Dim dTotalRecByType As Decimal = 0
 					Dim dTotalCancelByType As Decimal = 0
-					Dim s111 As String = ""
+					Dim sPaymentName As String = ""
 
 					lstPrintLines.Add(New clsPrintLine("NORMAL", 1, False, False, 10, 2, 0))
 
 					For i = 0 To 4
 						Select Case i
 							Case 0
-								s111 = "Cash"
+								sPaymentName = "Cash"
 							Case 1
-								s111 = "Credit Card"
+								sPaymentName = "Credit Card"
 							Case 2
-								s111 = "Debit Card"
+								sPaymentName = "Debit Card"
 							Case 3
-								s111 = "Check"
+								sPaymentName = "Check"
 							Case 4
-								s111 = "Gift Card"
+								sPaymentName = "Gift Card"
 						End Select
 
 						If lrGRecMoneyMove(i) > 0 Then
-							lstPrintLines.Add(New clsPrintLine("  " & s111 & " = " & lrGRecMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
+							lstPrintLines.Add(New clsPrintLine("  " & sPaymentName & " = " & lrGRecMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
 							dTotalRecByType += lrGRecMoneyMove(i)
 							lrGRecMoneyMoveGrand(i) += lrGRecMoneyMove(i)
 							lrGRecMoneyMove(i) = 0
@@ -323,19 +323,19 @@ Partial Public Class frmDayClose
 					For i = 0 To 4
 						Select Case i
 							Case 0
-								s111 = "Cash"
+								sPaymentName = "Cash"
 							Case 1
-								s111 = "Credit Card"
+								sPaymentName = "Credit Card"
 							Case 2
-								s111 = "Debit Card"
+								sPaymentName = "Debit Card"
 							Case 3
-								s111 = "Check"
+								sPaymentName = "Check"
 							Case 4
-								s111 = "Gift Card"
+								sPaymentName = "Gift Card"
 						End Select
 
 						If lrCancelMoneyMove(i) > 0 Then
-							lstPrintLines.Add(New clsPrintLine("  " & s111 & " = " & lrCancelMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
+							lstPrintLines.Add(New clsPrintLine("  " & sPaymentName & " = " & lrCancelMoneyMove(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
 							dTotalRecByType += lrCancelMoneyMove(i)
 							lrCancelMoneyMoveGrand(i) += lrCancelMoneyMove(i)
 							lrCancelMoneyMove(i) = 0
@@ -362,26 +362,26 @@ Partial Public Class frmDayClose
 			If dTotalCancelGrand > 0 Then
 				Dim dTotalRecByType As Decimal = 0
 				Dim dTotalCancelByType As Decimal = 0
-				Dim s111 As String = ""
+				Dim sPaymentName As String = ""
 
 				lstPrintLines.Add(New clsPrintLine("NORMAL TOTAL", 1, False, False, 11, 2, 0))
 
 				For i = 0 To 4
 					Select Case i
 						Case 0
-							s111 = "Cash"
+							sPaymentName = "Cash"
 						Case 1
-							s111 = "Credit Card"
+							sPaymentName = "Credit Card"
 						Case 2
-							s111 = "Debit Card"
+							sPaymentName = "Debit Card"
 						Case 3
-							s111 = "Check"
+							sPaymentName = "Check"
 						Case 4
-							s111 = "Gift Card"
+							sPaymentName = "Gift Card"
 					End Select
 
 					If lrGRecMoneyMoveGrand(i) > 0 Then
-						lstPrintLines.Add(New clsPrintLine("  " & s111 & " = " & lrGRecMoneyMoveGrand(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
+						lstPrintLines.Add(New clsPrintLine("  " & sPaymentName & " = " & lrGRecMoneyMoveGrand(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
 						dTotalRecByType += lrGRecMoneyMoveGrand(i)
 					End If
 				Next
@@ -398,19 +398,19 @@ Partial Public Class frmDayClose
 				For i = 0 To 4
 					Select Case i
 						Case 0
-							s111 = "Cash"
+							sPaymentName = "Cash"
 						Case 1
-							s111 = "Credit Card"
+							sPaymentName = "Credit Card"
 						Case 2
-							s111 = "Debit Card"
+							sPaymentName = "Debit Card"
 						Case 3
-							s111 = "Check"
+							sPaymentName = "Check"
 						Case 4
-							s111 = "Gift Card"
+							sPaymentName = "Gift Card"
 					End Select
 
 					If lrCancelMoneyMoveGrand(i) > 0 Then
-						lstPrintLines.Add(New clsPrintLine("  " & s111 & " = " & lrCancelMoneyMoveGrand(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
+						lstPrintLines.Add(New clsPrintLine("  " & sPaymentName & " = " & lrCancelMoneyMoveGrand(i).ToString("#,###,##0.00"), 2, False, False, 10, 2, 0))
 						dTotalRecByType += lrCancelMoneyMoveGrand(i)
 					End If
 				Next
@@ -440,7 +440,7 @@ Partial Public Class frmDayClose
 			lstPrintLines.Add(New clsPrintLine("", 0, False, False, 10, 2, 0))
 			lstPrintLines.Add(New clsPrintLine("", 0, False, False, 10, 2, 0))
 			lstPrintLines.Add(New clsPrintLine(".", 0, False, False, 10, 2, 0))
-			y01._DataSet.Dispose()
+			cData._DataSet.Dispose()
 			Return lstPrintLines
 		Catch ex As Exception
 			' Any failure, including a payment type out of range, is reported here and the
