@@ -63,7 +63,7 @@ Partial Public Class frmDayClose
             For Each oRow In oData._DataSet.Tables(0).Rows()
                 ' Rows with status 8 count only toward cancellations and never enter the per-rate
                 ' tax table.
-                If (g_GetFieldInteger(oRow("iStatus")) = 8) Then
+                If (g_GetFieldInteger(oRow("iStatus")) = enumOrderStatus.Voided) Then
                     dDeleteCount = dDeleteCount + g_GetFieldDecimal(oRow("dPiece"))
                     dDeleteVAT = dDeleteVAT + g_GetFieldDecimal(oRow("dVAT"))
                     dDeleteMoney = dDeleteMoney + g_GetFieldDecimal(oRow("dTotal"))

@@ -153,7 +153,7 @@ Partial Public Class frmDayClose
                 End If
 
                 ' Status 8 rows are printed with a cancel marker but add to no total and no count.
-                If g_GetFieldInteger(dRowOrder("iStatus")) = 8 Then
+                If g_GetFieldInteger(dRowOrder("iStatus")) = enumOrderStatus.Voided Then
                     '*** CANCEL ***
                     cPrintLines.Add(New clsPrintLine(g_GetFieldText(dRowOrder("Descr"), "") & " " &
                                                      g_GetFieldText(dRowOrder("sHouseNumber"), "") & "|" &

@@ -242,7 +242,7 @@ Partial Public Class frmDayClose
 
 				' Status 8 orders are listed as cancelled and kept out of totals, counts and
 				' payment sums.
-				If g_GetFieldInteger(drOrder("iStatus")) = 8 Then
+				If g_GetFieldInteger(drOrder("iStatus")) = enumOrderStatus.Voided Then
 					lstPrintLines.Add(New clsPrintLine(
 						g_GetFieldText(drOrder("Descr"), "") & " " & g_GetFieldText(drOrder("sHouseNumber"), "") & "|" & g_GetFieldDecimal(drOrder("OrderNo")).ToString("####0") & " (" & tmp_Time.ToString("HH:mm") & ") ..-CANCEL-",
 						2, True, False, 8, 2, 0))

@@ -258,7 +258,7 @@ tFood.dVAT, Q2.dPriceSum
 
                 ' Rows of status 8 or 18 are only summed into the cancellation block. They print
                 ' no line and add nothing to the sales, tax, delivery or payment totals.
-                If g_GetFieldInteger(row("iStatus")) = 8 Then
+                If g_GetFieldInteger(row("iStatus")) = enumOrderStatus.Voided Then
                     TotalCanceledQTY += g_GetFieldDecimal(row("dPiece"))
                     TotalCanceledTax += g_GetFieldDecimal(row("dVAT"))
                     TotalCanceledNet += g_GetFieldDecimal(row("dTotal"))

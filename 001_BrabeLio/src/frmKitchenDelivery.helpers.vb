@@ -557,7 +557,7 @@ Partial Public Class frmKitchenDelivery
                             End If
                             ' This also runs when printing was declined, if the order already had
                             ' iGRec = 1 from an earlier print. A finalized order has left the list.
-                            If theOrderControl._iGRec = 1 AndAlso _CurrentOrderItem IsNot Nothing AndAlso _CurrentOrderItem._iStatus = 0 Then
+                            If theOrderControl._iGRec = 1 AndAlso _CurrentOrderItem IsNot Nothing AndAlso _CurrentOrderItem._iStatus = enumOrderStatus.NewOrder Then
                                 ExecuteButtonCommand(enumExecuteButtonCommand.Button1)
                             End If
                         Else
