@@ -396,7 +396,7 @@ Partial Public Class frmKitchenDelivery
                                 Try
                                     ' The flag passed is True only for destination values 0 and 1.
                                     ' The value was saved before the refresh.
-                                    Dim pl As List(Of clsPrintLine) = ucOneOrderControl._GetOrderAsReceiptPrintLines_Unofficial(iOrderDestination = 0 OrElse iOrderDestination = 1)
+                                    Dim pl As List(Of clsPrintLine) = ucOneOrderControl._GetOrderAsReceiptPrintLines_Unofficial(iOrderDestination = enumOrderDestination.Delivery OrElse iOrderDestination = enumOrderDestination.TakeAway)
                                     Dim i As Integer
                                     For i = 1 To nNumberOfOutForDeliveryCopies
                                         g_PrintOrder(pl, g_bPrintReceiptHeader)

@@ -582,7 +582,7 @@ Partial Public Class frmKitchenDelivery
                         End If
                         ' On this path iType 1 marks a bundle, and any other value is treated as a
                         ' single food.
-                        If iType = 1 Then
+                        If iType = ucItemFood.enumFoodType.Bundle Then
 
                             AddBundleProcess(c_ButtonToAdd)
                         Else

@@ -238,7 +238,7 @@ Partial Public Class ucOneOrder
                     dlgBill._PrintReceiptLines = _GetOrderAsReceiptPrintLines_Official_USA()
                 Else
                     ' A destination of 0 is printed the same way as a takeaway.
-                    dlgBill._PrintReceiptLines = _GetOrderAsReceiptPrintLines_Unofficial(_OrderDestination = 0 OrElse _OrderDestination = enumOrderDestination.TakeAway)
+                    dlgBill._PrintReceiptLines = _GetOrderAsReceiptPrintLines_Unofficial(_OrderDestination = enumOrderDestination.Delivery OrElse _OrderDestination = enumOrderDestination.TakeAway)
                 End If
 
                 dlgBill._PrintOrderLines = _GetOrderWithDetailsPrintLines()

@@ -195,7 +195,7 @@ Partial Public Class ucOneOrder
 
             ' iType 2 marks the card-fee line. Only the first such line of the order is kept up to
             ' date.
-            drOrderLine = (From t In dcKMAX.tOrderLines Where t.OrderID = _OrderID And t.iType = 2).FirstOrDefault
+            drOrderLine = (From t In dcKMAX.tOrderLines Where t.OrderID = _OrderID And t.iType = enumOrderDetailType.CreditCardFee).FirstOrDefault
 
             ' Any non-zero fee, negative included, creates or updates the line. A zero fee deletes
             ' it.
@@ -203,7 +203,7 @@ Partial Public Class ucOneOrder
                 If drOrderLine Is Nothing Then
                     drOrderLine = New tOrderLine
                     drOrderLine.OrderID = _OrderID
-                    drOrderLine.iType = 2
+                    drOrderLine.iType = enumOrderDetailType.CreditCardFee
                     drOrderLine.dPrice = Fees
                     drOrderLine.dTotal = Fees
                     dcKMAX.tOrderLines.InsertOnSubmit(drOrderLine)
@@ -338,7 +338,7 @@ Partial Public Class ucOneOrder
                                 ' Here the deduction depends on the food's iType: type 2 deducts
                                 ' dPiece, others deduct 1. The parameterless overload uses the
                                 ' line's _IsMultiQty instead.
-                                If drFood.iType = 2 Then
+                                If drFood.iType = ucItemFood.enumFoodType.MultiQty Then
                                     drFood.dAvailableQty = drFood.dAvailableQty - g_GetFieldDecimal(r.Item("dPiece"))
                                 Else
                                     drFood.dAvailableQty = drFood.dAvailableQty - 1
