@@ -17,7 +17,7 @@ Partial Public Class frmKitchenDelivery
         Dim GC As clsGroupChildList
 
         While i < m_ColumnList.Count
-            l = CType(m_ColumnList.Item(i), clsGroupList)
+            l = m_ColumnList.Item(i)
             For Each GC In l._Groups
                 If GC._ParentItem._ID = ID Then
                     Return GC

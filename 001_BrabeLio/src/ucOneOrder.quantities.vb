@@ -43,7 +43,7 @@ Partial Public Class ucOneOrder
                             End If
                             ' criticial area:
                         Loop Until bConditionFound = True OrElse iIt = _ItemPurchasedList._Children.Count - 1
-                    Loop Until CBool(bConditionFound = False) OrElse iCnd = cBundle._ConditionList.Count - 1
+                    Loop Until bConditionFound = False OrElse iCnd = cBundle._ConditionList.Count - 1
 
                     ' UPDATE
                     If bConditionFound = True Then
