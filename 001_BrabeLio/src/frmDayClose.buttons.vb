@@ -261,21 +261,21 @@ Partial Public Class frmDayClose
                         NewFTPFolder = ""
                         OldFTPFolder = ""
 
-                        Dim intFTPDay, intFTPDaysCount, intFTPMonthsCount, monthsCount, countMonth As Integer
-                        Dim monthNo1 As Integer = 999999999
+                        Dim intFTPDay, intFTPDaysCount, intFTPNewestMonth, intFTPOldestMonth, countMonth As Integer
+                        Dim intFTPOldestDay As Integer = 999999999
                         intFTPDay = 0
                         intFTPDaysCount = 0
-                        intFTPMonthsCount = 0
-                        monthsCount = 0
+                        intFTPNewestMonth = 0
+                        intFTPOldestMonth = 0
 
                         Dim bBackupDay, bBackupMonth As Boolean
                         bBackupDay = False
                         bBackupMonth = False
 
-                        Dim monthNo, monthNo0, maxYear As Integer
-                        monthNo0 = 100
+                        Dim monthNo, intFTPOldestMonthPos, intFTPNewestMonthPos As Integer
+                        intFTPOldestMonthPos = 100
                         monthNo = 0
-                        maxYear = -1
+                        intFTPNewestMonthPos = -1
                         Dim currentMonth As Integer = Now.Month
                         countMonth = 0
                         Dim sYearSequence As String = ""
@@ -332,8 +332,8 @@ Partial Public Class frmDayClose
                                     If (monthNoActual > intFTPDay) Then
                                         intFTPDay = monthNoActual
                                     End If
-                                    If (monthNoActual < monthNo1) Then
-                                        monthNo1 = monthNoActual
+                                    If (monthNoActual < intFTPOldestDay) Then
+                                        intFTPOldestDay = monthNoActual
                                     End If
                                 Catch ex As Exception
 
@@ -356,14 +356,14 @@ Partial Public Class frmDayClose
 
                                     ' Keeps the oldest existing month as the deletion candidate
                                     ' and the newest one found.
-                                    If (monthRealIndex < monthNo0) Then
-                                        monthNo0 = monthRealIndex
-                                        monthsCount = monthNoActual
+                                    If (monthRealIndex < intFTPOldestMonthPos) Then
+                                        intFTPOldestMonthPos = monthRealIndex
+                                        intFTPOldestMonth = monthNoActual
                                     End If
 
-                                    If (monthRealIndex > maxYear) Then
-                                        maxYear = monthRealIndex
-                                        intFTPMonthsCount = monthNoActual
+                                    If (monthRealIndex > intFTPNewestMonthPos) Then
+                                        intFTPNewestMonthPos = monthRealIndex
+                                        intFTPNewestMonth = monthNoActual
                                     End If
 
                                     countMonth = countMonth + 1
@@ -395,7 +395,7 @@ Partial Public Class frmDayClose
                                 ' Three or more day copies means the lowest-numbered one is
                                 ' deleted, so the count stays at three after the upload.
                                 If intFTPDaysCount >= 3 Then
-                                    OldFTPFolder = "back_day_fl" & monthNo1.ToString()
+                                    OldFTPFolder = "back_day_fl" & intFTPOldestDay.ToString()
                                 End If
                             Else
 
@@ -404,7 +404,7 @@ Partial Public Class frmDayClose
                                 ' daily one.
                                 NewFTPFolder = "back_month_fl" & currentMonth.ToString()
                                 If bBackupMonth Then
-                                    OldFTPFolder = "back_month_fl" & monthsCount.ToString()
+                                    OldFTPFolder = "back_month_fl" & intFTPOldestMonth.ToString()
                                 End If
                             End If
 
