@@ -205,11 +205,11 @@ Partial Public Class ucCustomerOrder
     Private Sub btnGetMap_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGetMap.Click
         Try
 
-            Dim strPart1 As String = ""
-            Dim strPart2 As String = ""
-            Dim strPart3 As String = ""
-            Dim strPart4 As String = ""
-            Dim strPart5 As String = ""
+            Dim strStreet As String = ""
+            Dim strAddress2 As String = ""
+            Dim strArea As String = ""
+            Dim strPostCode As String = ""
+            Dim strCountry As String = ""
             Dim strStartFull As String = "https://www.google.co.uk/maps/search/"
             Dim strEndFull As String = "/?hl=en"
             Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
@@ -217,66 +217,66 @@ Partial Public Class ucCustomerOrder
             ' /search
             Select Case g_iPostCodeCountry
                 Case enumPostCodeCountry.Greece
-                    strPart5 = "Ελλαδα"
+                    strCountry = "Ελλαδα"
                     strStartFull = "https://www.google.gr/maps/search/"
                     strEndFull = "/?hl=el"
                 Case enumPostCodeCountry.USA
-                    strPart5 = "USA"
+                    strCountry = "USA"
                     strStartFull = "https://www.google.com/maps/search/"
                     strEndFull = "/?hl=en"
                 ' Any country other than Greece or the USA uses the UK search site and "UK" as the
                 ' country part.
                 Case Else
-                    strPart5 = "UK"
+                    strCountry = "UK"
             End Select
 
-            strPart1 = ""
-            strPart2 = ""
-            strPart3 = ""
-            strPart4 = ""
+            strStreet = ""
+            strAddress2 = ""
+            strArea = ""
+            strPostCode = ""
 
             If Me.txtsHouseNumber.Text.Trim.Length > 0 Then
-                strPart1 = strPart1 & Me.txtsHouseNumber.Text.Trim & " "
+                strStreet = strStreet & Me.txtsHouseNumber.Text.Trim & " "
             End If
             If Me.txtStreetID.Text.Trim.Length > 0 Then
-                ' The street text is not trimmed here, but strPart1 is trimmed as a whole on the
+                ' The street text is not trimmed here, but strStreet is trimmed as a whole on the
                 ' next line.
-                strPart1 = strPart1 & Me.txtStreetID.Text
+                strStreet = strStreet & Me.txtStreetID.Text
             End If
-            strPart1 = strPart1.Trim
+            strStreet = strStreet.Trim
 
 
             If Me.txtAreaID.Text.Trim.Length > 0 Then
-                strPart3 = strPart3 & Me.txtAreaID.Text.Trim
+                strArea = strArea & Me.txtAreaID.Text.Trim
             End If
 
             If Me.txtsAddress2.Text.Trim.Length > 0 Then
-                strPart2 = strPart2 & Me.txtsAddress2.Text.Trim
+                strAddress2 = strAddress2 & Me.txtsAddress2.Text.Trim
             End If
 
             If Me.txtPostCodeID.Text.Trim.Length > 0 Then
-                strPart4 = strPart4 & Me.txtPostCodeID.Text.Trim
+                strPostCode = strPostCode & Me.txtPostCodeID.Text.Trim
             End If
 
 
             sb.Append(strStartFull)
 
-            If strPart1.Length > 0 Then
-                sb.Append(strPart1.Replace(" ", "+") & ",+")
+            If strStreet.Length > 0 Then
+                sb.Append(strStreet.Replace(" ", "+") & ",+")
             End If
-            If strPart2.Length > 0 Then
-                sb.Append(strPart2.Replace(" ", "+") & ",+")
+            If strAddress2.Length > 0 Then
+                sb.Append(strAddress2.Replace(" ", "+") & ",+")
             End If
-            If strPart3.Length > 0 Then
-                sb.Append(strPart3.Replace(" ", "+") & ",+")
+            If strArea.Length > 0 Then
+                sb.Append(strArea.Replace(" ", "+") & ",+")
             End If
             ' The country part is always set, so the search path is never empty even when every
             ' address box is blank.
-            If strPart5.Length > 0 Then
-                sb.Append(strPart5.Replace(" ", "+") & ",+")
+            If strCountry.Length > 0 Then
+                sb.Append(strCountry.Replace(" ", "+") & ",+")
             End If
-            If strPart4.Length > 0 Then
-                sb.Append(strPart4)
+            If strPostCode.Length > 0 Then
+                sb.Append(strPostCode)
             End If
             System.Diagnostics.Process.Start(sb.ToString & strEndFull)
 
