@@ -239,13 +239,13 @@ Partial Public Class frmKitchenDelivery
             ' remain.
             g_UserArray = New Hashtable
 
-            Dim rsTemp3 As IQueryable(Of tUser) = (From t In dc.tUsers Where Not t.IsDeleted Select t)
+            Dim rsUsers As IQueryable(Of tUser) = (From t In dc.tUsers Where Not t.IsDeleted Select t)
 
-            If Not rsTemp3 Is Nothing Then
+            If Not rsUsers Is Nothing Then
                 Dim rTempUser As tUser
                 Dim clsUser As clsUser
 
-                For Each rTempUser In rsTemp3
+                For Each rTempUser In rsUsers
                     clsUser = New clsUser
                     clsUser._ID = rTempUser.ID
                     clsUser._sIDPassword = rTempUser.sIDPassword
