@@ -389,16 +389,16 @@ Partial Public Class frmKitchenDelivery
         objAppSettings.Save()
     End Sub
 
-    Public Class em
-        Public mm As String
+    Public Class clsPhoneNumber
+        Public _sPhone As String
     End Class
     Private Function GetCreate_CustomerContactID(ByVal dc As BrabeLioDataContext, ByVal sNumber As String) As Nullable(Of Decimal)
-        Dim vxc As New em
-        vxc.mm = sNumber
+        Dim oPhone As New clsPhoneNumber
+        oPhone._sPhone = sNumber
         Try
             ' The first non-deleted contact with exactly this phone is used. Any further
             ' duplicates are ignored.
-            Dim CC As tCustomerContact = (From t In dc.tCustomerContacts Where t.sPhone = vxc.mm AndAlso Not t.IsDeleted Select t).FirstOrDefault
+            Dim CC As tCustomerContact = (From t In dc.tCustomerContacts Where t.sPhone = oPhone._sPhone AndAlso Not t.IsDeleted Select t).FirstOrDefault
             If CC Is Nothing Then
                 Dim C As New tCustomer
                 ' The customer is submitted on its own first because C.ID is read only after
@@ -407,7 +407,7 @@ Partial Public Class frmKitchenDelivery
                 dc.tCustomers.InsertOnSubmit(C)
                 dc.SubmitChanges()
                 CC = New tCustomerContact
-                CC.sPhone = vxc.mm
+                CC.sPhone = oPhone._sPhone
                 CC.CustomerID = C.ID
                 CC.sApartment = ""
                 dc.tCustomerContacts.InsertOnSubmit(CC)
