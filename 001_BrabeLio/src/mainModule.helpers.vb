@@ -552,7 +552,7 @@ Partial Public Module mainModule
     Public Sub g_FixToppingVariationLinksWizard()
         Try
 
-            Dim sItem1, sItem2 As cls_Item_ID_Descr
+            Dim oFoodGroupItem, oVariationItem As cls_Item_ID_Descr
             Dim Step3List As New List(Of cls_Item_ID_Descr)
 
             Dim sRes As enumWizardResult
@@ -567,8 +567,8 @@ Partial Public Module mainModule
                 Dim Wiz1Frm As New frmToppingVariationWiz1
                 Wiz1Frm.ShowDialog()
 
-                sItem1 = Wiz1Frm._FoodGroupItem
-                sItem2 = Wiz1Frm._VariationItem
+                oFoodGroupItem = Wiz1Frm._FoodGroupItem
+                oVariationItem = Wiz1Frm._VariationItem
 
                 sRes = Wiz1Frm._bRes
                 Wiz1Frm.Dispose()
@@ -581,8 +581,8 @@ Partial Public Module mainModule
 StartStep2:
                 Dim Wiz2Frm As New frmToppingVariationWiz2
 
-                Wiz2Frm._FoodGroupItem = sItem1
-                Wiz2Frm._VariationItem = sItem2
+                Wiz2Frm._FoodGroupItem = oFoodGroupItem
+                Wiz2Frm._VariationItem = oVariationItem
                 Wiz2Frm.ShowDialog()
 
                 sRes = Wiz2Frm._bRes
@@ -604,8 +604,8 @@ StartStep2:
 
                     Dim Wiz3Frm As New frmToppingVariationWiz3
 
-                    Wiz3Frm._FoodGroupItem = sItem1
-                    Wiz3Frm._VariationItem = sItem2
+                    Wiz3Frm._FoodGroupItem = oFoodGroupItem
+                    Wiz3Frm._VariationItem = oVariationItem
                     Wiz3Frm._sFoodID_List = sFoodID_List
 
                     Wiz3Frm.ShowDialog()
@@ -622,7 +622,7 @@ StartStep2:
                         Exit Sub
                     ElseIf sRes = enumWizardResult.ResNext Then
 
-                        Dim bRes As Boolean = FixToppingVariationLinks(sFoodID_List, sItem2, Step3List)
+                        Dim bRes As Boolean = FixToppingVariationLinks(sFoodID_List, oVariationItem, Step3List)
 
                         If bRes = True Then
 
