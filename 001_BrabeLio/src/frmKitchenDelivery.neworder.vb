@@ -152,9 +152,9 @@ Partial Public Class frmKitchenDelivery
                                     ' ",111,222,". Each phone is searched as ",number," so only
                                     ' whole entries match, and the first and last numbers need the
                                     ' outer commas.
-                                    Dim CustomerContact2 = (From t In db.tCustomerContacts Where objWebOrder._WebData._Customer._PhoneList.IndexOf(String.Concat(",", t.sPhone.Trim, ",")) >= 0 AndAlso (Not t.isdeleted) AndAlso (Not t.tCustomer.isdeleted) Select t).FirstOrDefault
-                                    If Not CustomerContact2 Is Nothing Then
-                                        oCustomer = (From t In db.tCustomers Where t.ID = CustomerContact2.CustomerID AndAlso (Not t.isdeleted) Select t).FirstOrDefault
+                                    Dim CustomerContactByPhone = (From t In db.tCustomerContacts Where objWebOrder._WebData._Customer._PhoneList.IndexOf(String.Concat(",", t.sPhone.Trim, ",")) >= 0 AndAlso (Not t.isdeleted) AndAlso (Not t.tCustomer.isdeleted) Select t).FirstOrDefault
+                                    If Not CustomerContactByPhone Is Nothing Then
+                                        oCustomer = (From t In db.tCustomers Where t.ID = CustomerContactByPhone.CustomerID AndAlso (Not t.isdeleted) Select t).FirstOrDefault
                                         If Not oCustomer Is Nothing Then
                                             iCustomerID = oCustomer.ID
                                         Else
