@@ -146,7 +146,7 @@ Partial Public Class frmDayClose
                 ' Status 8 rows add nothing to any sum or count. They can still open an hour
                 ' header, because the header check runs first.
                 Select Case g_GetFieldInteger(rwOrderRows("iStatus"))
-                    Case 8
+                    Case enumOrderStatus.Voided
                     Case Else
                         ' Only IsPaid = 1 counts as prepaid. Every non-excluded order, paid or
                         ' not, goes into the totals below.

@@ -17,7 +17,7 @@ Partial Public Class frmDayClose
         ' amounts. So fees never enter Total Sales or Total Quantity.
         For Each dr In m_Data._DataSet.Tables("tOrderLine").Rows
             Select Case g_GetFieldDecimal(dr("iType"))
-                Case 0
+                Case enumOrderDetailType.Food
                     dtotalVAT = dtotalVAT + g_GetFieldDecimal(dr("dVAT"))
                     dtotalinclVAT = dtotalinclVAT + g_GetFieldDecimal(dr("dTotal"))
                     ' A non-food line counts as 1 whatever its dPiece. Other lines add dPiece, so
@@ -27,9 +27,9 @@ Partial Public Class frmDayClose
                     Else
                         tQuantity = tQuantity + g_GetFieldDecimal(dr("dPiece"))
                     End If
-                Case 1 ' Delivery
+                Case enumOrderDetailType.DeliveryFee ' Delivery
                     dCach = dCach + g_GetFieldDecimal(dr("dTotal"))
-                Case 2 'Credit
+                Case enumOrderDetailType.CreditCardFee 'Credit
                     dCredit = dCredit + g_GetFieldDecimal(dr("dTotal"))
             End Select
         Next
@@ -83,15 +83,15 @@ Partial Public Class frmDayClose
                 ' Payment types outside 0 to 4 are summed by the query but never shown. These
                 ' labels are fixed text and are not looked up per language.
                 Select Case g_GetFieldInteger(dr("iType"))
-                    Case 0
+                    Case enumPaymentType.Cash
                         lblStat.Text = lblStat.Text & "CASH       :" & dTemp.ToString("#,###,##0.00") & vbNewLine
-                    Case 1
+                    Case enumPaymentType.CreditCard
                         lblStat.Text = lblStat.Text & "CREDITCARD :" & dTemp.ToString("#,###,##0.00") & vbNewLine
-                    Case 2
+                    Case enumPaymentType.DebitCard
                         lblStat.Text = lblStat.Text & "DEBITCARD  :" & dTemp.ToString("#,###,##0.00") & vbNewLine
-                    Case 3
+                    Case enumPaymentType.Check
                         lblStat.Text = lblStat.Text & "CHECK      :" & dTemp.ToString("#,###,##0.00") & vbNewLine
-                    Case 4
+                    Case enumPaymentType.GiftCard
                         lblStat.Text = lblStat.Text & "GIFTCARD   :" & dTemp.ToString("#,###,##0.00") & vbNewLine
                 End Select
             Next
