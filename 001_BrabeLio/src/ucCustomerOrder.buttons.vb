@@ -61,7 +61,7 @@ Partial Public Class ucCustomerOrder
                 ' The delivery fee is only pushed to the current order when a minimum-order action
                 ' is configured. The fee comes from the area or the post code, following
                 ' g_eLinkDeliveryFeeTo.
-                If g_iMinimumOrderAction <> 0 Then
+                If g_iMinimumOrderAction <> enumMinimumOrderAction.DoNothing Then
                     Select Case g_eLinkDeliveryFeeTo
                         Case enumLinkDeliveryFeeType.ToArea
                             Me._DeliveryFee = Me._AreaFee

@@ -79,7 +79,7 @@ Partial Public Class ucCustomerOrder
                                     _StreetID = 0
                                     'Street Descr was changed without selecting a Street from a grid, find a record by new Descr
                                 Else
-                                    If g_eLinkDeliveryFeeTo = 0 Then
+                                    If g_eLinkDeliveryFeeTo = enumLinkDeliveryFeeType.ToStreet Then
                                         ' An existing street gets the fee only if it has none and
                                         ' this is a delivery order.
                                         If m_DeliveryFee > 0 AndAlso Street.Fee = 0 AndAlso Street.Fee <> m_DeliveryFee AndAlso _OrderDestination = enumOrderDestination.Delivery Then
@@ -104,7 +104,7 @@ Partial Public Class ucCustomerOrder
                                         'found street without spaces
                                         Street.Descr = _StreetDescr
                                     End If
-                                    If g_eLinkDeliveryFeeTo = 0 Then
+                                    If g_eLinkDeliveryFeeTo = enumLinkDeliveryFeeType.ToStreet Then
                                         ' A new or space-matched street takes the current fee
                                         ' whenever it differs, whatever the order destination.
                                         If m_DeliveryFee > 0 AndAlso Street.Fee <> m_DeliveryFee Then
