@@ -95,7 +95,7 @@ Public Class ucItemBase
         Text = m_Descr
     End Sub
 
-    Private Sub ucItemParent_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
+    Private Sub ucItemBase_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
         If Parent IsNot Nothing Then
             m_ParentChanged()
         End If
@@ -130,7 +130,7 @@ Public Class ucItemFoodAvailability
     Public _btnIsDishOfDay As ucItemFoodDishOfDay
 
     Public Sub _Refresh()
-        ucItemMaterial_ParentChanged(Me, Nothing)
+        ucItemFoodAvailability_ParentChanged(Me, Nothing)
     End Sub
 
     Public Overrides Sub _InitControl()
@@ -164,7 +164,7 @@ Public Class ucItemFoodAvailability
     ''' Assigning an empty Color clears any BackColor set on this button, so it shows the default
     ''' colour again.
     ''' </summary>
-    Private Sub ucItemMaterial_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
+    Private Sub ucItemFoodAvailability_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
         If Not Me.DesignMode Then
             Font = New Font(Font.Name, Font.SizeInPoints, FontStyle.Regular)
             BackColor = New Color
@@ -183,7 +183,7 @@ Public Class ucItemFoodQtyAvailability
     Public _QtyLabel As Label
     Public _bDirty As Boolean = False
     Public Sub _Refresh()
-        ucItemMaterial_ParentChanged(Me, Nothing)
+        ucItemFoodQtyAvailability_ParentChanged(Me, Nothing)
     End Sub
 
     Public Overrides Sub _InitControl()
@@ -208,7 +208,7 @@ Public Class ucItemFoodQtyAvailability
         Return retButton
     End Function
 
-    Private Sub ucItemMaterial_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
+    Private Sub ucItemFoodQtyAvailability_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
         If Not Me.DesignMode Then
             Font = New Font(Font.Name, Font.SizeInPoints, FontStyle.Regular)
             BackColor = New Color
