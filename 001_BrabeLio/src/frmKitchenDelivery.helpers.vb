@@ -84,7 +84,7 @@ Partial Public Class frmKitchenDelivery
         Try
             Dim dc As BrabeLioDataContext = New BrabeLioDataContext(g_strConnectionString)
             ' Deleted order types are excluded. The query only runs when the loop enumerates it.
-            Dim se = From t In dc.tOrderTypes Where Not t.IsDeleted Select t
+            Dim qOrderTypes = From t In dc.tOrderTypes Where Not t.IsDeleted Select t
 
             frm._AddItem(-1, g_cLanguage._GetStringByControlID(m_LanguageFormID, 19, "All Order Types"), enumOrderDestination.Delivery, False, Drawing.Color.DarkCyan)
 
@@ -94,7 +94,7 @@ Partial Public Class frmKitchenDelivery
             Dim NewItemTakeAway As Global.BrabeLio.frmSelectOrderType.clsSelectOrderTypeItem = frm._AddItem(0, g_cLanguage._GetStringByControlID(m_LanguageFormID, 21, "All Take Away Types"), enumOrderDestination.TakeAway, False, Drawing.Color.Cyan)
             Dim NewItemSittingIn As Global.BrabeLio.frmSelectOrderType.clsSelectOrderTypeItem = frm._AddItem(0, g_cLanguage._GetStringByControlID(m_LanguageFormID, 22, "All Sitting In Types"), enumOrderDestination.SittingIn, False, Drawing.Color.Cyan)
 
-            For Each t As tOrderType In se
+            For Each t As tOrderType In qOrderTypes
                 Dim NewItem As Global.BrabeLio.frmSelectOrderType.clsSelectOrderTypeItem = frm._AddItem(t.ID, t.Descr, CType(t.iOrderDestination, enumOrderDestination), t.bPreselectGeneralCustomer, Drawing.Color.LightCyan)
                 NewItem._ListOfIDs = t.ID.ToString
                 Select Case t.iOrderDestination
