@@ -14,7 +14,7 @@ Public Class SQLSelectTXT
     Public m_bOle As Boolean = False
     Shared m_DS As DataSet
     Public thrFillText As Thread = Nothing
-    Private Shared str As String = ""
+    Private Shared sPendingText As String = ""
     Private Shared bAllowEnter As Boolean = False
     Private Shared bAllowFullField As Boolean = False
     Private Shared bAllowFullLine As Boolean = False
@@ -36,7 +36,7 @@ Public Class SQLSelectTXT
         Timer1.Start()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XpButton6.Click
+    Private Sub XpButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XpButton6.Click
         Dim sSQL As String = TextBox1.Text
         Dim DS As New DataSet
         Dim Cm As New SqlClient.SqlCommand("")
@@ -67,13 +67,13 @@ Public Class SQLSelectTXT
 
     Public Shared Sub ThreadProc()
         Dim sLine As String = ""
-        Dim s As String = ""
+        Dim sChunk As String = ""
 
         For Each column As DataColumn In m_DS.Tables(0).Columns
             sLine &= column.ColumnName & vbTab & vbTab
         Next
 
-        s &= sLine & vbCrLf
+        sChunk &= sLine & vbCrLf
         For Each itemrow As DataRow In m_DS.Tables(0).Rows
             sLine = ""
             Dim itemArray As Object() = itemrow.ItemArray
@@ -98,16 +98,16 @@ Public Class SQLSelectTXT
             ' is added. A 1200-character row becomes 1010 + 10 = 1020 characters.
             If Not bAllowFullLine AndAlso sLine.Length > 1010 Then sLine = sLine.Substring(0, 1010) & " *TOO LONG"
             iCounter += 1
-            s &= sLine & vbCrLf
+            sChunk &= sLine & vbCrLf
             ' Rows collect in a local string and move to the shared buffer only after it passes
             ' 5000 characters. Rows not yet moved when the thread is aborted never reach the
             ' window, because the final flush below does not run.
-            If s.Length > 5000 Then
-                str &= s
-                s = ""
+            If sChunk.Length > 5000 Then
+                sPendingText &= sChunk
+                sChunk = ""
             End If
         Next
-        str &= s
+        sPendingText &= sChunk
     End Sub
 
     Private Sub btn_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cancel.Click
@@ -117,26 +117,26 @@ Public Class SQLSelectTXT
     Public Function FetchDataSet2(ByVal sQuery As String) As DataSet
         Const TABLE_NAME As String = "OldTable"
         Dim DS As New DataSet
-        Dim m As DataTableMapping() = _
+        Dim aMappings As DataTableMapping() = _
                 {New DataTableMapping}
         Dim iX As Integer
         Dim sQuery1 As String = ""
         Dim sRaw As String = sQuery.ToUpper.Trim
-        Dim iQ1 As Integer
-        Dim iQ2 As Integer
+        Dim iSpaceBeforeTable As Integer
+        Dim iSpaceAfterTable As Integer
         ' Indices come from the uppercase copy and are applied to the original, so the table name
         ' keeps its case. For "SELECT A FROM T1 WHERE X=1", FROM is at 9 and the table is "T1".
-        Dim iF1 As Integer = sRaw.IndexOf("FROM")
+        Dim iFromPos As Integer = sRaw.IndexOf("FROM")
         Dim sTable As String
         Dim sFields As String
-        Dim ass() As String
+        Dim asFields() As String
 
-        If sRaw.IndexOf(" ", iF1 + 6) = -1 Then
-            sTable = sQuery.Substring(iF1 + 5)
+        If sRaw.IndexOf(" ", iFromPos + 6) = -1 Then
+            sTable = sQuery.Substring(iFromPos + 5)
         Else
-            iQ1 = sRaw.IndexOf(" ", iF1)
-            iQ2 = sRaw.IndexOf(" ", iF1 + 6)
-            sTable = sQuery.Substring(iQ1 + 1, iQ2 - iF1 - 5).Trim
+            iSpaceBeforeTable = sRaw.IndexOf(" ", iFromPos)
+            iSpaceAfterTable = sRaw.IndexOf(" ", iFromPos + 6)
+            sTable = sQuery.Substring(iSpaceBeforeTable + 1, iSpaceAfterTable - iFromPos - 5).Trim
         End If
 
 
@@ -145,23 +145,23 @@ Public Class SQLSelectTXT
 
         sTable = sTable.Trim
         ' Takes the field list between the 6-character "SELECT" and FROM.
-        sFields = sRaw.Substring(6, iF1 - 6)
+        sFields = sRaw.Substring(6, iFromPos - 6)
         sFields = sFields.Trim
-        ass = sFields.Split(",")
+        asFields = sFields.Split(",")
 
 
-        m(0).SourceTable = "Table"
-        m(0).DataSetTable = sTable
-        For iX = 0 To ass.Length - 1
-            m(0).ColumnMappings.Add( _
-            New DataColumnMapping(ass(iX), _
-            ass(iX)))
+        aMappings(0).SourceTable = "Table"
+        aMappings(0).DataSetTable = sTable
+        For iX = 0 To asFields.Length - 1
+            aMappings(0).ColumnMappings.Add( _
+            New DataColumnMapping(asFields(iX), _
+            asFields(iX)))
         Next
 
         Dim myDataAdapterOld As New SqlDataAdapter()
         Dim mySelectCommandOld As New SqlCommand()
         myDataAdapterOld.SelectCommand = mySelectCommandOld
-        myDataAdapterOld.TableMappings.AddRange(m)
+        myDataAdapterOld.TableMappings.AddRange(aMappings)
         mySelectCommandOld.CommandText = sQuery
 
         mySelectCommandOld.Connection = myConnectionOld
@@ -178,7 +178,7 @@ Public Class SQLSelectTXT
 
     Private Sub TextBox1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyUp
         If e.KeyCode = Keys.F5 Then
-            Button1_Click(Me, Nothing)
+            XpButton6_Click(Me, Nothing)
             e.Handled = True
         End If
     End Sub
@@ -278,7 +278,7 @@ Public Class SQLSelectTXT
     End Function
 
     Private Shared iCounter As Integer
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If thrFillText IsNot Nothing Then
             thrFillText.Abort()
             thrFillText = Nothing
@@ -290,9 +290,9 @@ Public Class SQLSelectTXT
     ''' shows the rows formatted so far.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If str.Length > 0 Then
-            TextBox2.Text &= str
-            str = ""
+        If sPendingText.Length > 0 Then
+            TextBox2.Text &= sPendingText
+            sPendingText = ""
             Label1.Text = iCounter.ToString
         End If
     End Sub
