@@ -37,9 +37,6 @@ Public Class SQLSelectTXT
     End Sub
 
     Private Sub XpButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XpButton6.Click
-        Dim sSQL As String = TextBox1.Text
-        Dim DS As New DataSet
-        Dim Cm As New SqlClient.SqlCommand("")
         iCounter = 0
 
         Try
@@ -120,7 +117,6 @@ Public Class SQLSelectTXT
         Dim aMappings As DataTableMapping() = _
                 {New DataTableMapping}
         Dim iX As Integer
-        Dim sQuery1 As String = ""
         Dim sRaw As String = sQuery.ToUpper.Trim
         Dim iSpaceBeforeTable As Integer
         Dim iSpaceAfterTable As Integer
