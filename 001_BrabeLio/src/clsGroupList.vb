@@ -184,22 +184,22 @@ Public Class clsGroupChildList
                     End If
                 Case enumDisplayChildrenStyle.Vertical2Columns
                     Dim remainder As Integer = iIndex Mod 2
-                    ' Despite the name this is the row. (iIndex - remainder) is always even, so
+                    ' (iIndex - remainder) is always even, so
                     ' the division is exact. Even indexes go to the left column and odd ones to
                     ' the right. Example with items 100x20 and distance 5: index 5 gives remainder
                     ' 1 and row 2, so X is start + 105 and Y is start + 50.
-                    Dim colIndex As Integer = (iIndex - remainder) / 2
-                    newItem._Location = New Point(_StartingPositionChildren.X + remainder * (_StartingSizeCildren.Width + _ControlDistance), _StartingPositionChildren.Y + colIndex * (_ControlDistance + _StartingSizeCildren.Height))
+                    Dim rowIndex As Integer = (iIndex - remainder) / 2
+                    newItem._Location = New Point(_StartingPositionChildren.X + remainder * (_StartingSizeCildren.Width + _ControlDistance), _StartingPositionChildren.Y + rowIndex * (_ControlDistance + _StartingSizeCildren.Height))
 
                     If _bShowChildrenButton Then
-                        If _ListSize.Height < (colIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height) Then
-                            _ListSize.Height = (colIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height)
+                        If _ListSize.Height < (rowIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height) Then
+                            _ListSize.Height = (rowIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height)
                         End If
                     End If
                 Case enumDisplayChildrenStyle.Standart
                     Dim remainder As Integer = iIndex Mod 2
-                    Dim colIndex As Integer = (iIndex - remainder) / 2
-                    newItem._Location = New Point(_StartingPositionChildren.X + remainder * (_StartingSizeCildren.Width + _ControlDistance), _StartingPositionChildren.Y + colIndex * (_ControlDistance + _StartingSizeCildren.Height))
+                    Dim rowIndex As Integer = (iIndex - remainder) / 2
+                    newItem._Location = New Point(_StartingPositionChildren.X + remainder * (_StartingSizeCildren.Width + _ControlDistance), _StartingPositionChildren.Y + rowIndex * (_ControlDistance + _StartingSizeCildren.Height))
 
             End Select
 
@@ -213,16 +213,16 @@ Public Class clsGroupChildList
                 newItem.BackColor = Color.LightGray
                 newItem.ForeColor = Color.Gray
             End If
-            Dim FontD As FontStyle
+            Dim ChildFontStyle As FontStyle
             If g_bChildButtonFontBold Then
-                FontD = FontStyle.Bold
+                ChildFontStyle = FontStyle.Bold
             Else
-                FontD = FontStyle.Regular
+                ChildFontStyle = FontStyle.Regular
             End If
             ' The flags are combined so an unavailable item keeps its bold or regular weight and
             ' is also struck through.
-            If Not IsAvailable Then FontD = FontD Or FontStyle.Strikeout
-            newItem.Font = New Font(g_sChildButtonFont, g_iChildButtonSize, FontD)
+            If Not IsAvailable Then ChildFontStyle = ChildFontStyle Or FontStyle.Strikeout
+            newItem.Font = New Font(g_sChildButtonFont, g_iChildButtonSize, ChildFontStyle)
 
             newItem._InitControl()
 
@@ -325,10 +325,10 @@ Public Class clsGroupChildList
                     End If
                 Case enumDisplayChildrenStyle.Vertical2Columns
                     Dim Remainder As Integer = iCh Mod 2
-                    Dim ColIndex As Integer = (iCh - Remainder) / 2
+                    Dim RowIndex As Integer = (iCh - Remainder) / 2
                     Dim ucChild As ucItemFood = _Children(iCh)
                     ucChild._Location.X = _StartingPositionChildren.X + Remainder * (_StartingSizeCildren.Width + _ControlDistance)
-                    ucChild._Location.Y = _StartingPositionChildren.Y + ColIndex * (_ControlDistance + _StartingSizeCildren.Height)
+                    ucChild._Location.Y = _StartingPositionChildren.Y + RowIndex * (_ControlDistance + _StartingSizeCildren.Height)
                     ucChild._InitControl()
                     ucChild.Visible = _bShowChildrenButton
                     ucChild.BackColor = _Color
@@ -341,25 +341,25 @@ Public Class clsGroupChildList
                         ' This height also counts the header row above the items. Example: three
                         ' items of height 20, a header of height 40 and distance 5 put the last
                         ' item in row 1, so the height is 2*25 + 45 = 95.
-                        If _ListSize.Height < (ColIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height) + (_ControlDistance + _StartingSize.Height) Then _ListSize.Height = (ColIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height) + (_ControlDistance + _StartingSize.Height)
+                        If _ListSize.Height < (RowIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height) + (_ControlDistance + _StartingSize.Height) Then _ListSize.Height = (RowIndex + 1) * (_ControlDistance + _StartingSizeCildren.Height) + (_ControlDistance + _StartingSize.Height)
                     End If
                 Case enumDisplayChildrenStyle.Standart
                     Dim Remainder As Integer = iCh Mod 2
-                    Dim ColIndex As Integer = (iCh - Remainder) / 2
+                    Dim RowIndex As Integer = (iCh - Remainder) / 2
                     Dim ucChild As ucItemFood = _Children(iCh)
                     ucChild._Location.X = _StartingPositionChildren.X + Remainder * (_StartingSizeCildren.Width + _ControlDistance)
-                    ucChild._Location.Y = _StartingPositionChildren.Y + ColIndex * (_ControlDistance + _StartingSizeCildren.Height)
+                    ucChild._Location.Y = _StartingPositionChildren.Y + RowIndex * (_ControlDistance + _StartingSizeCildren.Height)
                     ucChild._InitControl()
                     ucChild.Visible = _bShowChildrenButton
                     ucChild.BackColor = _Color
-                    Dim FontD As FontStyle
+                    Dim ChildFontStyle As FontStyle
                     If g_bChildButtonFontBold Then
-                        FontD = FontStyle.Bold
+                        ChildFontStyle = FontStyle.Bold
                     Else
-                        FontD = FontStyle.Regular
+                        ChildFontStyle = FontStyle.Regular
                     End If
-                    If Not ucChild._IsAvailable Then FontD = FontD Or FontStyle.Strikeout
-                    ucChild.Font = New Font(g_sChildButtonFont, g_iChildButtonSize, FontD)
+                    If Not ucChild._IsAvailable Then ChildFontStyle = ChildFontStyle Or FontStyle.Strikeout
+                    ucChild.Font = New Font(g_sChildButtonFont, g_iChildButtonSize, ChildFontStyle)
             End Select
         Next
     End Sub
