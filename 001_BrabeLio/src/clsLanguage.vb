@@ -30,7 +30,7 @@ Partial Public Class clsLanguage
     Private Sub ProcessControl(FormID As Decimal, pControl As Control)
         ' A nested control whose type resolves to a known form ID is treated as a form of its own,
         ' so its children are left alone here.
-        Dim iType As Decimal = clsLanguageItem.s_GetParentControlIDByName(pControl.GetType.FullName)
+        Dim decControlFormID As Decimal = clsLanguageItem.s_GetParentControlIDByName(pControl.GetType.FullName)
 
         ' A failure on one control leaves its text and children unchanged; the caller's loop goes
         ' on with the next sibling.
@@ -44,7 +44,7 @@ Partial Public Class clsLanguage
             End If
 
             ' Children werden NUR abgehandelt wenn es eine Komponente und nicht ein Formular ist !!
-            If pControl.HasChildren AndAlso iType = clsLanguageItem.s_UNKNOWN_FORM_ID Then
+            If pControl.HasChildren AndAlso decControlFormID = clsLanguageItem.s_UNKNOWN_FORM_ID Then
                 For Each cCtrl As Control In pControl.Controls
                     ProcessControl(FormID, cCtrl)
                 Next
