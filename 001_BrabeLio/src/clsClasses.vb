@@ -16,16 +16,16 @@ Public Class clsTaxTable
     ''' Nothing is returned instead of an exception, so callers must check the result.
     ''' </summary>
     Public Function _AddDetail(ByVal ID As Decimal, ByVal Descr As String, ByVal dValue As Decimal, ByVal TaxTypeID As Decimal) As clsTaxTableDetail
-        Dim sg As clsTaxTableDetail = Nothing
+        Dim NewDetail As clsTaxTableDetail = Nothing
 
         Try
-            sg = New clsTaxTableDetail(ID, Descr, dValue, TaxTypeID)
-            _DetailList.Add(sg)
+            NewDetail = New clsTaxTableDetail(ID, Descr, dValue, TaxTypeID)
+            _DetailList.Add(NewDetail)
         Catch ex As Exception
 
         End Try
 
-        Return sg
+        Return NewDetail
     End Function
 
     Public Function _GetVAT(ByVal dPrice As Decimal) As Decimal
