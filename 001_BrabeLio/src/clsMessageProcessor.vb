@@ -70,8 +70,8 @@ Public Class clsMessageProcessor
                 Reload_frmItemPurchased(Item)
 
             Case enumType.CurrentOrder_SetDeliveryFee
-                Dim iDeliveryFee As Decimal = param1
-                _MainWindow.ucCustomerOrderControl._DeliveryFee = iDeliveryFee
+                Dim dDeliveryFee As Decimal = param1
+                _MainWindow.ucCustomerOrderControl._DeliveryFee = dDeliveryFee
                 ' The fee is saved immediately only when a customer contact exists; the control
                 ' still holds it otherwise.
                 If _MainWindow.ucCustomerOrderControl._CurrentCustomerContactID > 0 Then
@@ -227,7 +227,7 @@ Public Class clsMessageProcessor
 
             Dim NewPrice As Decimal = 0
 
-            Dim oClsdatBC As New clsData
+            Dim oPriceData As New clsData
             Dim sSQL As String
             Dim row As DataRow
 
@@ -260,14 +260,14 @@ Public Class clsMessageProcessor
 
 
 
-                    oClsdatBC._AddTable(sSQL, "tTopping", "ID")
+                    oPriceData._AddTable(sSQL, "tTopping", "ID")
 
                     ' When no table comes back, dPrice keeps its stored value although MaterialID
                     ' has already changed; when the table is empty, both prices stay 0 and dPrice
                     ' becomes 0.
-                    If oClsdatBC._DataSet IsNot Nothing AndAlso oClsdatBC._DataSet.Tables.Count > 0 Then
+                    If oPriceData._DataSet IsNot Nothing AndAlso oPriceData._DataSet.Tables.Count > 0 Then
 
-                        For Each row In oClsdatBC._DataSet.Tables(0).Rows
+                        For Each row In oPriceData._DataSet.Tables(0).Rows
                             If g_GetFieldDecimal(row.Item("ID")) = ucOLFoodLineItem._ID Then
                                 PriceDiffCurrentMaterial = g_GetFieldDecimal(row.Item("dPrice"))
                             Else
