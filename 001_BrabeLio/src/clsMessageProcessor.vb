@@ -219,13 +219,9 @@ Public Class clsMessageProcessor
         Try
             Dim db As New BrabeLioDataContext(g_strConnectionString)
             Dim itemOLFoodLine As tOLFoodLine
-            Dim ActiveDimID1 As Decimal = 0
-            Dim ActiveDimID2 As Decimal = 0
 
             Dim PriceDiffNewMaterial As Decimal = 0
             Dim PriceDiffCurrentMaterial As Decimal = 0
-
-            Dim NewPrice As Decimal = 0
 
             Dim oPriceData As New clsData
             Dim sSQL As String
