@@ -48,7 +48,7 @@ Public Class clsParameter
 
                 Case DBParameterTypeEnumeration.StringType
                     ' String and version settings are returned as the stored text.
-                    objReturnValue = CStr(strReturnValueAsAString)
+                    objReturnValue = strReturnValueAsAString
                     bReturnValue = True
 
                 Case DBParameterTypeEnumeration.DoubleType
@@ -60,7 +60,7 @@ Public Class clsParameter
                     End Try
 
                 Case DBParameterTypeEnumeration.VersionType
-                    objReturnValue = CStr(strReturnValueAsAString)
+                    objReturnValue = strReturnValueAsAString
                     bReturnValue = True
 
                 Case DBParameterTypeEnumeration.DateType
