@@ -38,8 +38,8 @@ Public Class clsPrintDirect
     Public Sub New()
     End Sub
 
-    Public Sub New(ByVal strArray As List(Of clsPrintLine))
-        _text = strArray
+    Public Sub New(ByVal PrintLines As List(Of clsPrintLine))
+        _text = PrintLines
     End Sub
 
     ''' <summary>
@@ -67,25 +67,25 @@ Public Class clsPrintDirect
         'Figure out print area of the page
         Dim font_new As Font
 
-        Dim g As PageSettings = Me.DefaultPageSettings
+        Dim oPageSettings As PageSettings = Me.DefaultPageSettings
 
         Dim NumLines As Integer
         ' Paper size and margins are in hundredths of an inch.
-        Dim printHeight As Integer = g.PaperSize.Height - g.Margins.Top - g.Margins.Bottom
-        Dim printWidth As Integer = g.PaperSize.Width - g.Margins.Left - g.Margins.Right
-        Dim marginLeft As Integer = g.Margins.Left
-        Dim marginTop As Integer = g.Margins.Top
+        Dim printHeight As Integer = oPageSettings.PaperSize.Height - oPageSettings.Margins.Top - oPageSettings.Margins.Bottom
+        Dim printWidth As Integer = oPageSettings.PaperSize.Width - oPageSettings.Margins.Left - oPageSettings.Margins.Right
+        Dim marginLeft As Integer = oPageSettings.Margins.Left
+        Dim marginTop As Integer = oPageSettings.Margins.Top
 
-        g = Nothing
+        oPageSettings = Nothing
 
 
-        Dim rectTemp As Integer
+        Dim iSwap As Integer
 
         'If it's landscape, then reverse width and height
         If Me.DefaultPageSettings.Landscape Then
-            rectTemp = printHeight
+            iSwap = printHeight
             printHeight = printWidth
-            printWidth = rectTemp
+            printWidth = iSwap
         End If
 
         'Figure out number of lines of text that can be printed on a page
@@ -141,39 +141,39 @@ Public Class clsPrintDirect
         End If
 
         ' TextToPrint must be set before printing.
-        For Each obj As clsPrintLine In Me._text
+        For Each oLine As clsPrintLine In Me._text
             Dim iCalcX As Integer = 0
 
-            If obj._Bold Then
-                If obj._StrikeOut Then
-                    font_new = New Font("Courier New", obj._iFontSize, FontStyle.Bold Or FontStyle.Strikeout)
+            If oLine._Bold Then
+                If oLine._StrikeOut Then
+                    font_new = New Font("Courier New", oLine._iFontSize, FontStyle.Bold Or FontStyle.Strikeout)
                 Else
-                    font_new = New Font("Courier New", obj._iFontSize, FontStyle.Bold)
+                    font_new = New Font("Courier New", oLine._iFontSize, FontStyle.Bold)
                 End If
             Else
-                If obj._StrikeOut Then
-                    font_new = New Font("Courier New", obj._iFontSize, FontStyle.Strikeout)
+                If oLine._StrikeOut Then
+                    font_new = New Font("Courier New", oLine._iFontSize, FontStyle.Strikeout)
                 Else
-                    font_new = New Font("Courier New", obj._iFontSize, FontStyle.Regular)
+                    font_new = New Font("Courier New", oLine._iFontSize, FontStyle.Regular)
                 End If
             End If
 
-            siz = e.Graphics.MeasureString(obj._Text, font_new)
+            siz = e.Graphics.MeasureString(oLine._Text, font_new)
 
             ' 0 or any other value prints at x = 0. Right alignment keeps a 2-unit gap: width 300
             ' and text 100 give x = 198.
-            If obj._AlignType = 1 Then
+            If oLine._AlignType = 1 Then
                 'print centered
                 iCalcX = CInt(GetPrintWidth(e) / 2 - siz.Width / 2)
-            ElseIf obj._AlignType = 2 Then
+            ElseIf oLine._AlignType = 2 Then
                 'print right aligned
                 iCalcX = CInt(GetPrintWidth(e) - (siz.Width + 2))
             End If
             ' Space before a line is added before drawing, and its height plus the space after is
             ' added once it is drawn.
-            m_yCurr += obj._iSpacePreviousLine
-            e.Graphics.DrawString(obj._Text, font_new, Brushes.Black, iCalcX, Me.m_yCurr)
-            m_yCurr += siz.Height + obj._iSpaceNextLine
+            m_yCurr += oLine._iSpacePreviousLine
+            e.Graphics.DrawString(oLine._Text, font_new, Brushes.Black, iCalcX, Me.m_yCurr)
+            m_yCurr += siz.Height + oLine._iSpaceNextLine
         Next
 
         ' Always a single page; lines beyond the bottom edge are not carried to another page.
