@@ -368,8 +368,8 @@ Public Class clsItemPurchasedList
                "  left join tVariation on tFoodVariation.VariationID = tVariation.ID " & _
                "  left join tFoodGroup on tFoodGroup.ID = tFood.FoodGroupID  " & _
                "   WHERE tOrderLine.OrderID = " & _OrderID.ToString & _
-                   "   AND (tOrderLine.iType = " & Integer.Parse(1).ToString & _
-                   " OR         tOrderLine.iType = " & Integer.Parse(3).ToString & ")  "
+                   "   AND (tOrderLine.iType = " & CInt(enumOrderDetailType.DeliveryFee).ToString & _
+                   " OR         tOrderLine.iType = " & CInt(enumOrderDetailType.SpecialBagTax).ToString & ")  "
         sTableName = "tOrderLineSpecial"
         sPrimaryKey = "ID"
         Me._Data._AddTable(sSQL, sTableName, sPrimaryKey)
@@ -386,7 +386,7 @@ Public Class clsItemPurchasedList
                "  left join tVariation on tFoodVariation.VariationID = tVariation.ID " & _
                "  left join tFoodGroup on tFoodGroup.ID = tFood.FoodGroupID  " & _
                "   WHERE tOrderLineCreditCardFee.OrderID = " & _OrderID.ToString & _
-                   "   AND tOrderLineCreditCardFee.iType =  " & Integer.Parse(2).ToString & " "
+                   "   AND tOrderLineCreditCardFee.iType =  " & CInt(enumOrderDetailType.CreditCardFee).ToString & " "
         sTableName = "tOrderLineCreditCardFee"
         sPrimaryKey = "ID"
         Me._Data._AddTable(sSQL, sTableName, sPrimaryKey)
