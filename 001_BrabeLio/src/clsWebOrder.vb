@@ -130,13 +130,13 @@ Public Class clsWebOrderOrder
         Dim sRemainder As String = sBody
         Dim sValue As String = ""
 
-        Dim culEnglishGB As System.Globalization.CultureInfo = Nothing
+        Dim culEnglishUS As System.Globalization.CultureInfo = Nothing
         Dim nfi As New System.Globalization.NumberFormatInfo
         ' Money fields are parsed with "." as the decimal separator whatever the machine's
         ' culture, so "12.50" gives 12.50 even where "," is the usual separator.
         nfi.NumberDecimalSeparator = "."
 
-        culEnglishGB = CultureInfo.CreateSpecificCulture("en-US")
+        culEnglishUS = CultureInfo.CreateSpecificCulture("en-US")
 
         m_sBody = sBody
         ' The required part spans 165 characters: two 20-character IDs and five 25-character
@@ -398,8 +398,8 @@ Public Class clsWebOrderOLTopping
             sRemainder = clsWebOrder.ExtractString(sRemainder, 11, sValue)
             _iPart = Long.Parse(sValue.Trim)
         Catch ex As Exception
-            Dim bbb As Boolean
-            bbb = True
+            Dim bParseFailed As Boolean
+            bParseFailed = True
         End Try
     End Sub
 End Class
