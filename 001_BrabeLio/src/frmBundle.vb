@@ -17,7 +17,7 @@ Public Class frmBundle
 
     Private m_bInitControls As Boolean = False
 
-    Private m_GotFocusVAT As Boolean = False
+    Private m_GotFocusPrice As Boolean = False
 
     Private m_FoodPictureID As Decimal = 0
     Private m_FoodPictureFileName As String = ""
@@ -77,9 +77,9 @@ Public Class frmBundle
 
         ' The first click selects the whole price so typing replaces it. Once the focus leaves,
         ' the next click selects it again.
-        If m_GotFocusVAT = False Then
+        If m_GotFocusPrice = False Then
 
-            m_GotFocusVAT = True
+            m_GotFocusPrice = True
 
             txtdPrice.Select(0, txtdPrice.Text.Length)
         End If
@@ -88,7 +88,7 @@ Public Class frmBundle
 
     Private Sub txtdPrice_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdPrice.LostFocus
 
-        m_GotFocusVAT = False
+        m_GotFocusPrice = False
 
     End Sub
 
@@ -122,10 +122,7 @@ Public Class frmBundle
 
     End Sub
 
-    ''' <summary>
-    ''' Despite its name, this handler runs on SelectedIndexChanged.
-    ''' </summary>
-    Private Sub cmbTaxTableID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTaxTableID.SelectedIndexChanged
+    Private Sub cmbTaxTableID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTaxTableID.SelectedIndexChanged
 
         If m_bInitControls = False Then
 
@@ -135,7 +132,7 @@ Public Class frmBundle
 
     End Sub
 
-    Private Sub txtdVAT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdPrice.TextChanged
+    Private Sub txtdPrice_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdPrice.TextChanged
 
         If m_bInitControls = False Then
 
@@ -230,25 +227,25 @@ Public Class frmBundle
             '-------------------------------------------------------------------------------------------------
             ' Set the food dirty flag true
             '-------------------------------------------------------------------------------------------------
-            Dim dr = (From t In dc.tFoods Where t.ID = _FoodID).FirstOrDefault
+            Dim dtFood = (From t In dc.tFoods Where t.ID = _FoodID).FirstOrDefault
 
-            If dr IsNot Nothing Then
+            If dtFood IsNot Nothing Then
 
-                dr.IsDirty = True
+                dtFood.IsDirty = True
 
-                ' The range row is submitted before the detail dialog opens, so dt.ID holds the
-                ' generated key that frmBundleDetail is given.
-                Dim dt As New tFoodBundle
+                ' The range row is submitted before the detail dialog opens, so dtFoodBundle.ID holds
+                ' the generated key that frmBundleDetail is given.
+                Dim dtFoodBundle As New tFoodBundle
 
-                dt.FoodID = _FoodID
+                dtFoodBundle.FoodID = _FoodID
 
-                dt.iType = 1  ' bundle
+                dtFoodBundle.iType = 1  ' bundle
 
-                dc.tFoodBundles.InsertOnSubmit(dt)
+                dc.tFoodBundles.InsertOnSubmit(dtFoodBundle)
 
                 dc.SubmitChanges()
 
-                Dim fs As New frmBundleDetail(dt.ID, _FoodID)
+                Dim fs As New frmBundleDetail(dtFoodBundle.ID, _FoodID)
 
                 fs.ShowDialog()
 
@@ -283,23 +280,23 @@ Public Class frmBundle
 
                         If dtFood IsNot Nothing Then
 
-                            Dim dt = (From t In dc.tFoodBundles Where t.ID = decID).FirstOrDefault
-                            If dt IsNot Nothing Then
+                            Dim dtFoodBundle = (From t In dc.tFoodBundles Where t.ID = decID).FirstOrDefault
+                            If dtFoodBundle IsNot Nothing Then
 
 
                                 ' A range is soft-deleted together with its detail rows, and no
                                 ' rows are removed.
-                                Dim dr1 = (From t In dc.tFoodBundleDetails Where t.FoodBundleID = dt.ID And t.IsDeleted = False)
+                                Dim dtBundleDetails = (From t In dc.tFoodBundleDetails Where t.FoodBundleID = dtFoodBundle.ID And t.IsDeleted = False)
 
-                                If dr1 IsNot Nothing Then
+                                If dtBundleDetails IsNot Nothing Then
 
-                                    For Each drItem In dr1
+                                    For Each drItem In dtBundleDetails
                                         drItem.IsDeleted = True
                                     Next
 
                                 End If
 
-                                dt.IsDeleted = True
+                                dtFoodBundle.IsDeleted = True
 
                                 dtFood.IsDirty = True
 
@@ -689,7 +686,7 @@ Public Class frmBundle
             ' always listed.
             For i = 0 To 30
 
-                Dim DeleteLoop As Boolean = False
+                Dim bSlotTaken As Boolean = False
 
                 If query IsNot Nothing Then
 
@@ -698,14 +695,14 @@ Public Class frmBundle
                     For Each dr In query
 
                         If dr.iFrontPageNo = i Then
-                            DeleteLoop = True
+                            bSlotTaken = True
                             Exit For
                         End If
                     Next
 
                 End If
 
-                If Not DeleteLoop Then
+                If Not bSlotTaken Then
                     cmbiFrontPageNo.Items.Add(i.ToString)
                 End If
 
@@ -1001,24 +998,24 @@ Public Class frmBundle
 
             End If
 
-            Dim FI1 As New System.IO.FileInfo(sFileName)
+            Dim FINew As New System.IO.FileInfo(sFileName)
 
-            If FI1.Exists Then
+            If FINew.Exists Then
 
-                FI1.Delete()
+                FINew.Delete()
 
             End If
 
-            FI1 = Nothing
+            FINew = Nothing
 
             ' write the image file
 
-            Dim objFile2 As New System.IO.StreamWriter(sFileName)
-            Dim bBuffer2() As Byte = sData
+            Dim objFile As New System.IO.StreamWriter(sFileName)
+            Dim bBuffer() As Byte = sData
 
-            objFile2.BaseStream.Write(bBuffer2, 0, bBuffer2.Length)
+            objFile.BaseStream.Write(bBuffer, 0, bBuffer.Length)
 
-            objFile2.Close()
+            objFile.Close()
 
             ' extract the web image
 
