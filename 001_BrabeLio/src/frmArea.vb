@@ -285,11 +285,11 @@ Public Class frmArea
             If m_clsDataManager IsNot Nothing Then
                 m_clsDataManager.p_DataSet = ds
 
-                m_clsDataManager.AddColumn("ID", 1, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("Descr", 0, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Area Name"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("Fee", 1, g_cLanguage._GetStringByControlID(m_LanguageFormID, 8, "Fee"), True, 80, "N2", 1, DataGridViewContentAlignment.MiddleRight)
-                m_clsDataManager.AddColumn("IsForWeb", 2, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "For Web"), True, 70, "", 2, DataGridViewContentAlignment.MiddleCenter)
-                m_clsDataManager.AddColumn("dMinOrderTotal", 1, g_cLanguage._GetStringByControlID(m_LanguageFormID, 10, "Min Order"), True, 90, "N2", 3, DataGridViewContentAlignment.MiddleRight)
+                m_clsDataManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Area Name"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("Fee", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 8, "Fee"), True, 80, "N2", 1, DataGridViewContentAlignment.MiddleRight)
+                m_clsDataManager.AddColumn("IsForWeb", enumDataType.BooleanType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "For Web"), True, 70, "", 2, DataGridViewContentAlignment.MiddleCenter)
+                m_clsDataManager.AddColumn("dMinOrderTotal", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 10, "Min Order"), True, 90, "N2", 3, DataGridViewContentAlignment.MiddleRight)
 
                 grdArea.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
                 bRetVal = True

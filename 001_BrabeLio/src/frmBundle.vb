@@ -782,14 +782,14 @@ Public Class frmBundle
                 m_clsDataManagerMaterial.p_DataSet = ds
 
                 'add key column
-                m_clsDataManagerMaterial.AddColumn("ID", 1, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
                 'add visible columns
 
-                m_clsDataManagerMaterial.AddColumn("FoodGroupDescr", 0, "Food Group", True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMaterial.AddColumn("FoodDescr", 0, "Food", True, 250, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("FoodGroupDescr", enumDataType.StringType, "Food Group", True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("FoodDescr", enumDataType.StringType, "Food", True, 250, "", 1, DataGridViewContentAlignment.MiddleLeft)
 
-                m_clsDataManagerMaterial.AddColumn("FoodVariationDescr", 0, "Variation", True, 150, "", 2, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("FoodVariationDescr", enumDataType.StringType, "Variation", True, 150, "", 2, DataGridViewContentAlignment.MiddleLeft)
 
                 'report success
                 bReturnValue = True
@@ -866,16 +866,16 @@ Public Class frmBundle
 
                 'add the columns 
                 'add key column
-                m_clsDataManagerDiscount.AddColumn("ID", 1, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
                 'add visible columns
 
-                m_clsDataManagerDiscount.AddColumn("dDiscount", 1, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Discount"), True, 120, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("dDiscount", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Discount"), True, 120, "", 1, DataGridViewContentAlignment.MiddleLeft)
 
                 'add hidden columns
-                m_clsDataManagerDiscount.AddColumn("OrderTypeID", 1, "OrderTypeID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("OrderTypeID", enumDataType.DecimalType, "OrderTypeID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
-                m_clsDataManagerDiscount.AddColumn("OrderTypeDescr", 0, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Description"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("OrderTypeDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Description"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
 
                 'report success
                 bReturnValue = True
