@@ -113,8 +113,8 @@ Public Class frmArea
             Dim SelectedID As Decimal = m_SelectedID
             If m_bInsertMode Then SelectedID = 0
             Dim db As New BrabeLioDataContext(g_strConnectionString)
-            Dim dp As tArea = (From t In db.tAreas Where t.Descr = sDescr AndAlso Not t.IsDeleted AndAlso t.ID <> SelectedID Select t).FirstOrDefault
-            If dp IsNot Nothing Then
+            Dim oSameName As tArea = (From t In db.tAreas Where t.Descr = sDescr AndAlso Not t.IsDeleted AndAlso t.ID <> SelectedID Select t).FirstOrDefault
+            If oSameName IsNot Nothing Then
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Area Already Exists in Database."), MsgBoxStyle.OkOnly)
                 btnCancel_Click(Me, Nothing)
                 Exit Sub
