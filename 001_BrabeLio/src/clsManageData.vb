@@ -5,81 +5,7 @@
 ''' </summary>
 Public Class clsManageData
 
-#Region " Names the forms use for the column type "
-    ' Each form names the column type in its own words. Every name stands for one value of
-    ' enumDataType (clsReporting.vb): 0 text, 1 decimal, 2 boolean, 3 date, 4 integer, 5 image.
-
-    Public Enum enumTypeOfColumn
-        StringType = 0
-        SystemType = 1
-        NumericType = 1
-        DateTypeWithFullDateTime = 3
-    End Enum
-
-    Public Enum enumDataType
-        eText = 0
-        [String] = 0
-        eDecimal = 1
-        eBoolean = 2
-        eNumber = 4
-        Int32 = 4
-    End Enum
-
-    Public Enum enumFieldType
-        StringType = 0
-        DecimalType = 1
-        BoolType = 2
-        IntType = 4
-    End Enum
-
-    Public Enum m_enumDataType
-        typeCharacter = 0
-        typeNumber = 1
-        typeBoolean = 2
-    End Enum
-
-    Public Enum enumColTypes
-        FType_string = 0
-        FType_Money = 1
-        FType_Date = 3
-    End Enum
-
-    Public Enum enumColumnType
-        cTypeText = 0
-        cTypeDecimal = 1
-        cTypeInteger = 4
-    End Enum
-
-    Public Enum enumColumnTypes
-        _String = 0
-        _Decimal = 1
-    End Enum
-
-    Public Enum enuDataType
-        _Text = 0
-        _Decimal = 1
-    End Enum
-
-    Public Enum eColumnDataType
-        eVARCHAR = 0
-        eLongint = 4
-    End Enum
-
-    Public Enum g_FIELD_TYPE
-        _TEXT = 0
-        _DECIMAL_NUMBER = 1
-    End Enum
-
-    Public Enum enumDataTypes
-        CLMN_TEXT = 0
-        CLMN_DOCID = 1
-    End Enum
-
-    Public Enum eColTypes
-        _String = 0
-        _ID = 1
-    End Enum
-
+#Region " Names the forms use for the display order "
     ''' <summary>
     ''' Display order given as a name (argument 7 of AddColumn): -1 hides the column.
     ''' </summary>
@@ -199,33 +125,7 @@ Public Class clsManageData
 
 End Class
 
-#Region " Column type names used outside clsManageData "
-' The same column-type values (clsReporting.vb enumDataType), under the names some forms use
-' without the class name.
-
-Public Enum DataGridViewColumnTypeENUM
-    TextBoxTextColType = 0
-    CheckBoxColType = 2
-    IntegerColType = 4
-    ComboBoxColType = 4
-End Enum
-
-Public Enum _GridColumnStyle
-    clsTextBox = 0
-    clsNumericBox = 1
-End Enum
-
-Public Enum enumColumnType
-    colTypeString = 0
-    colTypeNumeric = 1
-    colTypeDateTime = 3
-End Enum
-
-Public Enum DataType
-    gFTDecimal = 1
-    gFTInteger = 4
-End Enum
-
+#Region " Argument names used outside clsManageData "
 ''' <summary>
 ''' Column width in pixels (argument 5 of AddColumn).
 ''' </summary>

@@ -199,9 +199,9 @@ Public Class frmCrossCheckToppingVariation
                 Me.m_clsDataManager.p_DataSet = ds
                 ' ID and decPrice are defined but not shown. SelectionChanged still needs the "ID"
                 ' cell.
-                Me.m_clsDataManager.AddColumn("ID", clsManageData.enumColumnTypes._Decimal, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManager.AddColumn("Descr", clsManageData.enumColumnTypes._String, g_cLanguage._GetStringByControlID(Me.m_LanguageFormID, 1, "Toppings Without Price"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManager.AddColumn("decPrice", clsManageData.enumColumnTypes._Decimal, "decPrice", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(Me.m_LanguageFormID, 1, "Toppings Without Price"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManager.AddColumn("decPrice", enumDataType.DecimalType, "decPrice", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
 
                 Me.grdMaterial.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
@@ -281,12 +281,12 @@ Public Class frmCrossCheckToppingVariation
 
             If Me.m_clsDataManagerDetail IsNot Nothing Then
                 Me.m_clsDataManagerDetail.p_DataSet = ds
-                Me.m_clsDataManagerDetail.AddColumn("ID", clsManageData.enumColumnTypes._Decimal, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerDetail.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
                 ' ID and VariationID are not shown but must stay in the dataset, because Process
                 ' builds the links from them.
-                Me.m_clsDataManagerDetail.AddColumn("VariationID", clsManageData.enumColumnTypes._Decimal, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerDetail.AddColumn("FoodDescr", clsManageData.enumColumnTypes._String, g_cLanguage._GetStringByControlID(Me.m_LanguageFormID, 2, "Food Description"), True, 280, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerDetail.AddColumn("vardescr", clsManageData.enumColumnTypes._String, g_cLanguage._GetStringByControlID(Me.m_LanguageFormID, 3, "Variation Description"), True, 280, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerDetail.AddColumn("VariationID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerDetail.AddColumn("FoodDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(Me.m_LanguageFormID, 2, "Food Description"), True, 280, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerDetail.AddColumn("vardescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(Me.m_LanguageFormID, 3, "Variation Description"), True, 280, "", 1, DataGridViewContentAlignment.MiddleLeft)
 
                 Me.grdMaterialDetail.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 

@@ -220,12 +220,12 @@ Public Class frmDeliveryFee
                 m_clsDataManager.p_DataSet = ds
 
                 m_clsDataManager.AddColumn("ID", _
-                                           DataType.gFTInteger, _
+                                           enumDataType.IntegerType, _
                                            "ID", _
                                            False, 0, "", -1, _
                                            DataGridViewContentAlignment.MiddleLeft)
                 m_clsDataManager.AddColumn("Amount", _
-                                           DataType.gFTDecimal, _
+                                           enumDataType.DecimalType, _
                                            "Delivery Fee", _
                                            True, _
                                            150, _

@@ -769,13 +769,13 @@ Public Class frmFood
 
             If m_clsDataManagerTopping IsNot Nothing Then
                 m_clsDataManagerTopping.p_DataSet = ds
-                m_clsDataManagerTopping.AddColumn("ID", _GridColumnStyle.clsNumericBox, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerTopping.AddColumn("dPrice", _GridColumnStyle.clsNumericBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Price"), True, 90, "", 1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerTopping.AddColumn("dQty", _GridColumnStyle.clsNumericBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Qty"), True, 90, "", 2, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerTopping.AddColumn("MaterialID", _GridColumnStyle.clsNumericBox, "MetricID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerTopping.AddColumn("MetricID", _GridColumnStyle.clsNumericBox, "MetricID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerTopping.AddColumn("MaterialDescr", _GridColumnStyle.clsTextBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Material"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerTopping.AddColumn("MetricDescr", _GridColumnStyle.clsTextBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Metric"), True, 150, "", 3, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerTopping.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerTopping.AddColumn("dPrice", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Price"), True, 90, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerTopping.AddColumn("dQty", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Qty"), True, 90, "", 2, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerTopping.AddColumn("MaterialID", enumDataType.DecimalType, "MetricID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerTopping.AddColumn("MetricID", enumDataType.DecimalType, "MetricID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerTopping.AddColumn("MaterialDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Material"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerTopping.AddColumn("MetricDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Metric"), True, 150, "", 3, DataGridViewContentAlignment.MiddleLeft)
                 PrepareDatasetTopping = True
             End If
         Catch ex As Exception
@@ -879,12 +879,12 @@ Public Class frmFood
 
             If m_clsDataManagerVariation IsNot Nothing Then
                 m_clsDataManagerVariation.p_DataSet = ds
-                m_clsDataManagerVariation.AddColumn("ID", _GridColumnStyle.clsNumericBox, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerVariation.AddColumn("dQty", _GridColumnStyle.clsNumericBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Qty"), True, 120, "", 2, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerVariation.AddColumn("dPrice", _GridColumnStyle.clsNumericBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Price"), True, 110, "N3", 1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerVariation.AddColumn("iPiece", _GridColumnStyle.clsNumericBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 6, "Piece"), True, 110, "", 3, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerVariation.AddColumn("sNo", _GridColumnStyle.clsTextBox, "No", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerVariation.AddColumn("VariationDescr", _GridColumnStyle.clsTextBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Description"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerVariation.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerVariation.AddColumn("dQty", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Qty"), True, 120, "", 2, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerVariation.AddColumn("dPrice", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Price"), True, 110, "N3", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerVariation.AddColumn("iPiece", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 6, "Piece"), True, 110, "", 3, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerVariation.AddColumn("sNo", enumDataType.StringType, "No", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerVariation.AddColumn("VariationDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Description"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
 
                 PrepareDatasetVariations = True
             End If
@@ -907,13 +907,13 @@ Public Class frmFood
 
             If m_clsDataManagerMaterial IsNot Nothing Then
                 m_clsDataManagerMaterial.p_DataSet = ds
-                m_clsDataManagerMaterial.AddColumn("ID", _GridColumnStyle.clsNumericBox, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMaterial.AddColumn("dQty", _GridColumnStyle.clsNumericBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Qty"), True, 120, "", 2, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMaterial.AddColumn("MaterialID", _GridColumnStyle.clsNumericBox, "MaterialID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMaterial.AddColumn("MetricID", _GridColumnStyle.clsNumericBox, "MetricID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("dQty", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Qty"), True, 120, "", 2, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("MaterialID", enumDataType.DecimalType, "MaterialID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("MetricID", enumDataType.DecimalType, "MetricID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
-                m_clsDataManagerMaterial.AddColumn("MaterialDescr", _GridColumnStyle.clsTextBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Material"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMaterial.AddColumn("MetricDescr", _GridColumnStyle.clsTextBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Metric"), True, 110, "", 3, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("MaterialDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Material"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMaterial.AddColumn("MetricDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Metric"), True, 110, "", 3, DataGridViewContentAlignment.MiddleLeft)
 
                 PrepareDatasetMaterials = True
             End If
@@ -936,10 +936,10 @@ Public Class frmFood
 
             If m_clsDataManagerDiscount IsNot Nothing Then
                 m_clsDataManagerDiscount.p_DataSet = ds
-                m_clsDataManagerDiscount.AddColumn("ID", _GridColumnStyle.clsNumericBox, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerDiscount.AddColumn("dDiscount", _GridColumnStyle.clsNumericBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Discount"), True, 120, "", 1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerDiscount.AddColumn("OrderTypeID", _GridColumnStyle.clsNumericBox, "OrderTypeID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerDiscount.AddColumn("OrderTypeDescr", _GridColumnStyle.clsTextBox, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Description"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("dDiscount", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Discount"), True, 120, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("OrderTypeID", enumDataType.DecimalType, "OrderTypeID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDiscount.AddColumn("OrderTypeDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Description"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
 
                 PrepareDatasetDiscount = True
             End If

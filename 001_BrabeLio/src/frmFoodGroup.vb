@@ -811,10 +811,10 @@ Public Class frmFoodGroup
                 m_clsDataManagerFood.p_DataSet = ds
                 ' ID is the column every handler reads through Cells("ID") to find the selected
                 ' food, so it must stay in the grid's table.
-                m_clsDataManagerFood.AddColumn("ID", clsManageData.eColumnDataType.eLongint, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerFood.AddColumn("ID", enumDataType.IntegerType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
-                m_clsDataManagerFood.AddColumn("Descr", clsManageData.eColumnDataType.eVARCHAR, g_cLanguage._GetStringByControlID(m_LanguageFormID, 8, "Food"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerFood.AddColumn("iOrder", clsManageData.eColumnDataType.eVARCHAR, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Order"), True, 100, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerFood.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 8, "Food"), True, 300, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerFood.AddColumn("iOrder", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Order"), True, 100, "", 1, DataGridViewContentAlignment.MiddleLeft)
                 PrepareDatasetFoods = True
             End If
         Catch ex As Exception

@@ -46,26 +46,26 @@ Partial Public Class frmKitchenDelivery
 
                 ' Visible columns pass display positions 0 to 7 as the seventh argument. Hidden
                 ' ones pass False, width 0 and -1.
-                Me.m_clsDataManagerKitchenQueue.AddColumn("ID", clsManageData.enumTypeOfColumn.SystemType, "ID", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
 
-                Me.m_clsDataManagerKitchenQueue.AddColumn("OrderNo", clsManageData.enumTypeOfColumn.StringType, "Order #", True, iOrderNoWidth, "", 0, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("OrderNo", enumDataType.StringType, "Order #", True, iOrderNoWidth, "", 0, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
 
-                Me.m_clsDataManagerKitchenQueue.AddColumn("FoodGroupDescr", clsManageData.enumTypeOfColumn.StringType, "Food Group", True, iFoodGroupDescrWidth, "", 2, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("FoodDescr", clsManageData.enumTypeOfColumn.StringType, "Food", True, iFoodDescrWidth, "", 3, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("VariationDescr", clsManageData.enumTypeOfColumn.StringType, "Variation", True, iVariationDescrWidth, "", 4, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("dtTimeIn", clsManageData.enumTypeOfColumn.DateTypeWithFullDateTime, "dtTimeIn", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("dtStart", clsManageData.enumTypeOfColumn.DateTypeWithFullDateTime, "dtStart", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("MinutesIn", clsManageData.enumTypeOfColumn.NumericType, "Time In", True, iMinutesIn, "N0", 6, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("MinutesPrepare", clsManageData.enumTypeOfColumn.NumericType, "Prepare", True, iMinutesPrepare, "N0", 7, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("iStatus", clsManageData.enumTypeOfColumn.NumericType, "Time In", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("StatusDescr", clsManageData.enumTypeOfColumn.StringType, "Status", True, iStatusDescr, "", 1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("FoodGroupDescr", enumDataType.StringType, "Food Group", True, iFoodGroupDescrWidth, "", 2, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("FoodDescr", enumDataType.StringType, "Food", True, iFoodDescrWidth, "", 3, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("VariationDescr", enumDataType.StringType, "Variation", True, iVariationDescrWidth, "", 4, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("dtTimeIn", enumDataType.DateTimeType, "dtTimeIn", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("dtStart", enumDataType.DateTimeType, "dtStart", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("MinutesIn", enumDataType.DecimalType, "Time In", True, iMinutesIn, "N0", 6, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("MinutesPrepare", enumDataType.DecimalType, "Prepare", True, iMinutesPrepare, "N0", 7, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("iStatus", enumDataType.DecimalType, "Time In", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("StatusDescr", enumDataType.StringType, "Status", True, iStatusDescr, "", 1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
 
-                Me.m_clsDataManagerKitchenQueue.AddColumn("OrderLineID", clsManageData.enumTypeOfColumn.SystemType, "OrderLineID", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("FoodVariationID", clsManageData.enumTypeOfColumn.SystemType, "FoodVariationID", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("dPiece", clsManageData.enumTypeOfColumn.SystemType, "dPiece", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("Qty", clsManageData.enumTypeOfColumn.StringType, "Qty", True, iQty, "", 5, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("iPartNo", clsManageData.enumTypeOfColumn.NumericType, "iPartNo", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
-                Me.m_clsDataManagerKitchenQueue.AddColumn("sNote", clsManageData.enumTypeOfColumn.StringType, "sNote", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("OrderLineID", enumDataType.DecimalType, "OrderLineID", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("FoodVariationID", enumDataType.DecimalType, "FoodVariationID", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("dPiece", enumDataType.DecimalType, "dPiece", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("Qty", enumDataType.StringType, "Qty", True, iQty, "", 5, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("iPartNo", enumDataType.DecimalType, "iPartNo", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
+                Me.m_clsDataManagerKitchenQueue.AddColumn("sNote", enumDataType.StringType, "sNote", False, 0, "", -1, System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft)
                 Me.grdKitchenQueue.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
                 bOK = True
             End If

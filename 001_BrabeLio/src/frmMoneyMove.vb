@@ -174,19 +174,19 @@ Public Class frmMoneyMove
             If Not m_clsDataManagerRefund Is Nothing Then
 
                 m_clsDataManagerRefund.p_DataSet = ds
-                m_clsDataManagerRefund.AddColumn("ID", enumColumnType.colTypeNumeric, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("CustomerContactID", enumColumnType.colTypeNumeric, "CustomerContactID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("OrderNo", enumColumnType.colTypeString, "Order#", True, 90, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("OrderDateNo", enumColumnType.colTypeString, "OrderDateNo", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("dTotalExVAT", enumColumnType.colTypeNumeric, "dTotalExVAT", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("dTotalIncVAT", enumColumnType.colTypeNumeric, "Total", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("dVAT", enumColumnType.colTypeNumeric, "dVAT", True, 100, "N2", 4, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("dFinalTotal", enumColumnType.colTypeNumeric, "dFinalTotal", True, 100, "N2", 5, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("dtTime", enumColumnType.colTypeDateTime, "dtTime", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("FullName", enumColumnType.colTypeString, "FullName", True, 180, "", 2, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("Street", enumColumnType.colTypeString, "Street", True, 100, "", 3, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("LinkedOrderNo", enumColumnType.colTypeString, "Linked Order#", True, 130, "", 1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerRefund.AddColumn("dtAcceptTime", enumColumnType.colTypeDateTime, "dtAcceptTime", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("CustomerContactID", enumDataType.DecimalType, "CustomerContactID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("OrderNo", enumDataType.StringType, "Order#", True, 90, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("OrderDateNo", enumDataType.StringType, "OrderDateNo", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("dTotalExVAT", enumDataType.DecimalType, "dTotalExVAT", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("dTotalIncVAT", enumDataType.DecimalType, "Total", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("dVAT", enumDataType.DecimalType, "dVAT", True, 100, "N2", 4, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("dFinalTotal", enumDataType.DecimalType, "dFinalTotal", True, 100, "N2", 5, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("dtTime", enumDataType.DateTimeType, "dtTime", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("FullName", enumDataType.StringType, "FullName", True, 180, "", 2, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("Street", enumDataType.StringType, "Street", True, 100, "", 3, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("LinkedOrderNo", enumDataType.StringType, "Linked Order#", True, 130, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerRefund.AddColumn("dtAcceptTime", enumDataType.DateTimeType, "dtAcceptTime", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
                 grdRefund.AlternatingRowsDefaultCellStyle.BackColor = System.Drawing.Color.AliceBlue
 
                 res = True
@@ -253,13 +253,13 @@ Public Class frmMoneyMove
             If Not m_clsDataManagerMoneyMove Is Nothing Then
 
                 m_clsDataManagerMoneyMove.p_DataSet = ds
-                m_clsDataManagerMoneyMove.AddColumn("ID", enumColumnType.colTypeNumeric, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMoneyMove.AddColumn("iNumber", enumColumnType.colTypeString, "Move #", True, 90, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMoneyMove.AddColumn("OrderDateNo", enumColumnType.colTypeString, "OrderDateNo", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMoneyMove.AddColumn("sNote", enumColumnType.colTypeString, "Note", True, 250, "", 4, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMoneyMove.AddColumn("dAmount", enumColumnType.colTypeNumeric, "Amount", True, 100, "N2", 3, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMoneyMove.AddColumn("UserName", enumColumnType.colTypeString, "User Name", True, 120, "", 2, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerMoneyMove.AddColumn("dtTime", enumColumnType.colTypeDateTime, "Time", True, 80, "HH:mm", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMoneyMove.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMoneyMove.AddColumn("iNumber", enumDataType.StringType, "Move #", True, 90, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMoneyMove.AddColumn("OrderDateNo", enumDataType.StringType, "OrderDateNo", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMoneyMove.AddColumn("sNote", enumDataType.StringType, "Note", True, 250, "", 4, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMoneyMove.AddColumn("dAmount", enumDataType.DecimalType, "Amount", True, 100, "N2", 3, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMoneyMove.AddColumn("UserName", enumDataType.StringType, "User Name", True, 120, "", 2, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerMoneyMove.AddColumn("dtTime", enumDataType.DateTimeType, "Time", True, 80, "HH:mm", 1, DataGridViewContentAlignment.MiddleLeft)
                 grdMoneyMove.AlternatingRowsDefaultCellStyle.BackColor = System.Drawing.Color.AliceBlue
 
                 res = True

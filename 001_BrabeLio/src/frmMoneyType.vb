@@ -237,9 +237,9 @@ Public Class frmMoneyType
 
                 ' These column names must match the cell names "ID", "Descr" and "dAmount" that
                 ' the selection, save and delete handlers read.
-                m_clsDataManager.AddColumn("ID", clsManageData.g_FIELD_TYPE._DECIMAL_NUMBER, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("Descr", clsManageData.g_FIELD_TYPE._TEXT, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Money Type"), True, 220, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("dAmount", clsManageData.g_FIELD_TYPE._DECIMAL_NUMBER, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Amount"), True, 120, "N2", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Money Type"), True, 220, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("dAmount", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Amount"), True, 120, "N2", 1, DataGridViewContentAlignment.MiddleLeft)
 
                 grdMoneyType.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
                 PrepareDataset = True

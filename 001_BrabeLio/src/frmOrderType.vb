@@ -540,11 +540,11 @@ Public Class frmOrderType
 
                 ' The column names here must match the cell names read in
                 ' grdOrderType_SelectionChanged, btnSave_Click and btnDelete_Click.
-                m_clsDataManager.AddColumn("ID", clsManageData.enumFieldType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("Descr", clsManageData.enumFieldType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 8, "Description"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("iOrderDestination", clsManageData.enumFieldType.IntType, "iOrderDestination", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("bPreselectGeneralCustomer", clsManageData.enumFieldType.BoolType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 15, "Default Customer"), True, 150, "", 2, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("iOrderDestinationDescr", clsManageData.enumFieldType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Type"), True, 150, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 8, "Description"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("iOrderDestination", enumDataType.IntegerType, "iOrderDestination", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("bPreselectGeneralCustomer", enumDataType.BooleanType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 15, "Default Customer"), True, 150, "", 2, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("iOrderDestinationDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 9, "Type"), True, 150, "", 1, DataGridViewContentAlignment.MiddleLeft)
 
                 grdOrderType.AlternatingRowsDefaultCellStyle.BackColor = System.Drawing.Color.AliceBlue
 
@@ -615,11 +615,11 @@ Public Class frmOrderType
             If Not m_clsDataDetailManager Is Nothing Then
                 m_clsDataDetailManager.p_DataSet = ds
 
-                m_clsDataDetailManager.AddColumn("ID", clsManageData.enumFieldType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataDetailManager.AddColumn("iCustomerField", clsManageData.enumFieldType.IntType, "iCustomerField", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataDetailManager.AddColumn("iFieldStatus", clsManageData.enumFieldType.IntType, "iFieldStatus", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataDetailManager.AddColumn("iCustomerFieldDescr", clsManageData.enumFieldType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 10, "Field"), True, 180, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataDetailManager.AddColumn("iFieldStatusDescr", clsManageData.enumFieldType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 11, "Status"), True, 100, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("iCustomerField", enumDataType.IntegerType, "iCustomerField", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("iFieldStatus", enumDataType.IntegerType, "iFieldStatus", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("iCustomerFieldDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 10, "Field"), True, 180, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("iFieldStatusDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 11, "Status"), True, 100, "", 1, DataGridViewContentAlignment.MiddleLeft)
 
                 grdOrderTypeForceField.AlternatingRowsDefaultCellStyle.BackColor = System.Drawing.Color.AliceBlue
 

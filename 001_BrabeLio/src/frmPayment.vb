@@ -443,11 +443,11 @@ Public Class frmPayment
             m_clsDataManagerGiftCard = clsManageData.GetNewManager(strTableName)
             If m_clsDataManagerGiftCard IsNot Nothing Then
                 m_clsDataManagerGiftCard.p_DataSet = ds
-                m_clsDataManagerGiftCard.AddColumn("ID", clsManageData.enumDataType.Int32, "ID", False, 0, "", -1 _
+                m_clsDataManagerGiftCard.AddColumn("ID", enumDataType.IntegerType, "ID", False, 0, "", -1 _
                                                 , DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerGiftCard.AddColumn("sNo", clsManageData.enumDataType.String, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Number"), True, 200, "", 0 _
+                m_clsDataManagerGiftCard.AddColumn("sNo", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Number"), True, 200, "", 0 _
                                                 , DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerGiftCard.AddColumn("Money", clsManageData.enumDataType.Int32, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Money"), True, 100, "N2", 1 _
+                m_clsDataManagerGiftCard.AddColumn("Money", enumDataType.IntegerType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Money"), True, 100, "N2", 1 _
                                             , DataGridViewContentAlignment.MiddleLeft)
 
                 bReturn = True

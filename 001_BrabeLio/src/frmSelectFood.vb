@@ -195,21 +195,21 @@ Public Class frmSelectFood
             If m_clsDataManagerBundleDetail IsNot Nothing Then
                 m_clsDataManagerBundleDetail.p_DataSet = ds
                 'Setup columns
-                m_clsDataManagerBundleDetail.AddColumn("ID", clsManageData.enumDataType.eDecimal, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("FoodVariationID", clsManageData.enumDataType.eDecimal, "FoodVariationID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("FoodID", clsManageData.enumDataType.eDecimal, "FoodID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("VariationCnt", clsManageData.enumDataType.eNumber, "VariationCnt", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("FoodVariationID", enumDataType.DecimalType, "FoodVariationID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("FoodID", enumDataType.DecimalType, "FoodID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("VariationCnt", enumDataType.IntegerType, "VariationCnt", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
                 ' Descr is the only column added as visible, width 450. The handlers read the
                 ' other columns by name, so these names must match the query aliases.
-                m_clsDataManagerBundleDetail.AddColumn("Descr", clsManageData.enumDataType.eText, "Description", True, 450, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("FoodVAT", clsManageData.enumDataType.eDecimal, "FoodVAT", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("FoodDescr", clsManageData.enumDataType.eText, "FoodDescr", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("FoodGroupDescr", clsManageData.enumDataType.eText, "FoodGroupDescr", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("hasQtyAvailability", clsManageData.enumDataType.eBoolean, "hasQtyAvailability", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("dAvailableQty", clsManageData.enumDataType.eDecimal, "dAvailableQty", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("SumPieces", clsManageData.enumDataType.eDecimal, "SumPieces", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("TaxTableID", clsManageData.enumDataType.eDecimal, "TaxTableID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerBundleDetail.AddColumn("MaxPrice", clsManageData.enumDataType.eDecimal, "MaxPrice", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("Descr", enumDataType.StringType, "Description", True, 450, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("FoodVAT", enumDataType.DecimalType, "FoodVAT", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("FoodDescr", enumDataType.StringType, "FoodDescr", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("FoodGroupDescr", enumDataType.StringType, "FoodGroupDescr", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("hasQtyAvailability", enumDataType.BooleanType, "hasQtyAvailability", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("dAvailableQty", enumDataType.DecimalType, "dAvailableQty", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("SumPieces", enumDataType.DecimalType, "SumPieces", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("TaxTableID", enumDataType.DecimalType, "TaxTableID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerBundleDetail.AddColumn("MaxPrice", enumDataType.DecimalType, "MaxPrice", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
                 l_bRet = True
             End If

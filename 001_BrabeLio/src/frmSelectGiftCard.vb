@@ -89,17 +89,17 @@ Public Class frmSelectGiftCard
                 m_clsDataManagerGiftCard.p_DataSet = ds
 
                 'prepare datagridview        
-                m_clsDataManagerGiftCard.AddColumn("ID", clsManageData.enumColTypes.FType_Money, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManagerGiftCard.AddColumn("sNo", clsManageData.enumColTypes.FType_string, "Number", True, 190, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerGiftCard.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerGiftCard.AddColumn("sNo", enumDataType.StringType, "Number", True, 190, "", 0, DataGridViewContentAlignment.MiddleLeft)
                 ' The USA shows dates month first and other countries day first.
                 If g_iPostCodeCountry = enumPostCodeCountry.USA Then
-                    m_clsDataManagerGiftCard.AddColumn("dtDateIssued", clsManageData.enumColTypes.FType_Date, "Date Issued", True, 130, "MM/dd/yyyy", 1, DataGridViewContentAlignment.MiddleLeft)
-                    m_clsDataManagerGiftCard.AddColumn("lastUpdated", clsManageData.enumColTypes.FType_Date, "Last Updated", True, 130, "MM/dd/yyyy", 2, DataGridViewContentAlignment.MiddleLeft)
+                    m_clsDataManagerGiftCard.AddColumn("dtDateIssued", enumDataType.DateTimeType, "Date Issued", True, 130, "MM/dd/yyyy", 1, DataGridViewContentAlignment.MiddleLeft)
+                    m_clsDataManagerGiftCard.AddColumn("lastUpdated", enumDataType.DateTimeType, "Last Updated", True, 130, "MM/dd/yyyy", 2, DataGridViewContentAlignment.MiddleLeft)
                 Else
-                    m_clsDataManagerGiftCard.AddColumn("dtDateIssued", clsManageData.enumColTypes.FType_Date, "Date Issued", True, 130, "dd/MM/yyyy", 1, DataGridViewContentAlignment.MiddleLeft)
-                    m_clsDataManagerGiftCard.AddColumn("lastUpdated", clsManageData.enumColTypes.FType_Date, "Last Updated", True, 130, "dd/MM/yyyy", 2, DataGridViewContentAlignment.MiddleLeft)
+                    m_clsDataManagerGiftCard.AddColumn("dtDateIssued", enumDataType.DateTimeType, "Date Issued", True, 130, "dd/MM/yyyy", 1, DataGridViewContentAlignment.MiddleLeft)
+                    m_clsDataManagerGiftCard.AddColumn("lastUpdated", enumDataType.DateTimeType, "Last Updated", True, 130, "dd/MM/yyyy", 2, DataGridViewContentAlignment.MiddleLeft)
                 End If
-                m_clsDataManagerGiftCard.AddColumn("Amnt", clsManageData.enumColTypes.FType_Money, "Money", True, 80, "N2", 3, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerGiftCard.AddColumn("Amnt", enumDataType.DecimalType, "Money", True, 80, "N2", 3, DataGridViewContentAlignment.MiddleLeft)
                 PrepareDatasetGiftCard = True
             End If
 

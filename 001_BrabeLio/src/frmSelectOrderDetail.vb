@@ -339,15 +339,15 @@ Public Class frmSelectOrderDetail
                 clsDataManager.p_DataSet = ds
 
                 With clsDataManager
-                    .AddColumn("ID", clsManageData.m_enumDataType.typeNumber, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("dPiece", clsManageData.m_enumDataType.typeNumber, "dPiece", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("dVAT", clsManageData.m_enumDataType.typeNumber, "VAT", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("dTotal", clsManageData.m_enumDataType.typeNumber, "Total", True, 90, "N2", 2, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("FoodDescr", clsManageData.m_enumDataType.typeCharacter, "Descr", True, 280, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("dItemPrice", clsManageData.m_enumDataType.typeNumber, "dItemPrice", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("TaxTableID", clsManageData.m_enumDataType.typeNumber, "TaxTableID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("FoodID", clsManageData.m_enumDataType.typeNumber, "FoodID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                    .AddColumn("IsMultiQty", clsManageData.m_enumDataType.typeBoolean, "IsMultiQty", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("dPiece", enumDataType.DecimalType, "dPiece", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("dVAT", enumDataType.DecimalType, "VAT", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("dTotal", enumDataType.DecimalType, "Total", True, 90, "N2", 2, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("FoodDescr", enumDataType.StringType, "Descr", True, 280, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("dItemPrice", enumDataType.DecimalType, "dItemPrice", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("TaxTableID", enumDataType.DecimalType, "TaxTableID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("FoodID", enumDataType.DecimalType, "FoodID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                    .AddColumn("IsMultiQty", enumDataType.BooleanType, "IsMultiQty", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
 
                 End With
 

@@ -440,8 +440,8 @@ Public Class frmTable
                 m_clsDataManager.p_DataSet = ds
 
                 'Do not DELETE or Change ID value
-                m_clsDataManager.AddColumn("ID", clsManageData.enuDataType._Decimal, "ID", False, 0, "", clsManageData.enuVisible._Invisible)
-                m_clsDataManager.AddColumn("Descr", clsManageData.enuDataType._Text, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Description"), True, 250, , clsManageData.enuVisible._Visible)
+                m_clsDataManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", clsManageData.enuVisible._Invisible)
+                m_clsDataManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Description"), True, 250, , clsManageData.enuVisible._Visible)
 
                 'SET LAYOUT FOR LIST
                 grdTableArea.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
@@ -488,12 +488,12 @@ Public Class frmTable
                 m_clsDataDetailManager.p_DataSet = ds
 
                 'Do not DELETE or Change ID value
-                m_clsDataDetailManager.AddColumn("ID", clsManageData.enuDataType._Decimal, "ID", False, 0, "", clsManageData.enuVisible._Invisible)
-                m_clsDataDetailManager.AddColumn("Descr", clsManageData.enuDataType._Text, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Description"), True, 200, , clsManageData.enuVisible._Visible)
+                m_clsDataDetailManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", clsManageData.enuVisible._Invisible)
+                m_clsDataDetailManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Description"), True, 200, , clsManageData.enuVisible._Visible)
 
                 ' Seat counts are shown with the "N0" format, which displays whole numbers with no
                 ' decimals.
-                m_clsDataDetailManager.AddColumn("dSeatNo", clsManageData.enuDataType._Decimal, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Seat No"), True, 80, "N0", clsManageData.enuVisible._AlwaysVisible)
+                m_clsDataDetailManager.AddColumn("dSeatNo", enumDataType.DecimalType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Seat No"), True, 80, "N0", clsManageData.enuVisible._AlwaysVisible)
 
 
                 'SET LAYOUT FOR LIST

@@ -435,10 +435,10 @@ Public Class frmTaxTable
             m_clsDataManager = clsManageData.GetNewManager(strTableName)
             If Not m_clsDataManager Is Nothing Then
                 m_clsDataManager.p_DataSet = ds
-                m_clsDataManager.AddColumn("ID", clsManageData.enumColumnType.cTypeDecimal, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("Descr", clsManageData.enumColumnType.cTypeText, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "TaxTable Description"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("FoodCnt", clsManageData.enumColumnType.cTypeInteger, "FoodCnt", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("sRegisterMachineVATNo", clsManageData.enumColumnType.cTypeText, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Reg. VAT No"), True, 80, "", 1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "TaxTable Description"), True, 200, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("FoodCnt", enumDataType.IntegerType, "FoodCnt", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("sRegisterMachineVATNo", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 7, "Reg. VAT No"), True, 80, "", 1, DataGridViewContentAlignment.MiddleLeft)
                 grdTaxTable.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
                 PrepareDataset = True
             End If
@@ -485,9 +485,9 @@ Public Class frmTaxTable
             m_clsDataDetailManager = clsManageData.GetNewManager(strTableName)
             If Not m_clsDataDetailManager Is Nothing Then
                 m_clsDataDetailManager.p_DataSet = ds
-                m_clsDataDetailManager.AddColumn("ID", clsManageData.enumColumnType.cTypeDecimal, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataDetailManager.AddColumn("TaxTypeID", clsManageData.enumColumnType.cTypeDecimal, "TaxTypeID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataDetailManager.AddColumn("Descr", clsManageData.enumColumnType.cTypeText, g_cLanguage._GetStringByControlID(m_LanguageFormID, 6, "Detail"), True, 180, "", 0, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("TaxTypeID", enumDataType.DecimalType, "TaxTypeID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataDetailManager.AddColumn("Descr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 6, "Detail"), True, 180, "", 0, DataGridViewContentAlignment.MiddleLeft)
 
                 grdTaxTableDetail.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
                 PrepareDatasetDetail = True

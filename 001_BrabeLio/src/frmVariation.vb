@@ -253,8 +253,8 @@ Public Class frmVariation
                 m_clsDataManager.p_DataSet = ds
 
                 '*Have to add the columns i want to edit
-                m_clsDataManager.AddColumn("ID", clsManageData.enumDataTypes.CLMN_DOCID, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
-                m_clsDataManager.AddColumn("Descr", clsManageData.enumDataTypes.CLMN_TEXT,
+                m_clsDataManager.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", -1, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManager.AddColumn("Descr", enumDataType.StringType,
                             g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Variation"),
                             True, 250, "", 0, DataGridViewContentAlignment.MiddleLeft)
 
