@@ -14,11 +14,6 @@ Public Class clsManageData
         _Visible = 0
         _AlwaysVisible = 1
     End Enum
-
-    Public Enum eTextAligns
-        _Default = -1
-        _Left = 0
-    End Enum
 #End Region
 
     ''' <summary>

@@ -126,14 +126,14 @@ Public Class frmToppingVariationWiz2
                 '' -- NOT VISIBLE COLUMNS -- '
                 ''''''''''''''''''''''''''''''''''''''''''''''''''
 
-                m_clsDataManagerDetail.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", eTextAligns._Default, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDetail.AddColumn("ID", enumDataType.DecimalType, "ID", False, 0, "", enuVisible._Invisible, DataGridViewContentAlignment.MiddleLeft)
 
 
                 ''''''''''''''''''''''''''''''''''''''''''''''''''
                 '' -- VISIBLE COLUMNS -- '
                 ''''''''''''''''''''''''''''''''''''''''''''''''''
 
-                m_clsDataManagerDetail.AddColumn("FoodDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Food Description"), True, 400, "", eTextAligns._Left, DataGridViewContentAlignment.MiddleLeft)
+                m_clsDataManagerDetail.AddColumn("FoodDescr", enumDataType.StringType, g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Food Description"), True, 400, "", enuVisible._Visible, DataGridViewContentAlignment.MiddleLeft)
                 grdMaterialDetail.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
                 _Res = True
