@@ -179,9 +179,9 @@ Public Class clsWebOrderOrder
             ' Destination is stored as 1 when the flag is set and 0 otherwise. With no flag
             ' character it also stays 0.
             If (g_GetFieldBoolean(Integer.Parse(sValue.Trim))) Then
-                _iOrderDestination = 1
+                _iOrderDestination = enumOrderDestination.TakeAway
             Else
-                _iOrderDestination = 0
+                _iOrderDestination = enumOrderDestination.Delivery
             End If
         End If
 
