@@ -73,13 +73,13 @@ Partial Public Class clsLanguage
                 TypeOf pControl Is TabControl Then
 
             ' lets find the Control Name in the table:
-            For Each iLangObj As clsLanguageItem In Me._Items
-                If iLangObj._iLanguageCode = _iLanguageMode Then
-                    If iLangObj._FormID = decFormID Then
+            For Each oLangItem As clsLanguageItem In Me._Items
+                If oLangItem._iLanguageCode = _iLanguageMode Then
+                    If oLangItem._FormID = decFormID Then
                         ' Option Compare Text makes this name match case-insensitive. The first
                         ' matching entry wins, so later duplicates are ignored.
-                        If sControlName = iLangObj._sControlName Then
-                            Return iLangObj._sValue
+                        If sControlName = oLangItem._sControlName Then
+                            Return oLangItem._sValue
                         End If
                     End If
                 End If
@@ -94,11 +94,11 @@ Partial Public Class clsLanguage
     ''' Matches by numeric ID instead of by name, and applies no control-type filter.
     ''' </summary>
     Public Function _GetStringByControlID(decFormID As Decimal, ControlID As Decimal, sDefault As String) As String
-        For Each iLangObj As clsLanguageItem In Me._Items
-            If iLangObj._iLanguageCode = _iLanguageMode Then
-                If iLangObj._FormID = decFormID Then
-                    If iLangObj._ControlID = ControlID Then
-                        Return iLangObj._sValue
+        For Each oLangItem As clsLanguageItem In Me._Items
+            If oLangItem._iLanguageCode = _iLanguageMode Then
+                If oLangItem._FormID = decFormID Then
+                    If oLangItem._ControlID = ControlID Then
+                        Return oLangItem._sValue
                     End If
                 End If
             End If
