@@ -59,7 +59,6 @@ Partial Public Class clsLanguage
     Public Function _GetString(decFormID As Decimal, pControl As Control, sDefault As String) As String
 
         Dim sControlName As String = pControl.Name
-        Dim sTypeName As String = pControl.GetType.FullName
 
         ' Only these control types are looked up; any other type always gets sDefault back.
         If TypeOf pControl Is Form OrElse
