@@ -150,7 +150,7 @@ Public Class clsItemPurchasedList
                         Dim sDescr As String = g_GetFieldText(row("FoodDescr"), "") & " " & sVariationDescr & " (" & g_GetFieldDecimal(row("dTotal")).ToString("0.00") & ")"
                         ' iSoFarItemes goes in ByRef as the hidden-item count, and _AddItem adds
                         ' one for each button folded into a group.
-                        Dim item As ucItemPurchased = Me._AddItem(g_GetFieldDecimal(row("ID")), sDescr.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " "), g_GetFieldText(row("FoodGroupDescr"), ""), g_GetFieldInteger(row("iOrder")), iBundleNo, g_GetFieldBoolean(row("IsFixedPrice")), g_GetFieldDecimal(row("dPrice")), g_GetFieldDecimal(row("dTotal")), g_GetFieldBoolean(row("IsMultiQty")), dPiece, g_GetFieldDecimal(row("dFreeEvery")), g_GetFieldDecimal(row("dFreeQty")), iSoFarItemes, g_GetFieldBoolean(row("bQuantityComputed")), g_GetFieldBoolean(row("hasQtyAvailability")), g_GetFieldDecimal(row("TaxTableID")), g_GetFieldDecimal(row("dItemPrice")), g_GetFieldDecimal(row("KitchenQueueID")), _Parent)
+                        Me._AddItem(g_GetFieldDecimal(row("ID")), sDescr.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " "), g_GetFieldText(row("FoodGroupDescr"), ""), g_GetFieldInteger(row("iOrder")), iBundleNo, g_GetFieldBoolean(row("IsFixedPrice")), g_GetFieldDecimal(row("dPrice")), g_GetFieldDecimal(row("dTotal")), g_GetFieldBoolean(row("IsMultiQty")), dPiece, g_GetFieldDecimal(row("dFreeEvery")), g_GetFieldDecimal(row("dFreeQty")), iSoFarItemes, g_GetFieldBoolean(row("bQuantityComputed")), g_GetFieldBoolean(row("hasQtyAvailability")), g_GetFieldDecimal(row("TaxTableID")), g_GetFieldDecimal(row("dItemPrice")), g_GetFieldDecimal(row("KitchenQueueID")), _Parent)
                     Next row
                     _Parent._EnableControls()
                 End If
@@ -368,8 +368,8 @@ Public Class clsItemPurchasedList
                "  left join tVariation on tFoodVariation.VariationID = tVariation.ID " & _
                "  left join tFoodGroup on tFoodGroup.ID = tFood.FoodGroupID  " & _
                "   WHERE tOrderLine.OrderID = " & _OrderID.ToString & _
-                   "   AND (tOrderLine.iType = " & Integer.Parse(1).ToString & _
-                   " OR         tOrderLine.iType = " & Integer.Parse(3).ToString & ")  "
+                   "   AND (tOrderLine.iType = " & CInt(enumOrderDetailType.DeliveryFee).ToString & _
+                   " OR         tOrderLine.iType = " & CInt(enumOrderDetailType.SpecialBagTax).ToString & ")  "
         sTableName = "tOrderLineSpecial"
         sPrimaryKey = "ID"
         Me._Data._AddTable(sSQL, sTableName, sPrimaryKey)
@@ -386,7 +386,7 @@ Public Class clsItemPurchasedList
                "  left join tVariation on tFoodVariation.VariationID = tVariation.ID " & _
                "  left join tFoodGroup on tFoodGroup.ID = tFood.FoodGroupID  " & _
                "   WHERE tOrderLineCreditCardFee.OrderID = " & _OrderID.ToString & _
-                   "   AND tOrderLineCreditCardFee.iType =  " & Integer.Parse(2).ToString & " "
+                   "   AND tOrderLineCreditCardFee.iType =  " & CInt(enumOrderDetailType.CreditCardFee).ToString & " "
         sTableName = "tOrderLineCreditCardFee"
         sPrimaryKey = "ID"
         Me._Data._AddTable(sSQL, sTableName, sPrimaryKey)

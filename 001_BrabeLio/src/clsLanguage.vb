@@ -30,7 +30,7 @@ Partial Public Class clsLanguage
     Private Sub ProcessControl(FormID As Decimal, pControl As Control)
         ' A nested control whose type resolves to a known form ID is treated as a form of its own,
         ' so its children are left alone here.
-        Dim iType As Decimal = clsLanguageItem.s_GetParentControlIDByName(pControl.GetType.FullName)
+        Dim decControlFormID As Decimal = clsLanguageItem.s_GetParentControlIDByName(pControl.GetType.FullName)
 
         ' A failure on one control leaves its text and children unchanged; the caller's loop goes
         ' on with the next sibling.
@@ -44,7 +44,7 @@ Partial Public Class clsLanguage
             End If
 
             ' Children werden NUR abgehandelt wenn es eine Komponente und nicht ein Formular ist !!
-            If pControl.HasChildren AndAlso iType = clsLanguageItem.s_UNKNOWN_FORM_ID Then
+            If pControl.HasChildren AndAlso decControlFormID = clsLanguageItem.s_UNKNOWN_FORM_ID Then
                 For Each cCtrl As Control In pControl.Controls
                     ProcessControl(FormID, cCtrl)
                 Next
@@ -59,7 +59,6 @@ Partial Public Class clsLanguage
     Public Function _GetString(decFormID As Decimal, pControl As Control, sDefault As String) As String
 
         Dim sControlName As String = pControl.Name
-        Dim sTypeName As String = pControl.GetType.FullName
 
         ' Only these control types are looked up; any other type always gets sDefault back.
         If TypeOf pControl Is Form OrElse
@@ -73,13 +72,13 @@ Partial Public Class clsLanguage
                 TypeOf pControl Is TabControl Then
 
             ' lets find the Control Name in the table:
-            For Each iLangObj As clsLanguageItem In Me._Items
-                If iLangObj._iLanguageCode = _iLanguageMode Then
-                    If iLangObj._FormID = decFormID Then
+            For Each oLangItem As clsLanguageItem In Me._Items
+                If oLangItem._iLanguageCode = _iLanguageMode Then
+                    If oLangItem._FormID = decFormID Then
                         ' Option Compare Text makes this name match case-insensitive. The first
                         ' matching entry wins, so later duplicates are ignored.
-                        If sControlName = iLangObj._sControlName Then
-                            Return iLangObj._sValue
+                        If sControlName = oLangItem._sControlName Then
+                            Return oLangItem._sValue
                         End If
                     End If
                 End If
@@ -94,11 +93,11 @@ Partial Public Class clsLanguage
     ''' Matches by numeric ID instead of by name, and applies no control-type filter.
     ''' </summary>
     Public Function _GetStringByControlID(decFormID As Decimal, ControlID As Decimal, sDefault As String) As String
-        For Each iLangObj As clsLanguageItem In Me._Items
-            If iLangObj._iLanguageCode = _iLanguageMode Then
-                If iLangObj._FormID = decFormID Then
-                    If iLangObj._ControlID = ControlID Then
-                        Return iLangObj._sValue
+        For Each oLangItem As clsLanguageItem In Me._Items
+            If oLangItem._iLanguageCode = _iLanguageMode Then
+                If oLangItem._FormID = decFormID Then
+                    If oLangItem._ControlID = ControlID Then
+                        Return oLangItem._sValue
                     End If
                 End If
             End If
