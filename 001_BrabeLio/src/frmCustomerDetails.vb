@@ -21,7 +21,7 @@ Public Class frmCustomerDetails
         _CustomerID = CustomerID
     End Sub
 
-    Private Sub frmFood_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmCustomerDetails_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sSQL As String = ""
 
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
@@ -39,7 +39,7 @@ Public Class frmCustomerDetails
         g_SetIcon(Me)
     End Sub
 
-    Private Sub txtDescr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsEmail.TextChanged
+    Private Sub txtsEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsEmail.TextChanged
         If (m_bInitControls = False) Then
             EnableControlsForEditMode(True)
         End If
