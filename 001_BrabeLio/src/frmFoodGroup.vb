@@ -15,7 +15,7 @@ Public Class frmFoodGroup
         m_UserID = UserID
     End Sub
 
-    Private Sub frmFood_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFoodGroup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The form's language ID must be set before any _GetStringByControlID call in this form.
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType().FullName)
         g_cLanguage._ProcessForm(Me)
