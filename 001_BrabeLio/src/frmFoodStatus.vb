@@ -18,7 +18,7 @@ Public Class frmFoodStatus
         Me.Text = sDescr
     End Sub
 
-    Private Sub frmFood_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFoodStatus_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
         g_cLanguage._ProcessForm(Me)
         InitForm()
