@@ -17,7 +17,7 @@ Public Class frmFoodWebLang
         ' Add any initialization after the InitializeComponent() call.
     End Sub
 
-    Private Sub frmFood_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFoodWebLang_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strPossLang As String = ""
         
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
