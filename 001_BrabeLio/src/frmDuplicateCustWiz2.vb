@@ -73,7 +73,7 @@ Public Class frmDuplicateCustWiz2
         m_DuplicateClass = New clsDuplicateCustomers
     End Sub
 
-    Private Sub frmDuplicateCustWiz1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub frmDuplicateCustWiz2_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim drNewRow As DataRow, drCustomer As DataRow
         Dim arrDetailsRows() As DataRow
         Dim drDetailsRow As DataRow
