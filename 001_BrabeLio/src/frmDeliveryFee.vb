@@ -49,7 +49,7 @@ Public Class frmDeliveryFee
         m_GotFocusAmount = False
     End Sub
 
-    Private Sub grdPropertyType_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDeliveryFee.SelectionChanged
+    Private Sub grdDeliveryFee_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDeliveryFee.SelectionChanged
         txtAmount.Enabled = True
         btnDelete.Enabled = True
         If grdDeliveryFee.SelectedRows.Count > 0 Then
@@ -172,7 +172,7 @@ Public Class frmDeliveryFee
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         m_bInsertMode = False
-        grdPropertyType_SelectionChanged(Me, Nothing)
+        grdDeliveryFee_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)
     End Sub
 
