@@ -19,7 +19,7 @@ Public Class frmMetric
         g_SetIcon(Me)
     End Sub
 
-    Private Sub grdPropertyType_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMetric.SelectionChanged
+    Private Sub grdMetric_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMetric.SelectionChanged
         txtDescr.Enabled = True
         btnDelete.Enabled = True
         If grdMetric.SelectedRows.Count > 0 Then
@@ -142,7 +142,7 @@ Public Class frmMetric
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         m_bInsertMode = False
         ' Cancel discards the typed text by reloading it from the selected row.
-        grdPropertyType_SelectionChanged(Me, Nothing)
+        grdMetric_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)
     End Sub
 
