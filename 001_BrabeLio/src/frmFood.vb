@@ -356,7 +356,7 @@ Public Class frmFood
 
     End Sub
 
-    Private Sub btnAddVariation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditVariation.Click
+    Private Sub btnEditVariation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditVariation.Click
         Try
 
             Dim VariationEditor As New frmFoodVariation(_FoodID, chkIsMultiQuantity.Checked)
