@@ -12,7 +12,7 @@ Public Class frmMoneyMove
     Private m_clsDataManagerMoneyMove As clsManageData = Nothing
     Private m_LanguageFormID As Decimal = 0
 
-    Private Sub frmArea_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMoneyMove_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The day is read once, when the form loads. Both lists and new adjustments keep this
         ' value even if the form stays open past a day change. CreateOrder reads the day again for
         ' each refund.
