@@ -20,7 +20,7 @@ Partial Public Class frmMultiVariationAdd : Inherits System.Windows.Forms.Form
   End Sub
 
 
-  Private Sub frmVariation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmMultiVariationAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType().FullName)
     g_cLanguage._ProcessForm(Me)
     InitTableVariation()
