@@ -32,7 +32,7 @@ Public Class frmMultiToppingAdd
         Me.InitializeComponent()
         _dFoodGroupID = dFoodGroupID
     End Sub
-    Private Sub frmTopping_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMultiToppingAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName([GetType]().FullName)
         MainModule.g_cLanguage._ProcessForm(Me)
