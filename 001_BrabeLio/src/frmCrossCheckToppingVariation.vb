@@ -64,25 +64,25 @@ Public Class frmCrossCheckToppingVariation
     Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
         Try
             If Me.grdMaterial.SelectedRows.Count > 0 Then
-                Dim MatID As Decimal
+                Dim ToppingID As Decimal
                 Dim VarID As Decimal
 
                 Dim strFLID As String = ""
-                Dim strFoodLanguageID As String = ""
+                Dim strToppingIDs As String = ""
 
 
                 Me.btnClose.Enabled = False
                 Me.btnProcess.Enabled = False
-                Dim dt As New BrabeLioDataContext(g_strConnectionString)
+                Dim db As New BrabeLioDataContext(g_strConnectionString)
 
                 ' Every row in the detail list gets the same price. ID here is tTopping.ID and
                 ' VariationID is the missing variation, so one topping can appear once per missing
                 ' variation.
                 For Each dr As DataRow In Me.m_DataDetail._DataSet.Tables(0).Rows
-                    MatID = g_GetFieldDecimal(dr("ID"))
+                    ToppingID = g_GetFieldDecimal(dr("ID"))
                     VarID = g_GetFieldDecimal(dr("VariationID"))
-                    Dim t = (From x In dt.tToppingVariations
-                        Where x.ToppingID = MatID AndAlso x.VariationID = VarID
+                    Dim t = (From x In db.tToppingVariations
+                        Where x.ToppingID = ToppingID AndAlso x.VariationID = VarID
                         Select x).FirstOrDefault
 
                     ' A link may exist already if it was created after the list loaded. In that
@@ -90,13 +90,13 @@ Public Class frmCrossCheckToppingVariation
                     ' list.
                     If t Is Nothing Then
                         t = New tToppingVariation
-                        t.ToppingID = MatID
+                        t.ToppingID = ToppingID
                         t.VariationID = VarID
-                        dt.tToppingVariations.InsertOnSubmit(t)
+                        db.tToppingVariations.InsertOnSubmit(t)
 
                         ' This builds a list with a leading comma, for example ",12,15". The comma
                         ' is removed below before the IN clause.
-                        strFoodLanguageID = strFoodLanguageID & "," & MatID.ToString
+                        strToppingIDs = strToppingIDs & "," & ToppingID.ToString
 
                     End If
                     t.dPrice = Me.txtdPrice.Value
@@ -104,13 +104,13 @@ Public Class frmCrossCheckToppingVariation
 
                 ' All inserts and updates are submitted together. If this throws, no food is
                 ' marked dirty and the error message is shown instead.
-                dt.SubmitChanges()
+                db.SubmitChanges()
 
-                If strFoodLanguageID.Length > 0 Then
-                    strFoodLanguageID = strFoodLanguageID.Substring(1)
+                If strToppingIDs.Length > 0 Then
+                    strToppingIDs = strToppingIDs.Substring(1)
                     ' Foods that own a newly linked topping are flagged IsDirty so they get
                     ' resynced. A topping ID listed twice is harmless inside IN.
-                    g_DoUpdateRow(" ID IN (SELECT FoodID FROM tTopping WHERE ID IN (" & strFoodLanguageID & ")) ", " IsDirty = 1 ", "tFood")
+                    g_DoUpdateRow(" ID IN (SELECT FoodID FROM tTopping WHERE ID IN (" & strToppingIDs & ")) ", " IsDirty = 1 ", "tFood")
                 End If
 
                 MessageBox.Show("SUCCESS")
