@@ -325,12 +325,12 @@ Public Class frmFood
                 If r IsNot Nothing Then
                     ' Reads the hidden ID column added in PrepareDatasetMaterials. Removing that
                     ' column from the grid setup breaks this lookup.
-                    Dim kk As Decimal = CDec(r.Cells("ID").Value)
+                    Dim FoodLineID As Decimal = CDec(r.Cells("ID").Value)
                     Dim d As New BrabeLioDataContext(g_strConnectionString)
                     With d
                         Dim dc As tFood = (From t In .tFoods Where t.ID = _FoodID).FirstOrDefault
                         If dc IsNot Nothing Then
-                            Dim Line As tFoodLine = (From t In .tFoodLines Where t.ID = kk).FirstOrDefault
+                            Dim Line As tFoodLine = (From t In .tFoodLines Where t.ID = FoodLineID).FirstOrDefault
                             If Line IsNot Nothing Then
                                 ' This is a soft delete. The isDeleted = 0 filters here and in the
                                 ' add query make the material selectable again.
