@@ -23,7 +23,7 @@ Public Class frmFood
     Private m_clsDataManagerDiscount As clsManageData = Nothing
 
     Private m_bInitControls As Boolean = False
-    Private m_GotFocusVAT As Boolean = False
+    Private m_GotFocusFreeEvery As Boolean = False
     Private m_FoodItem As ucItemFood
     ''' <summary>
     ''' Kept parallel to cmbMetricID.Items; see FillCombo.
@@ -80,14 +80,14 @@ Public Class frmFood
     ''' LostFocus, so later clicks place the caret as usual.
     ''' </summary>
     Private Sub txtdFreeEvery_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdFreeEvery.Click
-        If m_GotFocusVAT = False Then
-            m_GotFocusVAT = True
+        If m_GotFocusFreeEvery = False Then
+            m_GotFocusFreeEvery = True
             txtdFreeEvery.Select(0, txtdFreeEvery.Text.Length)
         End If
     End Sub
 
     Private Sub txtdFreeEvery_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdFreeEvery.LostFocus
-        m_GotFocusVAT = False
+        m_GotFocusFreeEvery = False
     End Sub
 
     ''' <summary>
