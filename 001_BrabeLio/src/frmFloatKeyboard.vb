@@ -105,16 +105,16 @@ Public Class frmFloatKeyboard
     ''' </summary>
     Private Sub SendAChar(ByVal sChar As String)
         Dim iSelStart As Integer = txtdPrice._SelectionStart
-        Dim sTemp As String = ""
-        Dim sTemp2 As String = ""
+        Dim sBefore As String = ""
+        Dim sAfter As String = ""
         If txtdPrice._SelectionStart > 0 Then
-            sTemp &= txtdPrice.Text.Substring(0, txtdPrice._SelectionStart)
+            sBefore &= txtdPrice.Text.Substring(0, txtdPrice._SelectionStart)
         End If
         If txtdPrice._SelectionStart + txtdPrice._SelectionLength < txtdPrice.Text.Length Then
 
-            sTemp2 &= txtdPrice.Text.Substring(txtdPrice._SelectionStart + txtdPrice._SelectionLength)
+            sAfter &= txtdPrice.Text.Substring(txtdPrice._SelectionStart + txtdPrice._SelectionLength)
         End If
-        txtdPrice.Text = sTemp & sChar & sTemp2
+        txtdPrice.Text = sBefore & sChar & sAfter
         txtdPrice._SelectionStart = iSelStart + 1
         txtdPrice.Focus()
     End Sub
