@@ -923,12 +923,12 @@ Public Class frmFoodGroup
     ''' This returns 0 when the loaded food table has no rows.
     ''' </summary>
     Private Function Get_Max_iOrder() As Integer
-        Dim iDT As DataRow
+        Dim drFood As DataRow
         Get_Max_iOrder = 0
 
-        For Each iDT In m_DataFood._DataSet.Tables(0).Rows
-            If g_GetFieldDecimal(iDT.Item("iOrder")) > Get_Max_iOrder Then
-                Get_Max_iOrder = g_GetFieldDecimal(iDT.Item("iOrder"))
+        For Each drFood In m_DataFood._DataSet.Tables(0).Rows
+            If g_GetFieldDecimal(drFood.Item("iOrder")) > Get_Max_iOrder Then
+                Get_Max_iOrder = g_GetFieldDecimal(drFood.Item("iOrder"))
             End If
         Next
     End Function
