@@ -578,7 +578,7 @@ Public Class frmFoodGroup
 
                         If obj IsNot Nothing Then
                             Dim DestFoodID As Decimal = 0
-                            Dim NewVariationID As Decimal = 0
+                            Dim NewRowID As Decimal = 0
 
                             Dim frmFoodGroup As frmSelectFoodGroup = New frmSelectFoodGroup()
                             frmFoodGroup._ExcludeID = _FoodGroupID
@@ -626,7 +626,7 @@ Public Class frmFoodGroup
                                          "StationID, iPrepareMinutes" & _
                                          " FROM tFoodLine " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 3. CREATE FOOD VARIATION.
                                 ' *********************
@@ -635,7 +635,7 @@ Public Class frmFoodGroup
                                 sQuery = " SELECT Descr, " & DestFoodID.ToString & ",VariationID, dPrice, iPiece, dQty, '' " & _
                                          " FROM tFoodVariation " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 4. CREATE FOOD TRANSLATE.
                                 ' *********************
@@ -644,7 +644,7 @@ Public Class frmFoodGroup
                                 sQuery = " SELECT Descr, " & DestFoodID.ToString & ", LangCode, ShortDetail, LongDetail, 1 " & _
                                          " FROM tFoodWebLang " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 5. CREATE FOOD PICTURE.
                                 ' *********************
@@ -653,7 +653,7 @@ Public Class frmFoodGroup
                                 sQuery = " SELECT sName, " & DestFoodID.ToString & ", sData " & _
                                          " FROM tFoodPicture " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 6. CREATE TOPPINGS.
                                 ' *********************
