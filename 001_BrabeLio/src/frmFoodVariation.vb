@@ -463,13 +463,13 @@ Public Class frmFoodVariation
     End Sub
     Private Function PrepareDataset(ByVal ds As DataSet) As Boolean
         Dim bSuccess As Boolean = False
-        Dim sZoneTable As String = "tFoodVariation"
+        Dim sTable As String = "tFoodVariation"
         Try
             If m_clsDataManager Is Nothing = False Then
                 m_clsDataManager.Dispose()
             End If
 
-            m_clsDataManager = clsManageData.GetNewManager(sZoneTable)
+            m_clsDataManager = clsManageData.GetNewManager(sTable)
 
             If m_clsDataManager Is Nothing = False Then
 
