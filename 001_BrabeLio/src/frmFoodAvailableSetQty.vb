@@ -14,9 +14,9 @@ Public Class frmFoodAvailableSetQty
         Try
 
             Dim _WeekD As Integer = Weekday(Now, FirstDayOfWeek.Monday)
-            Dim m_dbData As New BrabeLioDataContext(g_strConnectionString)
+            Dim dbData As New BrabeLioDataContext(g_strConnectionString)
             ' Newest first, so Button2 gets the most recent quantity.
-            Dim result = m_dbData.tFoodAvailableFreqs.Where(Function(t) (t.FoodID = _FoodID) And (t.iType = 0) And (t.bActive = False)).Select(Function(t) t).OrderByDescending(Function(d) d.dtDate)
+            Dim result = dbData.tFoodAvailableFreqs.Where(Function(t) (t.FoodID = _FoodID) And (t.iType = 0) And (t.bActive = False)).Select(Function(t) t).OrderByDescending(Function(d) d.dtDate)
             Dim _i As Integer = 0
             Button1.Text = "0"
             Button5.Enabled = False
