@@ -98,19 +98,19 @@ Partial Public Class frmMultiVariationAdd : Inherits System.Windows.Forms.Form
       Dim dlgResult As DialogResult = MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Are you sure you want to add the Variation to all the foods in this group?"), "Add", MessageBoxButtons.YesNo)
       If dlgResult = DialogResult.Yes Then
         Try
-          Using g_DataContext As New BrabeLioDataContext(g_strConnectionString)
+          Using dataContext As New BrabeLioDataContext(g_strConnectionString)
             Dim rowFood As tFood
             Dim rowFoodVariation As tFoodVariation
             Dim query As IQueryable(Of tFood)
             ' Only foods of this group that are not deleted are changed.
-            query = From t As tFood In g_DataContext.tFoods Where (t.FoodGroupID = _dFoodGroupID) And t.IsDeleted = False Select t
+            query = From t As tFood In dataContext.tFoods Where (t.FoodGroupID = _dFoodGroupID) And t.IsDeleted = False Select t
             If query IsNot Nothing Then
               For Each rowFood In query
-                rowFoodVariation = (From t As tFoodVariation In g_DataContext.tFoodVariations Where t.FoodID = rowFood.ID And t.VariationID = m_SelectedID Select t).FirstOrDefault
+                rowFoodVariation = (From t As tFoodVariation In dataContext.tFoodVariations Where t.FoodID = rowFood.ID And t.VariationID = m_SelectedID Select t).FirstOrDefault
                 If rowFoodVariation Is Nothing Then
                   ' With no row for the chosen variation, a row without a variation is taken over
                   ' and assigned the chosen one, rather than adding a second row.
-                  rowFoodVariation = (From t As tFoodVariation In g_DataContext.tFoodVariations Where t.FoodID = rowFood.ID And t.VariationID Is Nothing Select t).FirstOrDefault
+                  rowFoodVariation = (From t As tFoodVariation In dataContext.tFoodVariations Where t.FoodID = rowFood.ID And t.VariationID Is Nothing Select t).FirstOrDefault
                   If rowFoodVariation IsNot Nothing Then
                     rowFoodVariation.VariationID = m_SelectedID
                   End If
@@ -131,14 +131,14 @@ Partial Public Class frmMultiVariationAdd : Inherits System.Windows.Forms.Form
                   r.FoodID = rowFood.ID
                   r.VariationID = m_SelectedID
                   r.FoodID = rowFood.ID
-                  g_DataContext.tFoodVariations.InsertOnSubmit(r)
+                  dataContext.tFoodVariations.InsertOnSubmit(r)
                   ' Submitting here also commits every update made so far, so a later failure
                   ' leaves earlier foods saved.
-                  g_DataContext.SubmitChanges()
+                  dataContext.SubmitChanges()
                 End If
               Next
               ' Writes the updates made after the last insert.
-              g_DataContext.SubmitChanges()
+              dataContext.SubmitChanges()
               MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Process finished successfully."), "SUCCESS", System.Windows.Forms.MessageBoxButtons.OK)
 
             End If
