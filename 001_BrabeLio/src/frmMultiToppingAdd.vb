@@ -172,13 +172,13 @@ Public Class frmMultiToppingAdd
             Dim dc As New BrabeLioDataContext(g_strConnectionString)
             ' The query is deferred and runs when the loop enumerates it. Deleted foods are
             ' excluded.
-            Dim foodIDs = (From t In dc.tFoods Where t.FoodGroupID = Me._dFoodGroupID AndAlso t.IsDeleted = False
+            Dim foods = (From t In dc.tFoods Where t.FoodGroupID = Me._dFoodGroupID AndAlso t.IsDeleted = False
                          Select t)
 
-            If foodIDs Is Nothing Then Exit Sub
+            If foods Is Nothing Then Exit Sub
 
             Dim oTopping As tTopping
-            For Each food In foodIDs
+            For Each food In foods
                 ' An existing (not deleted) topping with the same material on this food is updated,
                 ' including its metric, rather than duplicated.
                 oTopping = (From t In dc.tToppings _
