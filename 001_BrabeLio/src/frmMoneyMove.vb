@@ -30,32 +30,32 @@ Public Class frmMoneyMove
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         'nadi order
-        Dim frm As New frmSelectOrder
-        frm.ShowDialog()
+        Dim frmSelOrder As New frmSelectOrder
+        frmSelOrder.ShowDialog()
 
         ' Each step of the chain must be confirmed; cancelling any dialog stops the chain and
         ' nothing is written.
-        If frm._OK = True AndAlso frm._OrderID > 0 Then
+        If frmSelOrder._OK = True AndAlso frmSelOrder._OrderID > 0 Then
 
             'Nadi koje stvari je kunde uzeo
-            Dim frm2 As New frmSelectOrderDetail
-            frm2._OrderID = frm._OrderID
-            frm2.ShowDialog()
+            Dim frmSelOrderDetail As New frmSelectOrderDetail
+            frmSelOrderDetail._OrderID = frmSelOrder._OrderID
+            frmSelOrderDetail.ShowDialog()
             ' A refund needs at least one selected line and a positive total.
-            If frm2._OK = True AndAlso frm2._OrderLineIDList.Length > 0 AndAlso frm2._Total > 0 Then
+            If frmSelOrderDetail._OK = True AndAlso frmSelOrderDetail._OrderLineIDList.Length > 0 AndAlso frmSelOrderDetail._Total > 0 Then
 
                 'izbor tipa isplate
-                Dim frm3 As New frmSelectPaymentTypeNew
-                frm3.ShowDialog()
-                If frm3._OK = True Then
+                Dim frmSelPaymentType As New frmSelectPaymentTypeNew
+                frmSelPaymentType.ShowDialog()
+                If frmSelPaymentType._OK = True Then
 
                     'selektiraj user-a 
-                    Dim frm4 As New frmSelectUser
-                    frm4.ShowDialog()
-                    If frm4._OK = True Then
+                    Dim frmSelUser As New frmSelectUser
+                    frmSelUser.ShowDialog()
+                    If frmSelUser._OK = True Then
 
                         'Sad treba napraviti novu narudžbu s kopiranim linijama te se dodaje jedan moneymove (uplata) tipa refund (povrat)
-                        CreateOrder(frm._OrderID, frm2._DataSelected, frm4._UserID, frm3._iType)
+                        CreateOrder(frmSelOrder._OrderID, frmSelOrderDetail._DataSelected, frmSelUser._UserID, frmSelPaymentType._iType)
                         Call InitTableRefund()
                     End If
                 End If
@@ -95,15 +95,15 @@ Public Class frmMoneyMove
         'Unesi isplatu je li to placanje sa sankom ili inventurni manjak.... te dodaj username na kojeg se treba potpisati licno
         'Nadi koje je to dobavljac na koje ide placanje tj tip sanka
 
-        Dim frm3 As New frmMoneyMoveStandAlone
-        frm3.ShowDialog()
-        If frm3._OK = True Then
-            Dim frm4 As New frmSelectUser
-            frm4.ShowDialog()
-            If frm4._OK = True Then
+        Dim frmAdjustment As New frmMoneyMoveStandAlone
+        frmAdjustment.ShowDialog()
+        If frmAdjustment._OK = True Then
+            Dim frmSelUser As New frmSelectUser
+            frmSelUser.ShowDialog()
+            If frmSelUser._OK = True Then
                 ' The adjustment is saved under the order day held by this form, so it shows up in
                 ' the current list.
-                CreateAdjustment(frm3._PersonSupplierID, frm3._sNote, frm3._dAmount, frm4._UserID)
+                CreateAdjustment(frmAdjustment._PersonSupplierID, frmAdjustment._sNote, frmAdjustment._dAmount, frmSelUser._UserID)
                 Call InitTableMoneyMove()
             End If
         End If
