@@ -319,31 +319,31 @@ Public Class frmMoneyMove
                     Dim dTotalInclVAT As Decimal = 0
                     Dim dTotalExclVAT As Decimal = 0
                     Dim dTotalVAT As Decimal = 0
-                    Dim x As System.Data.DataRow
+                    Dim drLine As System.Data.DataRow
                     Dim enRows As IEnumerator
                     Dim enVAT As List(Of tOLVAT).Enumerator
 
                     enRows = SelectedData._DataSet.Tables(0).Rows.GetEnumerator
                     While enRows.MoveNext
                         lstVAT = Nothing
-                        x = enRows.Current
+                        drLine = enRows.Current
 
                         ol = New tOrderLine
 
-                        ol.dPiece = g_GetFieldDecimal(x("dPiece"))
+                        ol.dPiece = g_GetFieldDecimal(drLine("dPiece"))
                         If g_iPostCodeCountry = enumPostCodeCountry.USA Then
-                            ol.dTotal = g_GetFieldDecimal(x("dTotal"))
+                            ol.dTotal = g_GetFieldDecimal(drLine("dTotal"))
                             ol.dVAT = 0
 
-                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(x("TaxTableID")))
+                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(drLine("TaxTableID")))
                             ' dPrice is the line total without tax. For example, dTotal 10.80 with
                             ' dVAT 0.80 gives dPrice 10.00.
                             ol.dPrice = ol.dTotal - ol.dVAT
                         Else
-                            ol.dTotal = g_GetFieldDecimal(x("dTotal"))
+                            ol.dTotal = g_GetFieldDecimal(drLine("dTotal"))
                             ol.dVAT = 0
 
-                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(x("TaxTableID")))
+                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(drLine("TaxTableID")))
                             ol.dPrice = ol.dTotal - ol.dVAT
                         End If
 
@@ -351,12 +351,12 @@ Public Class frmMoneyMove
                         dTotalExclVAT += ol.dPrice
                         dTotalInclVAT += ol.dTotal
 
-                        ol.dItemPrice = g_GetFieldDecimal(x("dItemPrice"))
-                        ol.FoodID = g_GetFieldDecimal(x("FoodID"))
+                        ol.dItemPrice = g_GetFieldDecimal(drLine("dItemPrice"))
+                        ol.FoodID = g_GetFieldDecimal(drLine("FoodID"))
                         ol.iOrder = iOrder
                         ol.iPartNo = 0
                         ol.IsFixedPrice = True
-                        ol.IsMultiQty = g_GetFieldBoolean(x("IsMultiQty"))
+                        ol.IsMultiQty = g_GetFieldBoolean(drLine("IsMultiQty"))
                         ol.sNote = ""
                         ol.OrderID = o.ID
                         db.tOrderLines.InsertOnSubmit(ol)
