@@ -265,7 +265,7 @@ Public Class frmOrderHistory
         FillDataClass()
 
         Dim iLastOrderID As Decimal = 0
-        Dim iLastBundleID As Integer = 0
+        Dim iLastBundleNo As Integer = 0
 
         Dim sName As String = ""
         Dim sExtraName As String = ""
@@ -295,13 +295,13 @@ Public Class frmOrderHistory
                     iLastOrderID = dr1("OrderID")
                     ' Bundle tracking is reset for each order, so BundleNo 1 in the next order
                     ' opens a new bundle node.
-                    iLastBundleID = 0
+                    iLastBundleNo = 0
                 End If
 
                 If Not tnOrderTreeNode Is Nothing Then
                     If g_GetFieldInteger(dr1("BundleNo")) > 0 Then
-                        If iLastBundleID <> g_GetFieldInteger(dr1("BundleNo")) Then
-                            iLastBundleID = g_GetFieldInteger(dr1("BundleNo"))
+                        If iLastBundleNo <> g_GetFieldInteger(dr1("BundleNo")) Then
+                            iLastBundleNo = g_GetFieldInteger(dr1("BundleNo"))
 
                             sName = g_GetFieldText(dr1("FoodGroupBDescr"), "") & "\" & g_GetFieldText(dr1("BundleDescr"), "")
                             tnBundleTreeNode = New TreeNode(sName)
@@ -343,7 +343,7 @@ Public Class frmOrderHistory
                         ' A loose item clears the current bundle, so a later row with the same
                         ' BundleNo opens a new bundle node.
                         tnBundleTreeNode = Nothing
-                        iLastBundleID = 0
+                        iLastBundleNo = 0
 
                         tnOrderLineTreeNode = New TreeNode(sName)
 
