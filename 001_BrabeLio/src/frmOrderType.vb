@@ -183,12 +183,12 @@ Public Class frmOrderType
                             Continue For
                         End If
 
-                        Dim objFromNkModifier As New tOrderTypeForceField
-                        objFromNkModifier.OrderTypeID = objNewOrderType.ID
-                        objFromNkModifier.iCustomerField = g_GetFieldInteger(objRow("iCustomerField"))
-                        objFromNkModifier.iFieldStatus = g_GetFieldInteger(objRow("iFieldStatus"))
+                        Dim objNewForceField As New tOrderTypeForceField
+                        objNewForceField.OrderTypeID = objNewOrderType.ID
+                        objNewForceField.iCustomerField = g_GetFieldInteger(objRow("iCustomerField"))
+                        objNewForceField.iFieldStatus = g_GetFieldInteger(objRow("iFieldStatus"))
 
-                        KitchenDb1.tOrderTypeForceFields.InsertOnSubmit(objFromNkModifier)
+                        KitchenDb1.tOrderTypeForceFields.InsertOnSubmit(objNewForceField)
                     Next
                 End If
 
@@ -220,10 +220,10 @@ Public Class frmOrderType
                                     ' A stored field is removed when g_GetRow finds no row with
                                     ' its ID in the edited table. This is how Delete Field takes
                                     ' effect in the database.
-                                    For Each objRepManu In objOrderTypeDetail
-                                        Dim oManager As DataRow = g_GetRow(m_DataDetail._DataSet, CType(g_GetFieldDecimal(objRepManu.ID), Double), "ID")
-                                        If oManager Is Nothing Then
-                                            KitchenDb1.tOrderTypeForceFields.DeleteOnSubmit(objRepManu)
+                                    For Each objStoredForceField In objOrderTypeDetail
+                                        Dim oForceFieldRow As DataRow = g_GetRow(m_DataDetail._DataSet, CType(g_GetFieldDecimal(objStoredForceField.ID), Double), "ID")
+                                        If oForceFieldRow Is Nothing Then
+                                            KitchenDb1.tOrderTypeForceFields.DeleteOnSubmit(objStoredForceField)
                                         End If
                                     Next
                                 End If
@@ -236,31 +236,31 @@ Public Class frmOrderType
                                         End If
 
                                         Dim decLinkID = g_GetFieldDecimal(objRow("ID"))
-                                        Dim objFromNkModRep As tOrderTypeForceField
+                                        Dim objForceField As tOrderTypeForceField
                                         ' A positive ID is a stored field and is updated in place.
                                         ' If that record no longer exists, it is inserted again.
                                         ' Non-positive IDs come from m_decLastNewID and are always
                                         ' inserted.
                                         If decLinkID > 0 Then
 
-                                            objFromNkModRep = (From t In KitchenDb1.tOrderTypeForceFields _
+                                            objForceField = (From t In KitchenDb1.tOrderTypeForceFields _
                                                         Where (t.ID = decLinkID) _
                                                         Select t).FirstOrDefault
 
-                                            If objFromNkModRep Is Nothing Then
-                                                objFromNkModRep = New tOrderTypeForceField
-                                                objFromNkModRep.OrderTypeID = objEditOrderType.ID
-                                                KitchenDb1.tOrderTypeForceFields.InsertOnSubmit(objFromNkModRep)
+                                            If objForceField Is Nothing Then
+                                                objForceField = New tOrderTypeForceField
+                                                objForceField.OrderTypeID = objEditOrderType.ID
+                                                KitchenDb1.tOrderTypeForceFields.InsertOnSubmit(objForceField)
                                             End If
                                         Else
-                                            objFromNkModRep = New tOrderTypeForceField
-                                            objFromNkModRep.OrderTypeID = objEditOrderType.ID
-                                            KitchenDb1.tOrderTypeForceFields.InsertOnSubmit(objFromNkModRep)
+                                            objForceField = New tOrderTypeForceField
+                                            objForceField.OrderTypeID = objEditOrderType.ID
+                                            KitchenDb1.tOrderTypeForceFields.InsertOnSubmit(objForceField)
                                         End If
 
-                                        If Not objFromNkModRep Is Nothing Then
-                                            objFromNkModRep.iCustomerField = g_GetFieldInteger(objRow("iCustomerField"))
-                                            objFromNkModRep.iFieldStatus = g_GetFieldInteger(objRow("iFieldStatus"))
+                                        If Not objForceField Is Nothing Then
+                                            objForceField.iCustomerField = g_GetFieldInteger(objRow("iCustomerField"))
+                                            objForceField.iFieldStatus = g_GetFieldInteger(objRow("iFieldStatus"))
                                         End If
                                     Next
                                 End If
@@ -364,8 +364,8 @@ Public Class frmOrderType
 
             If oFrm._OK Then
                 ' Each customer field may appear only once per order type.
-                Dim oManager As DataRow = g_GetRow(m_DataDetail._DataSet, CType(oFrm._iCustomerField, Double), "iCustomerField")
-                If Not oManager Is Nothing Then
+                Dim oForceFieldRow As DataRow = g_GetRow(m_DataDetail._DataSet, CType(oFrm._iCustomerField, Double), "iCustomerField")
+                If Not oForceFieldRow Is Nothing Then
                     g_ErrorMessage("adding field", "Duplicate Field.", "Attention", False)
                     Exit Sub
                 End If
@@ -404,24 +404,24 @@ Public Class frmOrderType
 
                     oFrm.ShowDialog()
                     If oFrm._OK Then
-                        Dim oManager As DataRow = g_GetRow(m_DataDetail._DataSet, CType(oFrm._iCustomerField, Double), "iCustomerField")
+                        Dim oForceFieldRow As DataRow = g_GetRow(m_DataDetail._DataSet, CType(oFrm._iCustomerField, Double), "iCustomerField")
                         ' A match is allowed only when it is the row being edited. Otherwise the
                         ' edit would create a duplicate.
-                        If Not oManager Is Nothing AndAlso oManager("ID") <> oRow.Cells("ID").Value Then
+                        If Not oForceFieldRow Is Nothing AndAlso oForceFieldRow("ID") <> oRow.Cells("ID").Value Then
                             g_ErrorMessage("adding field", "Duplicate Field.", "Attention", False)
                             Exit Sub
                         End If
 
-                        Dim oEditManagerRow As DataRow
+                        Dim oEditForceFieldRow As DataRow
 
-                        oEditManagerRow = g_GetRow(m_DataDetail._DataSet, CType(g_GetFieldDecimal(oRow.Cells("ID").Value), Double), "ID")
+                        oEditForceFieldRow = g_GetRow(m_DataDetail._DataSet, CType(g_GetFieldDecimal(oRow.Cells("ID").Value), Double), "ID")
                         ' The row is written, and edit mode entered, only when the field or status
                         ' actually changed.
-                        If Not oEditManagerRow Is Nothing AndAlso (g_GetFieldInteger(oEditManagerRow("iCustomerField")) <> oFrm._iCustomerField OrElse Not g_GetFieldInteger(oEditManagerRow("iFieldStatus")) = oFrm._iFieldStatus) Then
-                            oEditManagerRow("iCustomerField") = oFrm._iCustomerField
-                            oEditManagerRow("iCustomerFieldDescr") = oFrm._iCustomerFieldDescr
-                            oEditManagerRow("iFieldStatus") = oFrm._iFieldStatus
-                            oEditManagerRow("iFieldStatusDescr") = oFrm._iFieldStatusDescr
+                        If Not oEditForceFieldRow Is Nothing AndAlso (g_GetFieldInteger(oEditForceFieldRow("iCustomerField")) <> oFrm._iCustomerField OrElse Not g_GetFieldInteger(oEditForceFieldRow("iFieldStatus")) = oFrm._iFieldStatus) Then
+                            oEditForceFieldRow("iCustomerField") = oFrm._iCustomerField
+                            oEditForceFieldRow("iCustomerFieldDescr") = oFrm._iCustomerFieldDescr
+                            oEditForceFieldRow("iFieldStatus") = oFrm._iFieldStatus
+                            oEditForceFieldRow("iFieldStatusDescr") = oFrm._iFieldStatusDescr
 
                             m_DataDetail._DataSet.AcceptChanges()
                             EnableControlsForEditMode(True)
@@ -441,12 +441,12 @@ Public Class frmOrderType
                 If Not oRow Is Nothing Then
                     If MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 4, "Are you sure you want to delete the selected field?"), "Delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                         Dim decContactID = g_GetFieldDecimal(oRow.Cells("ID").Value)
-                        Dim oManager As DataRow = g_GetRow(m_DataDetail._DataSet, CType(g_GetFieldDecimal(oRow.Cells("ID").Value), Double), "ID")
+                        Dim oForceFieldRow As DataRow = g_GetRow(m_DataDetail._DataSet, CType(g_GetFieldDecimal(oRow.Cells("ID").Value), Double), "ID")
 
                         ' A stored row is marked Deleted and stays in the table until the next
                         ' AcceptChanges. A row added in this session was already accepted, so it
                         ' too is only marked.
-                        oManager.Delete()
+                        oForceFieldRow.Delete()
                         EnableControlsForEditMode(True)
                     End If
                 End If
