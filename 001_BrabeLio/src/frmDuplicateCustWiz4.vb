@@ -587,7 +587,7 @@ Public Class frmDuplicateCustWiz4
 
     Private Function SaveChanges() As Boolean
         Dim drRow As DataRow
-        Dim nrecCounter As Decimal
+        Dim decRowID As Decimal
         Dim dblID As Double
         Dim msgDesc As String
 
@@ -602,16 +602,16 @@ Public Class frmDuplicateCustWiz4
             ' must hold only the duplicate group being merged. IDs with no matching database row
             ' are skipped without notice.
             For Each drRow In m_Duplicate._DataSet.Tables(0).Rows
-                nrecCounter = CType(drRow.Item("ID"), Decimal)
-                ' FirstOrDefault runs the query at once, so the lambda reads nrecCounter while it
+                decRowID = CType(drRow.Item("ID"), Decimal)
+                ' FirstOrDefault runs the query at once, so the lambda reads decRowID while it
                 ' still holds this row's ID. A deferred query would see whatever value the loop
                 ' assigned last.
-                tCust = clsDataContext.tCustomers.Where(Function(t) t.ID = nrecCounter).FirstOrDefault()
+                tCust = clsDataContext.tCustomers.Where(Function(t) t.ID = decRowID).FirstOrDefault()
                 If tCust Is Nothing = False Then
                     dblID = m_dblMasterID
-                    ' nrecCounter is Decimal and the master ID is Double. Whole-number IDs still
+                    ' decRowID is Decimal and the master ID is Double. Whole-number IDs still
                     ' compare exactly here, for example 1042D = 1042.0.
-                    If nrecCounter = dblID Then
+                    If decRowID = dblID Then
                         'we have reached the master id record
                         'which we going to use
                         tCust.Descr = txtDescr.Text
@@ -626,10 +626,10 @@ Public Class frmDuplicateCustWiz4
 
             'Update the contacts.
             For Each drRow In m_ContactsSave._DataSet.Tables(0).Rows
-                nrecCounter = CType(drRow.Item("ID"), Decimal)
+                decRowID = CType(drRow.Item("ID"), Decimal)
 
                 'see if there is a contact for this record
-                tSContact = clsDataContext.tCustomerContacts.Where(Function(t) t.ID = nrecCounter).FirstOrDefault()
+                tSContact = clsDataContext.tCustomerContacts.Where(Function(t) t.ID = decRowID).FirstOrDefault()
                 If tSContact Is Nothing = False Then
                     ' Each kept address is overwritten from its list row, including fields the
                     ' user did not touch.
@@ -654,10 +654,10 @@ Public Class frmDuplicateCustWiz4
             For Each drRow In m_ContactsDelete._DataSet.Tables(0).Rows
                 ' Addresses in the delete list keep their old CustomerID and are only flagged
                 ' deleted, not removed.
-                nrecCounter = CType(drRow.Item("ID"), Decimal)
+                decRowID = CType(drRow.Item("ID"), Decimal)
 
                 'see if there is a contact for this record
-                tSContact = clsDataContext.tCustomerContacts.Where(Function(t) t.ID = nrecCounter).FirstOrDefault()
+                tSContact = clsDataContext.tCustomerContacts.Where(Function(t) t.ID = decRowID).FirstOrDefault()
                 If tSContact Is Nothing = False Then
                     'mark it as deleted.
                     tSContact.isdeleted = True
