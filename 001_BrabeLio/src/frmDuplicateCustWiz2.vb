@@ -270,8 +270,8 @@ Public Class frmDuplicateCustWiz2
     ''' </summary>
     Private Sub gridDuplicates_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles gridDuplicates.SelectionChanged
         If Me.gridDuplicates.SelectedRows.Count > 0 Then
-            Dim sData As DataGridViewRow = Me.gridDuplicates.SelectedRows(0)
-            If sData IsNot Nothing Then
+            Dim dgrSelectedRow As DataGridViewRow = Me.gridDuplicates.SelectedRows(0)
+            If dgrSelectedRow IsNot Nothing Then
                 Try
                     Dim _clsDataDupContact As New clsData
                     Dim clsDataManagerDupContact As clsManageData = Nothing
@@ -282,7 +282,7 @@ Public Class frmDuplicateCustWiz2
 
                     ' Matched on CustomerID, so a customer without details gives an empty table,
                     ' and the grid is bound to that empty table.
-                    Dim arrDetailsRows() As DataRow = g_GetRowArray(Me.m_Duplicate._DataSet, 1, sData.Cells("ID").Value, "CustomerID")
+                    Dim arrDetailsRows() As DataRow = g_GetRowArray(Me.m_Duplicate._DataSet, 1, dgrSelectedRow.Cells("ID").Value, "CustomerID")
                     If arrDetailsRows.Length > 0 Then
                         'YES HAS DETAILS
                         For Each drDetail As DataRow In arrDetailsRows
@@ -313,8 +313,8 @@ Public Class frmDuplicateCustWiz2
     ''' </summary>
     Private Sub gridCustomers_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles gridCustomers.SelectionChanged
         If Me.gridCustomers.SelectedRows.Count > 0 Then
-            Dim sData As DataGridViewRow = Me.gridCustomers.SelectedRows(0)
-            If sData IsNot Nothing Then
+            Dim dgrSelectedRow As DataGridViewRow = Me.gridCustomers.SelectedRows(0)
+            If dgrSelectedRow IsNot Nothing Then
                 Try
                     Dim _clsDataDupContact As New clsData
                     Dim clsDataManagerDupContact As clsManageData = Nothing
@@ -325,7 +325,7 @@ Public Class frmDuplicateCustWiz2
                     ' so both have the same columns. Load must have run first.
                     _clsDataDupContact._DataSet.Tables.Add(m_Duplicate._DataSet.Tables(1).Clone)
                     _clsDataDupContact._DataSet.Tables(0).Rows.Clear()
-                    Dim arrDetailsRows() As DataRow = g_GetRowArray(Me.m_Customers._DataSet, 1, sData.Cells("ID").Value, "CustomerID")
+                    Dim arrDetailsRows() As DataRow = g_GetRowArray(Me.m_Customers._DataSet, 1, dgrSelectedRow.Cells("ID").Value, "CustomerID")
                     If arrDetailsRows.Length > 0 Then
                         'YES HAS DETAILS
                         For Each drDetail As DataRow In arrDetailsRows
