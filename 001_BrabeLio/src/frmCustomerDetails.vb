@@ -7,7 +7,7 @@ Public Class frmCustomerDetails
 
     Private m_bInitControls As Boolean = False
 
-    Private m_wid As Decimal = Nothing
+    Private m_CustomerDiscountID As Decimal = Nothing
 
     'Language ID resources for the controls of this form:
     Private m_LanguageFormID As Decimal = Nothing
@@ -249,7 +249,7 @@ Public Class frmCustomerDetails
                 txtsPassword.Text = g_GetFieldText(m_data._DataSet.Tables(0).Rows(0).Item("sPassword"), "")
                 txtCustomerDiscountID.Text = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("CustomerDiscountID"))
                 txtdPointsEarned.Text = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("dPointsEarned"))
-                m_wid = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("CustomerDiscountID"))
+                m_CustomerDiscountID = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("CustomerDiscountID"))
 
                 m_bInitControls = False
             Else
