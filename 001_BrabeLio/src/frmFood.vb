@@ -826,14 +826,14 @@ Public Class frmFood
         _Descr = txtDescr.Text
         txtsNo.Text = g_GetFieldText(m_Data._DataSet.Tables(0).Rows(0).Item("sNo"), "")
         chkbActive.Checked = CBool(g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("bActive")))
-        chkIsMultiQuantity.Checked = CBool(g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iType")) = 2)
-        chkhasQtyAvailability.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("hasQtyAvailability")))
+        chkIsMultiQuantity.Checked = g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iType")) = 2
+        chkhasQtyAvailability.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("hasQtyAvailability"))
         txtdFreeEvery.Value = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("dFreeEvery"))
         Dim MetricID As Decimal = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("MetricID"))
         Dim TaxTableID As Decimal = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("TaxTableID"))
-        chkIsForWeb.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsForWeb")))
-        chkIsAvailable.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsAvailable")))
-        chkCanChangeMaterials.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("CanChangeMaterials")))
+        chkIsForWeb.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsForWeb"))
+        chkIsAvailable.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsAvailable"))
+        chkCanChangeMaterials.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("CanChangeMaterials"))
         cmbiFrontPageNo.Text = g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iFrontPageNo")).ToString
 
         Dim i As Integer
