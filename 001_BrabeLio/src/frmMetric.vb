@@ -50,7 +50,7 @@ Public Class frmMetric
             ' units are ignored, and an edited unit is excluded so it can be saved under its
             ' own name.
             Dim res = (From t In dc.tMetrics Where _
-                                   (t.Descr.Trim.ToUpper = CType(txtDescr.Text, String).Trim.ToUpper) _
+                                   (t.Descr.Trim.ToUpper = txtDescr.Text.Trim.ToUpper) _
                                    AndAlso (t.IsDeleted = 0) AndAlso (m_bInsertMode OrElse t.ID <> m_SelectedID) Select t).FirstOrDefault
 
             If (res IsNot Nothing) Then 'is it already there?
@@ -73,7 +73,7 @@ Public Class frmMetric
                         Dim dc2 As New BrabeLioDataContext(g_strConnectionString)
                         Dim item As tMetric = (From t In dc2.tMetrics Where t.ID = selectedID Select t).FirstOrDefault
                         If item IsNot Nothing Then
-                            item.Descr = CType(txtDescr.Text, String)
+                            item.Descr = txtDescr.Text
                             item.IsDirty = True
                             dc2.SubmitChanges()
                             InitTable()
@@ -152,7 +152,7 @@ Public Class frmMetric
             ' to.
             If (m_SelectedID > 0) Then
                 Dim frm As New frmWebLang(m_SelectedID)
-                frm._DefaultDescr = CType(txtDescr.Text, String)
+                frm._DefaultDescr = txtDescr.Text
                 ' Together with the table name, this tells frmWebLang where the unit's
                 ' translations are stored and which column links them to tMetric.
                 frm._LinkField = "MetricID"
