@@ -137,7 +137,7 @@ Public Class frmMultiToppingAdd
                     sf.ShowDialog()
 
                     If sf._OK Then
-                        r.Cells("dPrice").Value = CType(sf._Price, Decimal)
+                        r.Cells("dPrice").Value = sf._Price
                         Me.grdToppingVariation.Refresh()
                     End If
                     ' Deselecting raises SelectionChanged again. The flag makes that event only
@@ -233,7 +233,7 @@ Public Class frmMultiToppingAdd
 
                 Dim r As DataGridViewRow
                 For Each r In Me.grdToppingVariation.Rows
-                    r.Cells("dPrice").Value = CType(sf._Price, Decimal)
+                    r.Cells("dPrice").Value = sf._Price
                 Next
                 Me.grdToppingVariation.Refresh()
                 Me.m_bInitControls = False
