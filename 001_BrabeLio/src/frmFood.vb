@@ -176,9 +176,9 @@ Public Class frmFood
                     ' iType 2 marks a multi-quantity food, and InitControls reads it back the same
                     ' way. Any other stored iType becomes 0 on save.
                     If chkIsMultiQuantity.Checked Then
-                        dc.iType = 2
+                        dc.iType = ucItemFood.enumFoodType.MultiQty
                     Else
-                        dc.iType = 0
+                        dc.iType = ucItemFood.enumFoodType.Simple
                     End If
                     .SubmitChanges()
 
@@ -826,7 +826,7 @@ Public Class frmFood
         _Descr = txtDescr.Text
         txtsNo.Text = g_GetFieldText(m_Data._DataSet.Tables(0).Rows(0).Item("sNo"), "")
         chkbActive.Checked = CBool(g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("bActive")))
-        chkIsMultiQuantity.Checked = g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iType")) = 2
+        chkIsMultiQuantity.Checked = g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iType")) = ucItemFood.enumFoodType.MultiQty
         chkhasQtyAvailability.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("hasQtyAvailability"))
         txtdFreeEvery.Value = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("dFreeEvery"))
         Dim MetricID As Decimal = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("MetricID"))
