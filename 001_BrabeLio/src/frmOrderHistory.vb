@@ -46,7 +46,7 @@ Public Class frmOrderHistory
         ' of 15 with an order taken 20 minutes ago blocks editing. Because AndAlso binds tighter
         ' than OrElse, a paid order in POS mode is blocked in either mode.
         If g_bAfterOrderAccept_NoEdit Then
-            If g_MessageProcessor._MainWindow.ucOneOrderControl._OrderStatus <> 0 OrElse (g_MessageProcessor._MainWindow.ucOneOrderControl._IsPaid AndAlso g_bPOSMode) Then
+            If g_MessageProcessor._MainWindow.ucOneOrderControl._OrderStatus <> enumOrderStatus.Incomplete OrElse (g_MessageProcessor._MainWindow.ucOneOrderControl._IsPaid AndAlso g_bPOSMode) Then
                 bOrderEditingAllowed = False
             Else
                 bOrderEditingAllowed = True
@@ -77,7 +77,7 @@ Public Class frmOrderHistory
         ' The same rule is checked again here, because the order can change state while this
         ' window is open.
         If g_bAfterOrderAccept_NoEdit Then
-            If g_MessageProcessor._MainWindow.ucOneOrderControl._OrderStatus <> 0 OrElse (g_MessageProcessor._MainWindow.ucOneOrderControl._IsPaid AndAlso g_bPOSMode) Then
+            If g_MessageProcessor._MainWindow.ucOneOrderControl._OrderStatus <> enumOrderStatus.Incomplete OrElse (g_MessageProcessor._MainWindow.ucOneOrderControl._IsPaid AndAlso g_bPOSMode) Then
                 bOrderEditingAllowed = False
             Else
                 bOrderEditingAllowed = True
