@@ -438,7 +438,7 @@ Public Class frmMoneyMove
 
             newMoveDetail = New tMoneyMoveDetail
             newMoveDetail.MoneyMoveID = newMove.ID
-            newMoveDetail.iType = 0
+            newMoveDetail.iType = enumPaymentType.Cash
             newMoveDetail.dAmount = dAmount
             newMoveDetail.dChange = 0
             newMoveDetail.sCreditCardNo = ""
