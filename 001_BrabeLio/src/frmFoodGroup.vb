@@ -52,7 +52,7 @@ Public Class frmFoodGroup
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim bUpdateBundles As Boolean = False
+        Dim bActiveChanged As Boolean = False
         Try
             Dim dataContextObj As New BrabeLioDataContext(g_strConnectionString)
             Dim obj As tFoodGroup = _
@@ -64,13 +64,13 @@ Public Class frmFoodGroup
                 ' The dish order is renumbered only when the Active flag really changes. The
                 ' renumbering runs before the single SubmitChanges below, so the new description,
                 ' the flag and the new orders are all written together.
-                bUpdateBundles = Not obj.bActive = chkbActive.Checked
+                bActiveChanged = Not obj.bActive = chkbActive.Checked
 
                 obj.Descr = g_GetFieldText(txtDescr.Text, "")
                 obj.bActive = chkbActive.Checked
                 obj.IsDirty = True
 
-                If bUpdateBundles Then
+                If bActiveChanged Then
                     Try
                         Dim iCurColumn As Integer = -1
                         Dim iCurOrder As Integer
