@@ -105,13 +105,13 @@ Public Class frmCustomerDetails
     Private Sub btnCreatGiftCard_Click(sender As Object, e As EventArgs) Handles btnCreatGiftCard.Click
         Try
             If txtdPointsEarned.Value > 0 Then
-                Dim frmTblNo As New frmSelectGiftCardNumber("Select Gift Card Number")
-                frmTblNo.ShowDialog()
+                Dim frmGiftCardNo As New frmSelectGiftCardNumber("Select Gift Card Number")
+                frmGiftCardNo.ShowDialog()
 
-                If frmTblNo._OK AndAlso frmTblNo._Text.Trim.Length > 0 Then
+                If frmGiftCardNo._OK AndAlso frmGiftCardNo._Text.Trim.Length > 0 Then
                     Dim dbx As New BrabeLioDataContext(g_strConnectionString)
 
-                    Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmTblNo._Text.Trim.ToUpper Select t).FirstOrDefault
+                    Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
 
                     If db IsNot Nothing AndAlso db.ID > 0 Then
                         MessageBox.Show("There is already a Gift Card with that number.", "Warning")
@@ -120,7 +120,7 @@ Public Class frmCustomerDetails
 
                         dbGiftCard.CustomerID = _CustomerID
                         dbGiftCard.dtDateIssued = Now
-                        dbGiftCard.sNo = frmTblNo._Text.Trim
+                        dbGiftCard.sNo = frmGiftCardNo._Text.Trim
                         dbGiftCard.IsValid = True
                         dbGiftCard.sPass = ""
 
@@ -151,13 +151,13 @@ Public Class frmCustomerDetails
     End Sub
     Private Sub btnNewGiftCard_Click(sender As Object, e As EventArgs) Handles btnNewGiftCard.Click
         Try
-            Dim frmTblNo As New frmSelectGiftCardNumber("Select Gift Card Number")
-            frmTblNo.ShowDialog()
+            Dim frmGiftCardNo As New frmSelectGiftCardNumber("Select Gift Card Number")
+            frmGiftCardNo.ShowDialog()
 
-            If frmTblNo._OK AndAlso frmTblNo._Text.Trim.Length > 0 Then
+            If frmGiftCardNo._OK AndAlso frmGiftCardNo._Text.Trim.Length > 0 Then
                 Dim dbx As New BrabeLioDataContext(g_strConnectionString)
 
-                Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmTblNo._Text.Trim.ToUpper Select t).FirstOrDefault
+                Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
 
                 If db IsNot Nothing AndAlso db.ID > 0 Then
                     MessageBox.Show("There is already a Gift Card with that number.", "Warning")
@@ -166,7 +166,7 @@ Public Class frmCustomerDetails
 
                     dbGiftCard.CustomerID = _CustomerID
                     dbGiftCard.dtDateIssued = Now
-                    dbGiftCard.sNo = frmTblNo._Text.Trim
+                    dbGiftCard.sNo = frmGiftCardNo._Text.Trim
                     dbGiftCard.IsValid = True
                     dbGiftCard.sPass = ""
 
