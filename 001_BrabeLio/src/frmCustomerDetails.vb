@@ -111,9 +111,9 @@ Public Class frmCustomerDetails
                 If frmGiftCardNo._OK AndAlso frmGiftCardNo._Text.Trim.Length > 0 Then
                     Dim dbx As New BrabeLioDataContext(g_strConnectionString)
 
-                    Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
+                    Dim dbExistingGiftCard As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
 
-                    If db IsNot Nothing AndAlso db.ID > 0 Then
+                    If dbExistingGiftCard IsNot Nothing AndAlso dbExistingGiftCard.ID > 0 Then
                         MessageBox.Show("There is already a Gift Card with that number.", "Warning")
                     Else
                         Dim dbGiftCard As New tGiftCard
@@ -157,9 +157,9 @@ Public Class frmCustomerDetails
             If frmGiftCardNo._OK AndAlso frmGiftCardNo._Text.Trim.Length > 0 Then
                 Dim dbx As New BrabeLioDataContext(g_strConnectionString)
 
-                Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
+                Dim dbExistingGiftCard As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
 
-                If db IsNot Nothing AndAlso db.ID > 0 Then
+                If dbExistingGiftCard IsNot Nothing AndAlso dbExistingGiftCard.ID > 0 Then
                     MessageBox.Show("There is already a Gift Card with that number.", "Warning")
                 Else
                     Dim dbGiftCard As New tGiftCard
