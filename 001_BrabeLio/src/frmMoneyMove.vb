@@ -279,9 +279,9 @@ Public Class frmMoneyMove
 
             ' The refund copies customer and order type from the source order. If that order is
             ' gone, nothing is written and False is returned.
-            Dim ow As tOrder = (From t In db.tOrders Where t.ID = OrderID).FirstOrDefault()
+            Dim oSourceOrder As tOrder = (From t In db.tOrders Where t.ID = OrderID).FirstOrDefault()
 
-            If Not ow Is Nothing Then
+            If Not oSourceOrder Is Nothing Then
                 'napravi order
                 o = New tOrder
                 o.sComments = ""
@@ -293,14 +293,14 @@ Public Class frmMoneyMove
                 If o.OrderDateNo > 0 Then
 
                     o.OrderNo = g_GetNextOrderNo()
-                    o.CustomerContactID = ow.CustomerContactID
+                    o.CustomerContactID = oSourceOrder.CustomerContactID
                     o.dDiscount = 0
                     o.IsPaid = True 'ok
                     o.sComments = ""
                     ' InitTableRefund lists only orders with iOrderMode = 1, so this value is what
                     ' makes the new order appear there.
                     o.iOrderMode = 1 'refund
-                    o.OrderTypeID = ow.OrderTypeID
+                    o.OrderTypeID = oSourceOrder.OrderTypeID
                     db.tOrders.InsertOnSubmit(o)
                     ' The order is saved before its lines so that o.ID is set for ol.OrderID.
                     db.SubmitChanges()
