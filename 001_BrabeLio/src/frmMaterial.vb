@@ -132,11 +132,11 @@ Public Class frmMaterial
                         Try
                             Dim lcMaterialID As Decimal = g_GetFieldDecimal(selectedrow.Cells("ID").Value)
 
-                            Dim db1 As BrabeLioDataContext = New BrabeLioDataContext(g_strConnectionString)
-                            Dim item1 As tMaterial = (From t In db1.tMaterials Where t.ID = lcMaterialID).FirstOrDefault()
-                            If Not item1 Is Nothing Then
-                                item1.Descr = txtDescr.Text
-                                item1.IsDirty = True
+                            Dim dbEdit As BrabeLioDataContext = New BrabeLioDataContext(g_strConnectionString)
+                            Dim editMaterial As tMaterial = (From t In dbEdit.tMaterials Where t.ID = lcMaterialID).FirstOrDefault()
+                            If Not editMaterial Is Nothing Then
+                                editMaterial.Descr = txtDescr.Text
+                                editMaterial.IsDirty = True
 
                                 If m_SelectedMetricID > 0 Then
                                     Dim theMaterialMetric As tMaterialMetric
@@ -147,10 +147,10 @@ Public Class frmMaterial
                                         theMaterialMetric = New tMaterialMetric
                                         theMaterialMetric.MaterialID = lcMaterialID
                                         theMaterialMetric.MetricID = m_SelectedMetricID
-                                        db1.tMaterialMetrics.InsertOnSubmit(theMaterialMetric)
+                                        dbEdit.tMaterialMetrics.InsertOnSubmit(theMaterialMetric)
                                     Else
                                         'update
-                                        theMaterialMetric = (From t In db1.tMaterialMetrics Where t.ID = m_SelectedMaterialMetricID).FirstOrDefault()
+                                        theMaterialMetric = (From t In dbEdit.tMaterialMetrics Where t.ID = m_SelectedMaterialMetricID).FirstOrDefault()
                                         If Not theMaterialMetric Is Nothing Then
                                             theMaterialMetric.MetricID = m_SelectedMetricID
                                         End If
@@ -160,7 +160,7 @@ Public Class frmMaterial
                                 End If
 
                                 ' One submit writes the description and the metric link together.
-                                db1.SubmitChanges()
+                                dbEdit.SubmitChanges()
                                 Call InitTable()
                             End If
                         Catch ex As Exception
