@@ -58,24 +58,24 @@ Public Class frmMetric
                 ' A refused name reloads the selected unit's text and leaves edit mode.
                 btnCancel_Click(Me, Nothing)
             ElseIf m_bInsertMode Then
-                Dim dc1 As New BrabeLioDataContext(g_strConnectionString)
+                Dim dcAdd As New BrabeLioDataContext(g_strConnectionString)
                 Dim newItem As New tMetric
                 newItem.Descr = txtDescr.Text
                 newItem.IsDirty = True
-                dc1.tMetrics.InsertOnSubmit(newItem)
-                dc1.SubmitChanges()
+                dcAdd.tMetrics.InsertOnSubmit(newItem)
+                dcAdd.SubmitChanges()
                 InitTable()
             ElseIf grdMetric.SelectedRows.Count > 0 Then
                 Dim r As DataGridViewRow = grdMetric.SelectedRows(0)
                 If Not r Is Nothing Then
                     Try
                         Dim selectedID As Decimal = g_GetFieldDecimal(r.Cells("ID").Value)
-                        Dim dc2 As New BrabeLioDataContext(g_strConnectionString)
-                        Dim item As tMetric = (From t In dc2.tMetrics Where t.ID = selectedID Select t).FirstOrDefault
+                        Dim dcEdit As New BrabeLioDataContext(g_strConnectionString)
+                        Dim item As tMetric = (From t In dcEdit.tMetrics Where t.ID = selectedID Select t).FirstOrDefault
                         If item IsNot Nothing Then
                             item.Descr = txtDescr.Text
                             item.IsDirty = True
-                            dc2.SubmitChanges()
+                            dcEdit.SubmitChanges()
                             InitTable()
                         End If
                     Catch ex As Exception
