@@ -92,12 +92,12 @@ Public Class frmMoneyType
                 btnCancel_Click(Me, Nothing)
             Else
                 If (m_bInsertMode = True) Then
-                    Dim dc2 As New BrabeLioDataContext(g_strConnectionString)
+                    Dim dcAdd As New BrabeLioDataContext(g_strConnectionString)
                     Dim mt As New tMoneyType
                     mt.Descr = Me.txtDescr.Text
                     mt.dAmount = g_GetFieldDecimal(Me.txtdAmount.Value)
-                    dc2.tMoneyTypes.InsertOnSubmit(mt)
-                    dc2.SubmitChanges()
+                    dcAdd.tMoneyTypes.InsertOnSubmit(mt)
+                    dcAdd.SubmitChanges()
                     InitTable()
                 Else
                     ' The row is read from the grid again here. The grid is disabled during
@@ -107,14 +107,14 @@ Public Class frmMoneyType
                         If (dgvr IsNot Nothing) Then
                             Try
                                 Dim ID As Decimal = g_GetFieldDecimal(dgvr.Cells("ID").Value)
-                                Dim dc2 As New BrabeLioDataContext(g_strConnectionString)
-                                Dim mt2 = (From t In dc2.tMoneyTypes _
+                                Dim dcEdit As New BrabeLioDataContext(g_strConnectionString)
+                                Dim editMoneyType = (From t In dcEdit.tMoneyTypes _
                                            Where t.ID = ID _
                                            Select t).FirstOrDefault
-                                If mt2 IsNot Nothing Then
-                                    mt2.Descr = Me.txtDescr.Text
-                                    mt2.dAmount = g_GetFieldDecimal(Me.txtdAmount.Value)
-                                    dc2.SubmitChanges()
+                                If editMoneyType IsNot Nothing Then
+                                    editMoneyType.Descr = Me.txtDescr.Text
+                                    editMoneyType.dAmount = g_GetFieldDecimal(Me.txtdAmount.Value)
+                                    dcEdit.SubmitChanges()
                                     InitTable()
                                 End If
                             Catch ex As Exception
@@ -152,13 +152,13 @@ Public Class frmMoneyType
                     Try
                         If MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Are you sure you want to delete the selected Money Type?"), "Delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                             Dim ID As Decimal = g_GetFieldDecimal(dgvr.Cells("ID").Value)
-                            Dim dc2 As New BrabeLioDataContext(g_strConnectionString)
-                            Dim mt2 = (From t In dc2.tMoneyTypes _
+                            Dim dcDelete As New BrabeLioDataContext(g_strConnectionString)
+                            Dim delMoneyType = (From t In dcDelete.tMoneyTypes _
                                        Where t.ID = ID _
                                        Select t).FirstOrDefault
-                            If mt2 IsNot Nothing Then
-                                dc2.tMoneyTypes.DeleteOnSubmit(mt2)
-                                dc2.SubmitChanges()
+                            If delMoneyType IsNot Nothing Then
+                                dcDelete.tMoneyTypes.DeleteOnSubmit(delMoneyType)
+                                dcDelete.SubmitChanges()
                                 InitTable()
                             End If
                         End If
