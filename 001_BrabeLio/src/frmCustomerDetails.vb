@@ -7,7 +7,7 @@ Public Class frmCustomerDetails
 
     Private m_bInitControls As Boolean = False
 
-    Private m_wid As Decimal = Nothing
+    Private m_CustomerDiscountID As Decimal = Nothing
 
     'Language ID resources for the controls of this form:
     Private m_LanguageFormID As Decimal = Nothing
@@ -21,7 +21,7 @@ Public Class frmCustomerDetails
         _CustomerID = CustomerID
     End Sub
 
-    Private Sub frmFood_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmCustomerDetails_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sSQL As String = ""
 
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
@@ -39,7 +39,7 @@ Public Class frmCustomerDetails
         g_SetIcon(Me)
     End Sub
 
-    Private Sub txtDescr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsEmail.TextChanged
+    Private Sub txtsEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsEmail.TextChanged
         If (m_bInitControls = False) Then
             EnableControlsForEditMode(True)
         End If
@@ -105,22 +105,22 @@ Public Class frmCustomerDetails
     Private Sub btnCreatGiftCard_Click(sender As Object, e As EventArgs) Handles btnCreatGiftCard.Click
         Try
             If txtdPointsEarned.Value > 0 Then
-                Dim frmTblNo As New frmSelectGiftCardNumber("Select Gift Card Number")
-                frmTblNo.ShowDialog()
+                Dim frmGiftCardNo As New frmSelectGiftCardNumber("Select Gift Card Number")
+                frmGiftCardNo.ShowDialog()
 
-                If frmTblNo._OK AndAlso frmTblNo._Text.Trim.Length > 0 Then
+                If frmGiftCardNo._OK AndAlso frmGiftCardNo._Text.Trim.Length > 0 Then
                     Dim dbx As New BrabeLioDataContext(g_strConnectionString)
 
-                    Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmTblNo._Text.Trim.ToUpper Select t).FirstOrDefault
+                    Dim dbExistingGiftCard As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
 
-                    If db IsNot Nothing AndAlso db.ID > 0 Then
+                    If dbExistingGiftCard IsNot Nothing AndAlso dbExistingGiftCard.ID > 0 Then
                         MessageBox.Show("There is already a Gift Card with that number.", "Warning")
                     Else
                         Dim dbGiftCard As New tGiftCard
 
                         dbGiftCard.CustomerID = _CustomerID
                         dbGiftCard.dtDateIssued = Now
-                        dbGiftCard.sNo = frmTblNo._Text.Trim
+                        dbGiftCard.sNo = frmGiftCardNo._Text.Trim
                         dbGiftCard.IsValid = True
                         dbGiftCard.sPass = ""
 
@@ -151,22 +151,22 @@ Public Class frmCustomerDetails
     End Sub
     Private Sub btnNewGiftCard_Click(sender As Object, e As EventArgs) Handles btnNewGiftCard.Click
         Try
-            Dim frmTblNo As New frmSelectGiftCardNumber("Select Gift Card Number")
-            frmTblNo.ShowDialog()
+            Dim frmGiftCardNo As New frmSelectGiftCardNumber("Select Gift Card Number")
+            frmGiftCardNo.ShowDialog()
 
-            If frmTblNo._OK AndAlso frmTblNo._Text.Trim.Length > 0 Then
+            If frmGiftCardNo._OK AndAlso frmGiftCardNo._Text.Trim.Length > 0 Then
                 Dim dbx As New BrabeLioDataContext(g_strConnectionString)
 
-                Dim db As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmTblNo._Text.Trim.ToUpper Select t).FirstOrDefault
+                Dim dbExistingGiftCard As tGiftCard = (From t As tGiftCard In dbx.tGiftCards Where t.sNo.ToUpper = frmGiftCardNo._Text.Trim.ToUpper Select t).FirstOrDefault
 
-                If db IsNot Nothing AndAlso db.ID > 0 Then
+                If dbExistingGiftCard IsNot Nothing AndAlso dbExistingGiftCard.ID > 0 Then
                     MessageBox.Show("There is already a Gift Card with that number.", "Warning")
                 Else
                     Dim dbGiftCard As New tGiftCard
 
                     dbGiftCard.CustomerID = _CustomerID
                     dbGiftCard.dtDateIssued = Now
-                    dbGiftCard.sNo = frmTblNo._Text.Trim
+                    dbGiftCard.sNo = frmGiftCardNo._Text.Trim
                     dbGiftCard.IsValid = True
                     dbGiftCard.sPass = ""
 
@@ -249,7 +249,7 @@ Public Class frmCustomerDetails
                 txtsPassword.Text = g_GetFieldText(m_data._DataSet.Tables(0).Rows(0).Item("sPassword"), "")
                 txtCustomerDiscountID.Text = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("CustomerDiscountID"))
                 txtdPointsEarned.Text = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("dPointsEarned"))
-                m_wid = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("CustomerDiscountID"))
+                m_CustomerDiscountID = g_GetFieldDecimal(m_data._DataSet.Tables(0).Rows(0).Item("CustomerDiscountID"))
 
                 m_bInitControls = False
             Else

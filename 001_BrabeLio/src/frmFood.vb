@@ -23,7 +23,7 @@ Public Class frmFood
     Private m_clsDataManagerDiscount As clsManageData = Nothing
 
     Private m_bInitControls As Boolean = False
-    Private m_GotFocusVAT As Boolean = False
+    Private m_GotFocusFreeEvery As Boolean = False
     Private m_FoodItem As ucItemFood
     ''' <summary>
     ''' Kept parallel to cmbMetricID.Items; see FillCombo.
@@ -80,14 +80,14 @@ Public Class frmFood
     ''' LostFocus, so later clicks place the caret as usual.
     ''' </summary>
     Private Sub txtdFreeEvery_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdFreeEvery.Click
-        If m_GotFocusVAT = False Then
-            m_GotFocusVAT = True
+        If m_GotFocusFreeEvery = False Then
+            m_GotFocusFreeEvery = True
             txtdFreeEvery.Select(0, txtdFreeEvery.Text.Length)
         End If
     End Sub
 
     Private Sub txtdFreeEvery_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdFreeEvery.LostFocus
-        m_GotFocusVAT = False
+        m_GotFocusFreeEvery = False
     End Sub
 
     ''' <summary>
@@ -176,9 +176,9 @@ Public Class frmFood
                     ' iType 2 marks a multi-quantity food, and InitControls reads it back the same
                     ' way. Any other stored iType becomes 0 on save.
                     If chkIsMultiQuantity.Checked Then
-                        dc.iType = 2
+                        dc.iType = ucItemFood.enumFoodType.MultiQty
                     Else
-                        dc.iType = 0
+                        dc.iType = ucItemFood.enumFoodType.Simple
                     End If
                     .SubmitChanges()
 
@@ -325,12 +325,12 @@ Public Class frmFood
                 If r IsNot Nothing Then
                     ' Reads the hidden ID column added in PrepareDatasetMaterials. Removing that
                     ' column from the grid setup breaks this lookup.
-                    Dim kk As Decimal = CDec(r.Cells("ID").Value)
+                    Dim FoodLineID As Decimal = CDec(r.Cells("ID").Value)
                     Dim d As New BrabeLioDataContext(g_strConnectionString)
                     With d
                         Dim dc As tFood = (From t In .tFoods Where t.ID = _FoodID).FirstOrDefault
                         If dc IsNot Nothing Then
-                            Dim Line As tFoodLine = (From t In .tFoodLines Where t.ID = kk).FirstOrDefault
+                            Dim Line As tFoodLine = (From t In .tFoodLines Where t.ID = FoodLineID).FirstOrDefault
                             If Line IsNot Nothing Then
                                 ' This is a soft delete. The isDeleted = 0 filters here and in the
                                 ' add query make the material selectable again.
@@ -356,7 +356,7 @@ Public Class frmFood
 
     End Sub
 
-    Private Sub btnAddVariation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditVariation.Click
+    Private Sub btnEditVariation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditVariation.Click
         Try
 
             Dim VariationEditor As New frmFoodVariation(_FoodID, chkIsMultiQuantity.Checked)
@@ -826,14 +826,14 @@ Public Class frmFood
         _Descr = txtDescr.Text
         txtsNo.Text = g_GetFieldText(m_Data._DataSet.Tables(0).Rows(0).Item("sNo"), "")
         chkbActive.Checked = CBool(g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("bActive")))
-        chkIsMultiQuantity.Checked = CBool(g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iType")) = 2)
-        chkhasQtyAvailability.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("hasQtyAvailability")))
+        chkIsMultiQuantity.Checked = g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iType")) = ucItemFood.enumFoodType.MultiQty
+        chkhasQtyAvailability.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("hasQtyAvailability"))
         txtdFreeEvery.Value = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("dFreeEvery"))
         Dim MetricID As Decimal = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("MetricID"))
         Dim TaxTableID As Decimal = g_GetFieldDecimal(m_Data._DataSet.Tables(0).Rows(0).Item("TaxTableID"))
-        chkIsForWeb.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsForWeb")))
-        chkIsAvailable.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsAvailable")))
-        chkCanChangeMaterials.Checked = CBool(g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("CanChangeMaterials")))
+        chkIsForWeb.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsForWeb"))
+        chkIsAvailable.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("IsAvailable"))
+        chkCanChangeMaterials.Checked = g_GetFieldBoolean(m_Data._DataSet.Tables(0).Rows(0).Item("CanChangeMaterials"))
         cmbiFrontPageNo.Text = g_GetFieldInteger(m_Data._DataSet.Tables(0).Rows(0).Item("iFrontPageNo")).ToString
 
         Dim i As Integer

@@ -15,7 +15,7 @@ Public Class frmFoodGroup
         m_UserID = UserID
     End Sub
 
-    Private Sub frmFood_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFoodGroup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The form's language ID must be set before any _GetStringByControlID call in this form.
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType().FullName)
         g_cLanguage._ProcessForm(Me)
@@ -52,7 +52,7 @@ Public Class frmFoodGroup
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim bUpdateBundles As Boolean = False
+        Dim bActiveChanged As Boolean = False
         Try
             Dim dataContextObj As New BrabeLioDataContext(g_strConnectionString)
             Dim obj As tFoodGroup = _
@@ -64,13 +64,13 @@ Public Class frmFoodGroup
                 ' The dish order is renumbered only when the Active flag really changes. The
                 ' renumbering runs before the single SubmitChanges below, so the new description,
                 ' the flag and the new orders are all written together.
-                bUpdateBundles = Not obj.bActive = chkbActive.Checked
+                bActiveChanged = Not obj.bActive = chkbActive.Checked
 
                 obj.Descr = g_GetFieldText(txtDescr.Text, "")
                 obj.bActive = chkbActive.Checked
                 obj.IsDirty = True
 
-                If bUpdateBundles Then
+                If bActiveChanged Then
                     Try
                         Dim iCurColumn As Integer = -1
                         Dim iCurOrder As Integer
@@ -578,7 +578,7 @@ Public Class frmFoodGroup
 
                         If obj IsNot Nothing Then
                             Dim DestFoodID As Decimal = 0
-                            Dim NewVariationID As Decimal = 0
+                            Dim NewRowID As Decimal = 0
 
                             Dim frmFoodGroup As frmSelectFoodGroup = New frmSelectFoodGroup()
                             frmFoodGroup._ExcludeID = _FoodGroupID
@@ -626,7 +626,7 @@ Public Class frmFoodGroup
                                          "StationID, iPrepareMinutes" & _
                                          " FROM tFoodLine " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 3. CREATE FOOD VARIATION.
                                 ' *********************
@@ -635,7 +635,7 @@ Public Class frmFoodGroup
                                 sQuery = " SELECT Descr, " & DestFoodID.ToString & ",VariationID, dPrice, iPiece, dQty, '' " & _
                                          " FROM tFoodVariation " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 4. CREATE FOOD TRANSLATE.
                                 ' *********************
@@ -644,7 +644,7 @@ Public Class frmFoodGroup
                                 sQuery = " SELECT Descr, " & DestFoodID.ToString & ", LangCode, ShortDetail, LongDetail, 1 " & _
                                          " FROM tFoodWebLang " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 5. CREATE FOOD PICTURE.
                                 ' *********************
@@ -653,7 +653,7 @@ Public Class frmFoodGroup
                                 sQuery = " SELECT sName, " & DestFoodID.ToString & ", sData " & _
                                          " FROM tFoodPicture " & _
                                          "  WHERE FoodID = " & FromFoodID
-                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewVariationID)
+                                g_DoInsertRowWithSelect(sTable, sFields, sQuery, NewRowID)
 
                                 ' 6. CREATE TOPPINGS.
                                 ' *********************
@@ -923,12 +923,12 @@ Public Class frmFoodGroup
     ''' This returns 0 when the loaded food table has no rows.
     ''' </summary>
     Private Function Get_Max_iOrder() As Integer
-        Dim iDT As DataRow
+        Dim drFood As DataRow
         Get_Max_iOrder = 0
 
-        For Each iDT In m_DataFood._DataSet.Tables(0).Rows
-            If g_GetFieldDecimal(iDT.Item("iOrder")) > Get_Max_iOrder Then
-                Get_Max_iOrder = g_GetFieldDecimal(iDT.Item("iOrder"))
+        For Each drFood In m_DataFood._DataSet.Tables(0).Rows
+            If g_GetFieldDecimal(drFood.Item("iOrder")) > Get_Max_iOrder Then
+                Get_Max_iOrder = g_GetFieldDecimal(drFood.Item("iOrder"))
             End If
         Next
     End Function

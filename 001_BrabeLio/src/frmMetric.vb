@@ -19,7 +19,7 @@ Public Class frmMetric
         g_SetIcon(Me)
     End Sub
 
-    Private Sub grdPropertyType_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMetric.SelectionChanged
+    Private Sub grdMetric_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMetric.SelectionChanged
         txtDescr.Enabled = True
         btnDelete.Enabled = True
         If grdMetric.SelectedRows.Count > 0 Then
@@ -50,7 +50,7 @@ Public Class frmMetric
             ' units are ignored, and an edited unit is excluded so it can be saved under its
             ' own name.
             Dim res = (From t In dc.tMetrics Where _
-                                   (t.Descr.Trim.ToUpper = CType(txtDescr.Text, String).Trim.ToUpper) _
+                                   (t.Descr.Trim.ToUpper = txtDescr.Text.Trim.ToUpper) _
                                    AndAlso (t.IsDeleted = 0) AndAlso (m_bInsertMode OrElse t.ID <> m_SelectedID) Select t).FirstOrDefault
 
             If (res IsNot Nothing) Then 'is it already there?
@@ -58,24 +58,24 @@ Public Class frmMetric
                 ' A refused name reloads the selected unit's text and leaves edit mode.
                 btnCancel_Click(Me, Nothing)
             ElseIf m_bInsertMode Then
-                Dim dc1 As New BrabeLioDataContext(g_strConnectionString)
+                Dim dcAdd As New BrabeLioDataContext(g_strConnectionString)
                 Dim newItem As New tMetric
                 newItem.Descr = txtDescr.Text
                 newItem.IsDirty = True
-                dc1.tMetrics.InsertOnSubmit(newItem)
-                dc1.SubmitChanges()
+                dcAdd.tMetrics.InsertOnSubmit(newItem)
+                dcAdd.SubmitChanges()
                 InitTable()
             ElseIf grdMetric.SelectedRows.Count > 0 Then
                 Dim r As DataGridViewRow = grdMetric.SelectedRows(0)
                 If Not r Is Nothing Then
                     Try
                         Dim selectedID As Decimal = g_GetFieldDecimal(r.Cells("ID").Value)
-                        Dim dc2 As New BrabeLioDataContext(g_strConnectionString)
-                        Dim item As tMetric = (From t In dc2.tMetrics Where t.ID = selectedID Select t).FirstOrDefault
+                        Dim dcEdit As New BrabeLioDataContext(g_strConnectionString)
+                        Dim item As tMetric = (From t In dcEdit.tMetrics Where t.ID = selectedID Select t).FirstOrDefault
                         If item IsNot Nothing Then
-                            item.Descr = CType(txtDescr.Text, String)
+                            item.Descr = txtDescr.Text
                             item.IsDirty = True
-                            dc2.SubmitChanges()
+                            dcEdit.SubmitChanges()
                             InitTable()
                         End If
                     Catch ex As Exception
@@ -142,7 +142,7 @@ Public Class frmMetric
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         m_bInsertMode = False
         ' Cancel discards the typed text by reloading it from the selected row.
-        grdPropertyType_SelectionChanged(Me, Nothing)
+        grdMetric_SelectionChanged(Me, Nothing)
         EnableControlsForEditMode(False)
     End Sub
 
@@ -152,7 +152,7 @@ Public Class frmMetric
             ' to.
             If (m_SelectedID > 0) Then
                 Dim frm As New frmWebLang(m_SelectedID)
-                frm._DefaultDescr = CType(txtDescr.Text, String)
+                frm._DefaultDescr = txtDescr.Text
                 ' Together with the table name, this tells frmWebLang where the unit's
                 ' translations are stored and which column links them to tMetric.
                 frm._LinkField = "MetricID"

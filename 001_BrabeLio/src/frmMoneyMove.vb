@@ -12,7 +12,7 @@ Public Class frmMoneyMove
     Private m_clsDataManagerMoneyMove As clsManageData = Nothing
     Private m_LanguageFormID As Decimal = 0
 
-    Private Sub frmArea_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMoneyMove_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The day is read once, when the form loads. Both lists and new adjustments keep this
         ' value even if the form stays open past a day change. CreateOrder reads the day again for
         ' each refund.
@@ -30,32 +30,32 @@ Public Class frmMoneyMove
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         'nadi order
-        Dim frm As New frmSelectOrder
-        frm.ShowDialog()
+        Dim frmSelOrder As New frmSelectOrder
+        frmSelOrder.ShowDialog()
 
         ' Each step of the chain must be confirmed; cancelling any dialog stops the chain and
         ' nothing is written.
-        If frm._OK = True AndAlso frm._OrderID > 0 Then
+        If frmSelOrder._OK = True AndAlso frmSelOrder._OrderID > 0 Then
 
             'Nadi koje stvari je kunde uzeo
-            Dim frm2 As New frmSelectOrderDetail
-            frm2._OrderID = frm._OrderID
-            frm2.ShowDialog()
+            Dim frmSelOrderDetail As New frmSelectOrderDetail
+            frmSelOrderDetail._OrderID = frmSelOrder._OrderID
+            frmSelOrderDetail.ShowDialog()
             ' A refund needs at least one selected line and a positive total.
-            If frm2._OK = True AndAlso frm2._OrderLineIDList.Length > 0 AndAlso frm2._Total > 0 Then
+            If frmSelOrderDetail._OK = True AndAlso frmSelOrderDetail._OrderLineIDList.Length > 0 AndAlso frmSelOrderDetail._Total > 0 Then
 
                 'izbor tipa isplate
-                Dim frm3 As New frmSelectPaymentTypeNew
-                frm3.ShowDialog()
-                If frm3._OK = True Then
+                Dim frmSelPaymentType As New frmSelectPaymentTypeNew
+                frmSelPaymentType.ShowDialog()
+                If frmSelPaymentType._OK = True Then
 
                     'selektiraj user-a 
-                    Dim frm4 As New frmSelectUser
-                    frm4.ShowDialog()
-                    If frm4._OK = True Then
+                    Dim frmSelUser As New frmSelectUser
+                    frmSelUser.ShowDialog()
+                    If frmSelUser._OK = True Then
 
                         'Sad treba napraviti novu narudžbu s kopiranim linijama te se dodaje jedan moneymove (uplata) tipa refund (povrat)
-                        CreateOrder(frm._OrderID, frm2._DataSelected, frm4._UserID, frm3._iType)
+                        CreateOrder(frmSelOrder._OrderID, frmSelOrderDetail._DataSelected, frmSelUser._UserID, frmSelPaymentType._iType)
                         Call InitTableRefund()
                     End If
                 End If
@@ -95,15 +95,15 @@ Public Class frmMoneyMove
         'Unesi isplatu je li to placanje sa sankom ili inventurni manjak.... te dodaj username na kojeg se treba potpisati licno
         'Nadi koje je to dobavljac na koje ide placanje tj tip sanka
 
-        Dim frm3 As New frmMoneyMoveStandAlone
-        frm3.ShowDialog()
-        If frm3._OK = True Then
-            Dim frm4 As New frmSelectUser
-            frm4.ShowDialog()
-            If frm4._OK = True Then
+        Dim frmAdjustment As New frmMoneyMoveStandAlone
+        frmAdjustment.ShowDialog()
+        If frmAdjustment._OK = True Then
+            Dim frmSelUser As New frmSelectUser
+            frmSelUser.ShowDialog()
+            If frmSelUser._OK = True Then
                 ' The adjustment is saved under the order day held by this form, so it shows up in
                 ' the current list.
-                CreateAdjustment(frm3._PersonSupplierID, frm3._sNote, frm3._dAmount, frm4._UserID)
+                CreateAdjustment(frmAdjustment._PersonSupplierID, frmAdjustment._sNote, frmAdjustment._dAmount, frmSelUser._UserID)
                 Call InitTableMoneyMove()
             End If
         End If
@@ -279,9 +279,9 @@ Public Class frmMoneyMove
 
             ' The refund copies customer and order type from the source order. If that order is
             ' gone, nothing is written and False is returned.
-            Dim ow As tOrder = (From t In db.tOrders Where t.ID = OrderID).FirstOrDefault()
+            Dim oSourceOrder As tOrder = (From t In db.tOrders Where t.ID = OrderID).FirstOrDefault()
 
-            If Not ow Is Nothing Then
+            If Not oSourceOrder Is Nothing Then
                 'napravi order
                 o = New tOrder
                 o.sComments = ""
@@ -293,14 +293,14 @@ Public Class frmMoneyMove
                 If o.OrderDateNo > 0 Then
 
                     o.OrderNo = g_GetNextOrderNo()
-                    o.CustomerContactID = ow.CustomerContactID
+                    o.CustomerContactID = oSourceOrder.CustomerContactID
                     o.dDiscount = 0
                     o.IsPaid = True 'ok
                     o.sComments = ""
                     ' InitTableRefund lists only orders with iOrderMode = 1, so this value is what
                     ' makes the new order appear there.
                     o.iOrderMode = 1 'refund
-                    o.OrderTypeID = ow.OrderTypeID
+                    o.OrderTypeID = oSourceOrder.OrderTypeID
                     db.tOrders.InsertOnSubmit(o)
                     ' The order is saved before its lines so that o.ID is set for ol.OrderID.
                     db.SubmitChanges()
@@ -319,31 +319,31 @@ Public Class frmMoneyMove
                     Dim dTotalInclVAT As Decimal = 0
                     Dim dTotalExclVAT As Decimal = 0
                     Dim dTotalVAT As Decimal = 0
-                    Dim x As System.Data.DataRow
+                    Dim drLine As System.Data.DataRow
                     Dim enRows As IEnumerator
                     Dim enVAT As List(Of tOLVAT).Enumerator
 
                     enRows = SelectedData._DataSet.Tables(0).Rows.GetEnumerator
                     While enRows.MoveNext
                         lstVAT = Nothing
-                        x = enRows.Current
+                        drLine = enRows.Current
 
                         ol = New tOrderLine
 
-                        ol.dPiece = g_GetFieldDecimal(x("dPiece"))
+                        ol.dPiece = g_GetFieldDecimal(drLine("dPiece"))
                         If g_iPostCodeCountry = enumPostCodeCountry.USA Then
-                            ol.dTotal = g_GetFieldDecimal(x("dTotal"))
+                            ol.dTotal = g_GetFieldDecimal(drLine("dTotal"))
                             ol.dVAT = 0
 
-                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(x("TaxTableID")))
+                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(drLine("TaxTableID")))
                             ' dPrice is the line total without tax. For example, dTotal 10.80 with
                             ' dVAT 0.80 gives dPrice 10.00.
                             ol.dPrice = ol.dTotal - ol.dVAT
                         Else
-                            ol.dTotal = g_GetFieldDecimal(x("dTotal"))
+                            ol.dTotal = g_GetFieldDecimal(drLine("dTotal"))
                             ol.dVAT = 0
 
-                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(x("TaxTableID")))
+                            lstVAT = g_TaxTable_Array._GetCreateVATRowsFromTotal(ol.dTotal, ol.dVAT, g_GetFieldDecimal(drLine("TaxTableID")))
                             ol.dPrice = ol.dTotal - ol.dVAT
                         End If
 
@@ -351,12 +351,12 @@ Public Class frmMoneyMove
                         dTotalExclVAT += ol.dPrice
                         dTotalInclVAT += ol.dTotal
 
-                        ol.dItemPrice = g_GetFieldDecimal(x("dItemPrice"))
-                        ol.FoodID = g_GetFieldDecimal(x("FoodID"))
+                        ol.dItemPrice = g_GetFieldDecimal(drLine("dItemPrice"))
+                        ol.FoodID = g_GetFieldDecimal(drLine("FoodID"))
                         ol.iOrder = iOrder
                         ol.iPartNo = 0
                         ol.IsFixedPrice = True
-                        ol.IsMultiQty = g_GetFieldBoolean(x("IsMultiQty"))
+                        ol.IsMultiQty = g_GetFieldBoolean(drLine("IsMultiQty"))
                         ol.sNote = ""
                         ol.OrderID = o.ID
                         db.tOrderLines.InsertOnSubmit(ol)
@@ -438,7 +438,7 @@ Public Class frmMoneyMove
 
             newMoveDetail = New tMoneyMoveDetail
             newMoveDetail.MoneyMoveID = newMove.ID
-            newMoveDetail.iType = 0
+            newMoveDetail.iType = enumPaymentType.Cash
             newMoveDetail.dAmount = dAmount
             newMoveDetail.dChange = 0
             newMoveDetail.sCreditCardNo = ""

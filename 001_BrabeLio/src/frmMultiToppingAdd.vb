@@ -32,7 +32,7 @@ Public Class frmMultiToppingAdd
         Me.InitializeComponent()
         _dFoodGroupID = dFoodGroupID
     End Sub
-    Private Sub frmTopping_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMultiToppingAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName([GetType]().FullName)
         MainModule.g_cLanguage._ProcessForm(Me)
@@ -137,7 +137,7 @@ Public Class frmMultiToppingAdd
                     sf.ShowDialog()
 
                     If sf._OK Then
-                        r.Cells("dPrice").Value = CType(sf._Price, Decimal)
+                        r.Cells("dPrice").Value = sf._Price
                         Me.grdToppingVariation.Refresh()
                     End If
                     ' Deselecting raises SelectionChanged again. The flag makes that event only
@@ -172,13 +172,13 @@ Public Class frmMultiToppingAdd
             Dim dc As New BrabeLioDataContext(g_strConnectionString)
             ' The query is deferred and runs when the loop enumerates it. Deleted foods are
             ' excluded.
-            Dim foodIDs = (From t In dc.tFoods Where t.FoodGroupID = Me._dFoodGroupID AndAlso t.IsDeleted = False
+            Dim foods = (From t In dc.tFoods Where t.FoodGroupID = Me._dFoodGroupID AndAlso t.IsDeleted = False
                          Select t)
 
-            If foodIDs Is Nothing Then Exit Sub
+            If foods Is Nothing Then Exit Sub
 
             Dim oTopping As tTopping
-            For Each food In foodIDs
+            For Each food In foods
                 ' An existing (not deleted) topping with the same material on this food is updated,
                 ' including its metric, rather than duplicated.
                 oTopping = (From t In dc.tToppings _
@@ -233,7 +233,7 @@ Public Class frmMultiToppingAdd
 
                 Dim r As DataGridViewRow
                 For Each r In Me.grdToppingVariation.Rows
-                    r.Cells("dPrice").Value = CType(sf._Price, Decimal)
+                    r.Cells("dPrice").Value = sf._Price
                 Next
                 Me.grdToppingVariation.Refresh()
                 Me.m_bInitControls = False
