@@ -41,7 +41,7 @@ Public Class frmOrderTypeForceField
         FillCombo()
     End Sub
 
-    Private Sub frmSelectMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmOrderTypeForceField_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sStr As String = ""
         FixPosition()
         g_cLanguage._ProcessForm(Me)

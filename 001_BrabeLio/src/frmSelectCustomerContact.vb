@@ -23,7 +23,7 @@ Public Class frmSelectCustomerContact
     Public _ptStartingPoint As New Point
     Public _currDataRow As DataRow
     Private m_LanguageFormID As Decimal = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
-    Private Sub frmSelectIncomeCall_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectCustomerContact_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim nScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
         Dim nScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         ' Centres the form horizontally on the starting point and puts that point 80% of the way

@@ -77,7 +77,7 @@ Public Class frmSelectDeliveryFee
     ''' Clicking outside the form, or pressing Cancel, ends here: nothing is chosen and focus
     ''' returns to the main window.
     ''' </summary>
-    Private Sub frmStatementLineEdit_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmSelectDeliveryFee_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
         _OK = False
         g_MessageProcessor._PocessMessage(clsMessageProcessor.enumType.Focus_MainWindow, Nothing, Nothing, Nothing, Nothing)
         Me.Close()
@@ -224,6 +224,6 @@ Public Class frmSelectDeliveryFee
     End Sub
 #End Region
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        frmStatementLineEdit_Deactivate(sender, Nothing)
+        frmSelectDeliveryFee_Deactivate(sender, Nothing)
     End Sub
 End Class

@@ -30,7 +30,7 @@ Public Class frmSelectFood
         Me._BundleID = BundleID
     End Sub
 
-    Private Sub frmBundleDetail_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectFood_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         InitTableFoodBundleDetail()
 
         'Getting forms ID from constant or other solution.

@@ -15,7 +15,7 @@ Public Class frmSelectGiftCard
         Me._CustomerID = CustomerID
     End Sub
 
-    Private Sub frmBundleDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectGiftCard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitTable()
 
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)

@@ -12,7 +12,7 @@ Public Class frmSelectGiftCardNumber
         Me.Text = sTitle
     End Sub
 
-    Private Sub frmSelectMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectGiftCardNumber_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FixPosition()
         g_SetIcon(Me)
     End Sub

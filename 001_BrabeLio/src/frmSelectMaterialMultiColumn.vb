@@ -32,7 +32,7 @@ Public Class frmSelectMaterialMultiColumn
     End Sub
 
 #Region "Form Events"
-    Private Sub frmSelectMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectMaterialMultiColumn_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim SQLstring As String
         Dim xWhereExpr As String = ""
 

@@ -15,7 +15,7 @@ Public Class frmSelectOrderDay
    End Sub
 
 #Region "Form Handlers"
-    Private Sub frmVariation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectOrderDay_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
         g_cLanguage._ProcessForm(Me)
 

@@ -23,7 +23,7 @@ Public Class frmSelectOrderDetail
     Private m_bRecomputeTotal As Boolean = False
 
     '-------------------------------------------------------------------------
-    Private Sub frmSelectOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectOrderDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         InitTable()
         g_SetIcon(Me)
     End Sub

@@ -56,7 +56,7 @@ Public Class frmSelectOrderStatus
         m_PosCursor = pos
     End Sub
 
-    Private Sub frmSelectVariation_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSelectOrderStatus_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 

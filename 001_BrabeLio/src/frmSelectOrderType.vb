@@ -49,7 +49,7 @@ Public Class frmSelectOrderType
         Public _ListOfIDs As String = ""
     End Class
 
-    Private Sub frmSelectOrderStatus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectOrderType_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
         g_cLanguage._ProcessForm(Me)
         FixPosition(m_PosCursor)

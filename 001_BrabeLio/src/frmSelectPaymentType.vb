@@ -32,14 +32,14 @@ Public Class frmSelectPaymentType
         _Children = New List(Of ucItemFood)
         m_PosCursor = pos
     End Sub
-    Private Sub frmSelectPaymentMethod_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSelectPaymentType_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
     ''' <summary>
     ''' The layout values must be set before LoadTables, because _AddItem sizes and places the items
     ''' from them.
     ''' </summary>
-    Private Sub frmSelectOrderStatus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectPaymentType_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strCreditCardFee As String = "0.0"
         m_Height = Me.Height
         _StartingSizeCildren.Height = Me.btnCancel.Height
@@ -62,7 +62,7 @@ Public Class frmSelectPaymentType
         g_SetIcon(Me)
 
     End Sub
-    Private Sub frmSelectOrderStatus_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
+    Private Sub frmSelectPaymentType_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
 
     End Sub
     Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -14,7 +14,7 @@ Public Class frmSelectPersonSupplier
     Public _sName As String = ""
 
 
-    Private Sub frmPersonSupplier_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectPersonSupplier_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitTable()
         g_SetIcon(Me)
     End Sub

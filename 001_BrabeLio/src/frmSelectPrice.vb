@@ -62,7 +62,7 @@ Public Class frmSelectPrice
         End If
     End Sub
 
-    Private Sub frmSelectMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectPrice_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ItemDescr As String = ""
         FixPosition()
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)

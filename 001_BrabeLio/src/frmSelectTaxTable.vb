@@ -9,7 +9,7 @@ Public Class frmSelectTaxTable
     Private m_TaxTableArray As New List(Of Decimal?)
     Private m_LanguageFormID As Decimal = 0
 
-    Private Sub frmVariation_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectTaxTable_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
         g_cLanguage._ProcessForm(Me)
         FillCombo()

@@ -24,7 +24,7 @@ Public Class frmSelectToppingMultiColumn
         m_FoodID = FoodID
         m_VariationID = VariationID
     End Sub
-    Private Sub frmSelectTopping_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectToppingMultiColumn_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim sSQL As String = ""
         Dim sForceQuestionFilter As String = ""
         Dim sPriceFilter As String = ""

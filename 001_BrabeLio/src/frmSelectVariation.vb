@@ -48,7 +48,7 @@ Public Class frmSelectVariation
 
   End Sub
 
-  Private Sub frmStatementLineEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+  Private Sub frmSelectVariation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     ' This is the height before any items are added, used as the base when the form grows.
     m_Height = Me.Height
     ' _ChildButtonHeight must be set before showing. At 0 the items have zero height.

@@ -39,7 +39,7 @@ Public Class frmSelectWebStore
 
     End Sub
 
-    Private Sub frmSelectOrderStatus_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmSelectWebStore_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
 

@@ -8,7 +8,7 @@ Public Class frmSetupWebStore
     Private Shared sh_dDownloading As Boolean = False
 
 #Region "Form Load - UnLoad"
-    Private Sub frmSetup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSetupWebStore_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sTmpString As String = ""
         m_InitControls = True
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)

@@ -26,7 +26,7 @@ Public Class frmTable
     ''' </summary>
     Dim m_decLastNewID As Decimal = -1
 
-    Private Sub frmTableArea_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTable_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType().FullName)
         g_cLanguage._ProcessForm(Me)
 

@@ -25,7 +25,7 @@ Public Class frmTableDetail
     Public _OK As Boolean = False
     Dim m_LanguageFormID As Decimal = CDec(Nothing)
 
-    Private Sub frmSelectMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTableDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sSQL As String = ""
 
 

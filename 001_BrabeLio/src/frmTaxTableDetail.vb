@@ -40,7 +40,7 @@ Public Class frmTaxTableDetail
 
     End Sub
     '-------------------------------------------------------------------------------------------------------
-    Private Sub frmSelectMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTaxTableDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim strError As String = ""
 

@@ -13,7 +13,7 @@ Public Class frmToppingVariationWiz2
 
     Private m_LanguageFormID As Decimal = 0
 
-    Private Sub frmCrossCheckToppingVariation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmToppingVariationWiz2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' --- NEW LANGUAGE SYSTEM CHANGES ----
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType().FullName)
         g_cLanguage._ProcessForm(Me)
