@@ -140,7 +140,7 @@ Public Class frmPersonSupplier
     End Sub
 
 
-    Private Sub txtDescr_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtsName.TextChanged
+    Private Sub txtsName_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtsName.TextChanged
         If (Not m_bInitControls) Then
             EnableControlsForEditMode(True)
         End If
@@ -151,7 +151,7 @@ Public Class frmPersonSupplier
     ''' Upper-cases the text once its trimmed length reaches one, which capitalises the first
     ''' letter. The caret is then put back after it.
     ''' </summary>
-    Private Sub txtsPersonSupplierName_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtsName.KeyUp
+    Private Sub txtsName_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtsName.KeyUp
         If txtsName.Text.Trim.Length > 0 Then
 
             If (txtsName.Text.Trim.Length = 1) Then
@@ -178,7 +178,7 @@ Public Class frmPersonSupplier
             e.Handled = True
             Me.txtsName.Text &= e.KeyChar.ToString.ToUpper
             Me.txtsName.SelectionStart = i + 1
-            txtsPersonSupplierName_KeyUp(Me, Nothing)
+            txtsName_KeyUp(Me, Nothing)
         End If
     End Sub
 

@@ -69,7 +69,7 @@ Public Class frmSelectCustomerContact
         _ID = -1
         Me.Close()
     End Sub
-    Private Sub ucPhoneList__IncomeCall_Click(ByVal CustContactItem As ucItemCustomerContact) Handles ucCustContact._CustomerContact_Click
+    Private Sub ucCustContact__CustomerContact_Click(ByVal CustContactItem As ucItemCustomerContact) Handles ucCustContact._CustomerContact_Click
         ' While in set-default mode, a click changes the default instead of returning the contact.
         If m_SetDefaultMode Then
             Try

@@ -40,7 +40,7 @@ Public Class frmSelectGiftCardNumber
         End If
     End Sub
 
-    Private Sub txtdPrice_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDescr.LostFocus
+    Private Sub txtDescr_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDescr.LostFocus
         m_GotFocus = False
     End Sub
 

@@ -74,7 +74,7 @@ Public Class frmSelectNumber
         End If
     End Sub
 
-    Private Sub txtdVAT_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFoodNo.LostFocus
+    Private Sub txtFoodNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFoodNo.LostFocus
         Me.m_GotFocus = False
     End Sub
 

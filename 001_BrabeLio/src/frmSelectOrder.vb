@@ -45,7 +45,7 @@ Public Class frmSelectOrder
 
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' _OK is not touched here, so the caller sees False.
         Me.Close()
 

@@ -263,7 +263,7 @@ Public Class frmSelectOrderDetail
     End Sub
 
     '-------------------------------------------------------------------------
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
     '-------------------------------------------------------------------------

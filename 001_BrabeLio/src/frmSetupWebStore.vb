@@ -155,13 +155,13 @@ Public Class frmSetupWebStore
         End If
     End Sub
 
-    Private Sub dtWebPageOpenTime_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageOpenTimeOwn.ValueChanged
+    Private Sub dtWebPageOpenTimeOwn_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageOpenTimeOwn.ValueChanged
         If Not m_InitControls Then
             g_DBParameter.SetDBParameter("WebPageOpenTimeOwn", dtWebPageOpenTimeOwn.Value.ToString("HH:mm"), False, False)
         End If
     End Sub
 
-    Private Sub dtWebPageCloseTime_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageCloseTimeOwn.ValueChanged
+    Private Sub dtWebPageCloseTimeOwn_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageCloseTimeOwn.ValueChanged
         If Not m_InitControls Then
             g_DBParameter.SetDBParameter("WebPageCloseTimeOwn", dtWebPageCloseTimeOwn.Value.ToString("HH:mm"), False, False)
         End If

@@ -95,7 +95,7 @@ Public Class frmTable
         grdTableArea.Rows(e.RowIndex).Height = 40
     End Sub
 
-    Private Sub grdTableAreaDetail_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTable.RowsAdded
+    Private Sub grdTable_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTable.RowsAdded
         grdTable.Rows(e.RowIndex).Height = 40
     End Sub
 

@@ -140,7 +140,7 @@ Public Class frmTaxType
             EnableControlsForEditMode(True)
         End If
     End Sub
-    Private Sub txtsTaxTypeName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDescr.KeyUp
+    Private Sub txtDescr_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDescr.KeyUp
         '--if first letter is small letter convert to CAPITAL
         If txtDescr.Text.Trim.Length > 0 Then
             ' Only a single-character entry is upper-cased, so "a" becomes "A" and later letters
@@ -169,14 +169,14 @@ Public Class frmTaxType
                         '------set cursor to end ------
                         txtDescr.SelectionStart = iPhoneLen + 1
                         '--- call key up
-                        txtsTaxTypeName_KeyUp(Me, Nothing)
+                        txtDescr_KeyUp(Me, Nothing)
                     End If
                 End If
             End If
         End If
     End Sub
 
-    Private Sub txtFee_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdValue.TextChanged
+    Private Sub txtdValue_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdValue.TextChanged
         If Not m_bInitControls Then
             EnableControlsForEditMode(True)
         End If

@@ -90,7 +90,7 @@ Public Class frmToppingVariationWiz3
         grdMaterial.Refresh()
     End Sub
 
-    Private Sub btnPassTheValues_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPassThePrices.Click
+    Private Sub btnPassThePrices_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPassThePrices.Click
         ' With All Prices checked every row of the other grid is copied; otherwise only its
         ' selected rows. Other rows whose ID is absent from grdMaterial are ignored.
         If chkAllPrices.Checked Then

@@ -192,7 +192,7 @@ Public Class frmUser
 
     End Sub
 
-    Private Sub txtDescr_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserName.TextChanged
+    Private Sub txtUserName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserName.TextChanged
         If m_bInitControls Then Exit Sub
         EnableControlsForEditMode(True)
     End Sub
