@@ -332,7 +332,7 @@ Public Class frmPayment
     End Sub
     Private Sub btnApproveGiftCard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApproveGiftCard.Click
         Dim dRow As DataRow = g_GetRow(m_DataGiftCardAll._DataSet, m_GiftCardID, "ID")
-        Dim dRow2 As DataRow = g_GetRow(m_DataGiftCard._DataSet, m_GiftCardID, "ID")
+        Dim dRowCustomerCard As DataRow = g_GetRow(m_DataGiftCard._DataSet, m_GiftCardID, "ID")
         If dRow IsNot Nothing Then
             AddMoneyMove(mainModule.enumPaymentType.GiftCard, txtAmountToChargeGiftCard.Value, 0, "", m_GiftCardID)
             ' The balances in both in-memory tables are lowered so that a second charge on the
@@ -341,8 +341,8 @@ Public Class frmPayment
             ' CreateAllMoneyMove.
             dRow("Money") -= txtAmountToChargeGiftCard.Value
             m_DataGiftCardAll._DataSet.AcceptChanges()
-            If dRow2 IsNot Nothing Then
-                dRow2("Money") -= txtAmountToChargeGiftCard.Value
+            If dRowCustomerCard IsNot Nothing Then
+                dRowCustomerCard("Money") -= txtAmountToChargeGiftCard.Value
                 m_DataGiftCard._DataSet.AcceptChanges()
             End If
         End If
@@ -350,8 +350,8 @@ Public Class frmPayment
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         ' Card charges already taken are not reversed here, so the cashier is warned once if the
         ' list holds any.
-        For Each tmp As clsPaymentItem In m_ArrayMove
-            If tmp._iType = mainModule.enumPaymentType.CreditCard OrElse tmp._iType = mainModule.enumPaymentType.DebitCard Then
+        For Each cPayment As clsPaymentItem In m_ArrayMove
+            If cPayment._iType = mainModule.enumPaymentType.CreditCard OrElse cPayment._iType = mainModule.enumPaymentType.DebitCard Then
                 MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Attention!!!!!  There were some Credit/Debit Card transactions that need to be refunded."), "Attention")
                 Exit For
             End If
@@ -374,10 +374,10 @@ Public Class frmPayment
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If m_btxtCash = True Then
             Try
-                Dim dNewChange As Decimal = Decimal.Parse(m_txtCash_Text)
-                If txtChange.Value <> (dNewChange - txtRemainAmount.Value) Then
-                    If (dNewChange > txtRemainAmount.Value) Then
-                        txtChange.Value = dNewChange - txtRemainAmount.Value
+                Dim dCash As Decimal = Decimal.Parse(m_txtCash_Text)
+                If txtChange.Value <> (dCash - txtRemainAmount.Value) Then
+                    If (dCash > txtRemainAmount.Value) Then
+                        txtChange.Value = dCash - txtRemainAmount.Value
                     Else
                         txtChange.Value = 0
                     End If
@@ -458,11 +458,11 @@ Public Class frmPayment
         Return bReturn
     End Function
     Private Sub AddMoneyMove(ByVal iType As mainModule.enumPaymentType, ByVal dAmount As Decimal, ByVal dChange As Decimal, ByVal sCrdtNo As String, ByVal GiftCardID As Decimal?)
-        Dim cClass As clsPaymentItem = Nothing
+        Dim cPayment As clsPaymentItem = Nothing
 
-        If cClass Is Nothing Then
-            cClass = New clsPaymentItem(iType, dAmount, dChange, sCrdtNo, GiftCardID)
-            m_ArrayMove.Add(cClass)
+        If cPayment Is Nothing Then
+            cPayment = New clsPaymentItem(iType, dAmount, dChange, sCrdtNo, GiftCardID)
+            m_ArrayMove.Add(cPayment)
         End If
         ' A payment that covers the rest of the balance completes the sale: everything in
         ' m_ArrayMove is written and the form closes. Only cash can go over, and its change is
@@ -491,23 +491,23 @@ Public Class frmPayment
             ' The header is saved on its own first so the database assigns dbMoneyMove.ID, which
             ' every detail row below needs as its MoneyMoveID.
             dbData.SubmitChanges()
-            For Each cClass As clsPaymentItem In m_ArrayMove
+            For Each cPayment As clsPaymentItem In m_ArrayMove
                 dbMoneyMoveDetail = New tMoneyMoveDetail
                 dbMoneyMoveDetail.MoneyMoveID = dbMoneyMove.ID
-                dbMoneyMoveDetail.iType = cClass._iType
-                dbMoneyMoveDetail.dAmount = cClass._dAmount
-                dbMoneyMoveDetail.dChange = cClass._dChange
-                dbMoneyMoveDetail.sCreditCardNo = cClass._sCrdtNo
-                dbMoneyMoveDetail.GiftCardID = cClass._GiftCardID
+                dbMoneyMoveDetail.iType = cPayment._iType
+                dbMoneyMoveDetail.dAmount = cPayment._dAmount
+                dbMoneyMoveDetail.dChange = cPayment._dChange
+                dbMoneyMoveDetail.sCreditCardNo = cPayment._sCrdtNo
+                dbMoneyMoveDetail.GiftCardID = cPayment._GiftCardID
                 dbMoneyMoveDetail.dFactor = 1
                 dbData.tMoneyMoveDetails.InsertOnSubmit(dbMoneyMoveDetail)
-                If cClass._iType = mainModule.enumPaymentType.GiftCard Then
-                    dAmount = cClass._dAmount
+                If cPayment._iType = mainModule.enumPaymentType.GiftCard Then
+                    dAmount = cPayment._dAmount
                     ' A card's balance is spread over several detail rows, and the charge is taken
                     ' from the oldest rows first. Example: rows of 10.00 and 30.00 with a charge
                     ' of 25.00: the first row drops to 0, leaving 15.00 to take, and the second
                     ' drops to 15.00.
-                    For Each dbGiftCardDetail As tGiftCardDetail In (From t In dbData.tGiftCardDetails Where t.GiftCardID = cClass._GiftCardID AndAlso t.dCurrentAmount > 0 Order By t.dtDateIssued Select t)
+                    For Each dbGiftCardDetail As tGiftCardDetail In (From t In dbData.tGiftCardDetails Where t.GiftCardID = cPayment._GiftCardID AndAlso t.dCurrentAmount > 0 Order By t.dtDateIssued Select t)
                         If (dbGiftCardDetail.dCurrentAmount > dAmount) Then
                             dbGiftCardDetail.dCurrentAmount -= dAmount
                             dAmount = 0
@@ -519,11 +519,11 @@ Public Class frmPayment
                     Next
                     ' dTotal ends as the order total minus everything paid by gift card, so
                     ' gift-card spending earns no points.
-                    dTotal -= cClass._dAmount
-                ElseIf cClass._iType = mainModule.enumPaymentType.Cash Then
+                    dTotal -= cPayment._dAmount
+                ElseIf cPayment._iType = mainModule.enumPaymentType.Cash Then
                     ' This adds the cash received, not the cash net of change. Change is kept
                     ' separately in dChange.
-                    _CashTransaction += cClass._dAmount
+                    _CashTransaction += cPayment._dAmount
                 End If
             Next
 
