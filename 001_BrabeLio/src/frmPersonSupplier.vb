@@ -75,13 +75,13 @@ Public Class frmPersonSupplier
             ' Names are compared trimmed and upper-cased, and deleted rows are ignored. The
             ' current row is excluded, so renaming a supplier to its own name is allowed. In
             ' insert mode the ID is 0, so every active row is checked.
-            Dim cat = (From t As tPersonSupplier In db.tPersonSuppliers
+            Dim ExistingSupplier = (From t As tPersonSupplier In db.tPersonSuppliers
                       Where t.sName.Trim.ToUpper = txtsName.Text.Trim.ToUpper _
                       And t.IsDeleted = 0 _
                       And t.ID <> m_SelectedID _
                       Select t).FirstOrDefault
 
-            If cat IsNot Nothing Then
+            If ExistingSupplier IsNot Nothing Then
                 MsgBox("Supplier Already Exists in Database")
                 ' Discards the typed name and restores the selected row's name.
                 btnCancel_Click(Me, Nothing)

@@ -113,8 +113,8 @@ Public Class frmPostCode
             Dim SelectedID As Decimal = m_SelectedID
             If m_bInsertMode Then SelectedID = 0
             Dim db As New BrabeLioDataContext(g_strConnectionString)
-            Dim dp As tPostCode = (From t In db.tPostCodes Where t.Descr = sDescr AndAlso Not t.IsDeleted AndAlso t.ID <> SelectedID Select t).FirstOrDefault
-            If dp IsNot Nothing Then
+            Dim oExisting As tPostCode = (From t In db.tPostCodes Where t.Descr = sDescr AndAlso Not t.IsDeleted AndAlso t.ID <> SelectedID Select t).FirstOrDefault
+            If oExisting IsNot Nothing Then
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Postcode Already Exists in Database."), MsgBoxStyle.OkOnly)
                 btnCancel_Click(Me, Nothing)
                 Exit Sub
