@@ -170,34 +170,34 @@ Public Class frmSelectDeliveryFee
     ''' needs at least 187.2 plus m_Height.
     ''' </summary>
     Public Function _AddItem(ByVal Amount As Decimal, ByVal sDescr As String) As ucItemDeliveryFee
-        Dim ucItemMatrial As ucItemDeliveryFee = Nothing
+        Dim ucItem As ucItemDeliveryFee = Nothing
         Try
             Dim iCount As Integer = _Count
 
-            ucItemMatrial = New ucItemDeliveryFee
-            ucItemMatrial._TabIndex = iCount + 1 'Set TabIndex First
-            ucItemMatrial._Amount = Amount
-            ucItemMatrial._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
-            ucItemMatrial._Location = New Point(_StartingPositionChildren.X, CInt(_StartingPositionChildren.Y + iCount * (_StartingSizeCildren.Height * 1.2)))
+            ucItem = New ucItemDeliveryFee
+            ucItem._TabIndex = iCount + 1 'Set TabIndex First
+            ucItem._Amount = Amount
+            ucItem._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
+            ucItem._Location = New Point(_StartingPositionChildren.X, CInt(_StartingPositionChildren.Y + iCount * (_StartingSizeCildren.Height * 1.2)))
 
             If Height < CInt(iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height Then
                 Height = CInt((iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height)
             End If
 
-            ucItemMatrial._Descr = sDescr
-            ucItemMatrial.Font = New Font(btnCancel.Font.FontFamily, btnCancel.Font.Size)
+            ucItem._Descr = sDescr
+            ucItem.Font = New Font(btnCancel.Font.FontFamily, btnCancel.Font.Size)
 
-            ucItemMatrial._InitControl()
-            _Children.Add(ucItemMatrial)
+            ucItem._InitControl()
+            _Children.Add(ucItem)
 
-            Controls.Add(ucItemMatrial)
-            ucItemMatrial.Visible = True
+            Controls.Add(ucItem)
+            ucItem.Visible = True
         Catch ex As Exception
             g_ErrorMessage("adding item", ex.Message, "Attention", True)
         End Try
 
         ' If an exception occurs, the error is shown and Nothing is returned.
-        Return ucItemMatrial
+        Return ucItem
 
     End Function
     ''' <summary>
