@@ -180,7 +180,7 @@ Public Class frmSelectDeliveryFee
             ucItem._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
             ucItem._Location = New Point(_StartingPositionChildren.X, CInt(_StartingPositionChildren.Y + iCount * (_StartingSizeCildren.Height * 1.2)))
 
-            If Height < CInt(iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height Then
+            If Height < (iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height Then
                 Height = CInt((iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height)
             End If
 
@@ -212,8 +212,8 @@ Public Class frmSelectDeliveryFee
         Dim iWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
         Dim iHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
 
-        If Screen.PrimaryScreen.WorkingArea.Height < CInt(Bottom + btnCancel.Height) Then
-            Top = CInt(Screen.PrimaryScreen.WorkingArea.Height - Height - btnCancel.Height)
+        If Screen.PrimaryScreen.WorkingArea.Height < Bottom + btnCancel.Height Then
+            Top = Screen.PrimaryScreen.WorkingArea.Height - Height - btnCancel.Height
         End If
         If Right > iWidth Then
             Left = CInt(iWidth - (Width + Width * 0.5))
