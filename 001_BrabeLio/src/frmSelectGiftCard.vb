@@ -108,11 +108,11 @@ Public Class frmSelectGiftCard
         End Try
     End Function
     Private Sub FixPosition()
-        Dim iFormWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim iFormHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         Me.StartPosition = FormStartPosition.Manual
-        Me.Left = CInt(iFormWidth / 2 - Me.Width / 2)
-        Me.Top = CInt(iFormHeight * 0.15)
+        Me.Left = CInt(iScreenWidth / 2 - Me.Width / 2)
+        Me.Top = CInt(iScreenHeight * 0.15)
     End Sub
 
 End Class

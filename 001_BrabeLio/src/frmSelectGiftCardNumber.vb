@@ -57,9 +57,9 @@ Public Class frmSelectGiftCardNumber
         Me.Close()
     End Sub
     Private Sub FixPosition()
-        Dim iFormWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
         Me.StartPosition = FormStartPosition.Manual
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iFormWidth / 2) - (Me.Width / 2)))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2)))
         Me.Top = CInt(Me.Height * 0.5)
     End Sub
 End Class

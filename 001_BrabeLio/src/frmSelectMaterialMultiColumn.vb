@@ -139,37 +139,37 @@ Public Class frmSelectMaterialMultiColumn
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub FixPosition()
-        Dim sWidth As Integer
-        Dim sHeight As Integer
-        Dim ftheSizeFactor As Integer
+        Dim iScreenWidth As Integer
+        Dim iScreenHeight As Integer
+        Dim iSizeFactor As Integer
 
-        sWidth = Screen.PrimaryScreen.WorkingArea.Width
-        sHeight = Screen.PrimaryScreen.WorkingArea.Height
-        ftheSizeFactor = GetTheSizeFactor()
+        iScreenWidth = Screen.PrimaryScreen.WorkingArea.Width
+        iScreenHeight = Screen.PrimaryScreen.WorkingArea.Height
+        iSizeFactor = GetTheSizeFactor()
         ' Manual placement makes the Left and Top values below take effect instead of
         ' CenterScreen.
         StartPosition = FormStartPosition.Manual
         'If it has muliple columns then use a different logic to position
         If UcMaterialList1._ColumnNo > 1 Then
             ' At small factors the label is shrunk to 24 so the list gets the freed height.
-            If ftheSizeFactor < 4 Then
+            If iSizeFactor < 4 Then
                 lblMSG.Height = 24
                 UcMaterialList1.Top = lblMSG.Bottom + 2
                 UcMaterialList1.Height = btnCancel.Top - 4 - UcMaterialList1.Top
             End If
             'set the form size to 96% of the screen height
-            Me.Height = CInt(sHeight * 0.96)
+            Me.Height = CInt(iScreenHeight * 0.96)
             ' The list is refreshed after the height change so its measured width matches the new
             ' layout.
             UcMaterialList1._RefreshList(False)
             Me.Width = UcMaterialList1._ListSize.Width + (UcMaterialList1.Left + 10) * 2
             lblMSG.Width = UcMaterialList1.Width
-            Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (sWidth / 2 - Me.Width / 2))
+            Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (iScreenWidth / 2 - Me.Width / 2))
         End If
         ' Centred within the working area, offset by its Left and Top, so taskbars and secondary
         ' screen origins are respected.
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (sWidth / 2 - Me.Width / 2))
-        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + (sHeight / 2 - Me.Height / 2))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (iScreenWidth / 2 - Me.Width / 2))
+        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + (iScreenHeight / 2 - Me.Height / 2))
 
     End Sub
 

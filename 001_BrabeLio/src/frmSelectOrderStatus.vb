@@ -183,10 +183,10 @@ Public Class frmSelectOrderStatus
         Me.StartPosition = FormStartPosition.Manual
         Me.Left = pos.X
         Me.Top = pos.Y - Me.Height * 0.5
-        Dim Width As Integer
-        Dim Height As Integer
-        Width = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
-        Height = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer
+        Dim iScreenHeight As Integer
+        iScreenWidth = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
+        iScreenHeight = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
         If System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height < Me.Bottom + Me.btnCancel.Height Then _
             Me.Top = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height - Me.btnCancel.Height
         If Me.Top < 0 Then Me.Top = 0
