@@ -17,18 +17,18 @@ Public Class frmSelectMinutes
     Dim m_LanguageFormID As Decimal = 0
 
     Private Sub frmSelectMinutes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim iMinutes As String = "20"
+        Dim sMinutes As String = "20"
 
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
 
         'loading caption
         g_cLanguage._ProcessForm(Me)
 
-        g_DBParameter.GetDBParameter("LastDeliveryMinutes", iMinutes, iMinutes, False, False)
+        g_DBParameter.GetDBParameter("LastDeliveryMinutes", sMinutes, sMinutes, False, False)
         Try
             ' Both a non-numeric string and a value outside 0 to 9999999 throw here, and either
             ' falls back to 20.
-            txtdMinutes.Value = Integer.Parse(iMinutes)
+            txtdMinutes.Value = Integer.Parse(sMinutes)
         Catch ex As Exception
             txtdMinutes.Value = 20
         End Try
