@@ -235,17 +235,17 @@ Public Class frmSelectMaterialMultiColumn
     ''' <returns>Integer with the size factor</returns>
     ''' <remarks></remarks>
     Private Function GetTheSizeFactor() As Integer
-        Dim xvalue As String = ""
-        Dim size As Integer = 3
-        g_DBParameter.GetDBParameter("SelectMaterialMultiCol_ButtonSizeFactor", xvalue, "3", False, False)
+        Dim sSizeFactor As String = ""
+        Dim iSizeFactor As Integer = 3
+        g_DBParameter.GetDBParameter("SelectMaterialMultiCol_ButtonSizeFactor", sSizeFactor, "3", False, False)
         Try
             ' A missing or unparsable stored value yields 3. A stored number outside 1 to 8 is
             ' returned as is and only handled by SetFormSize's default case.
-            size = Integer.Parse(xvalue)
+            iSizeFactor = Integer.Parse(sSizeFactor)
         Catch ex As Exception
-            size = 3
+            iSizeFactor = 3
         End Try
-        Return size
+        Return iSizeFactor
 
     End Function
 

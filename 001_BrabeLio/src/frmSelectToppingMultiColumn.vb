@@ -165,11 +165,11 @@ Public Class frmSelectToppingMultiColumn
     End Sub
 
     Private Function GetTheSizeFactor() As Integer
-        Dim s As String = ""
+        Dim sSizeFactor As String = ""
         Dim iValue As Integer = 3
-        g_DBParameter.GetDBParameter("SelectToppingMultiCol_ButtonSizeFactor", s, "3", False, False)
+        g_DBParameter.GetDBParameter("SelectToppingMultiCol_ButtonSizeFactor", sSizeFactor, "3", False, False)
         Try
-            iValue = Integer.Parse(s)
+            iValue = Integer.Parse(sSizeFactor)
         Catch ex As Exception
             ' A stored value that cannot be parsed falls back to the default of 3.
             iValue = 3
