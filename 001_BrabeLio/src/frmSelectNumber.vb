@@ -16,7 +16,7 @@ Public Class frmSelectNumber
     Public Sub New(ByVal sExtraChar As String)
         Dim i As Integer
         Dim iExt As Integer
-        Dim b As System.Windows.Forms.Button
+        Dim btn As System.Windows.Forms.Button
         Dim maxPre As Integer = 9999999
         Dim minPre As Integer = 0
         InitializeComponent()
@@ -26,8 +26,8 @@ Public Class frmSelectNumber
         ' distinct characters in ascending order. For example, "C-A" gives "-" (45), "A" (65) and
         ' "C" (67).
         While (iExt <= sExtraChar.Length) AndAlso (iExt <= 11)
-            b = Me.GetButtonByNumber(iExt)
-            If b Is Nothing = False Then
+            btn = Me.GetButtonByNumber(iExt)
+            If btn Is Nothing = False Then
                 i = 0
                 ' Reset on every pass so the search starts again above minPre.
                 maxPre = 99999999
@@ -40,9 +40,9 @@ Public Class frmSelectNumber
                 ' Raising the floor to this pick stops the next pass from choosing the same or a
                 ' lower character.
                 minPre = maxPre
-                b.Text = Chr(maxPre)
-                ' The click handler appends b.Text, so the text is the value typed.
-                b.Tag = b.Text
+                btn.Text = Chr(maxPre)
+                ' The click handler appends btn.Text, so the text is the value typed.
+                btn.Tag = btn.Text
             End If
             iExt = iExt + 1
         End While
