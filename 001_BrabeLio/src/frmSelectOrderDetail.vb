@@ -79,8 +79,8 @@ Public Class frmSelectOrderDetail
         ' Example: lines of 10.00 and 5.00 with 5.00 edited to 7.00 give 17.00.
         If bPrice_changed Then
             txtTotal.Value = 0
-            For Each rowobsload As DataRow In _DataSelected._DataSet.Tables(0).Rows
-                txtTotal.Value = txtTotal.Value + g_GetFieldDecimal(rowobsload("dTotal"))
+            For Each rowLine As DataRow In _DataSelected._DataSet.Tables(0).Rows
+                txtTotal.Value = txtTotal.Value + g_GetFieldDecimal(rowLine("dTotal"))
             Next
         End If
 
