@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 Public Class frmSelectOrderStatus
     Public _OK As Boolean = False
     Public _iStatus As Integer
-    Public _VariationDescr As String = ""
+    Public _StatusDescr As String = ""
     Public _ControlDistance As Integer = g_ControlDistance
     Public _StartingPositionChildren As New System.Drawing.Point(0, 0)
     Public _StartingSizeCildren As New System.Drawing.Size(0, 0)
@@ -96,7 +96,7 @@ Public Class frmSelectOrderStatus
         If ucItem._ID <> enumOrderStatus.Cancelled Then
             _OK = True
             _iStatus = ucItem._ID
-            _VariationDescr = ucItem._Descr
+            _StatusDescr = ucItem._Descr
             Me.Close()
             g_MessageProcessor._PocessMessage(clsMessageProcessor.enumType.OrderList_StatusChange, _ParentButton, _iStatus, _OrderID, Nothing)
         End If
