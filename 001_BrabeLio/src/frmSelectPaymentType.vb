@@ -129,8 +129,8 @@ Public Class frmSelectPaymentType
         Me.StartPosition = FormStartPosition.Manual
         Me.Left = pos.X
         Me.Top = pos.Y - Me.Height * 0.5
-        Dim wx As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim wy As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         If Screen.PrimaryScreen.WorkingArea.Height < Me.Bottom + Me.btnCancel.Height Then
             Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height - Me.btnCancel.Height
         End If

@@ -140,10 +140,10 @@ Public Class frmSelectPrice
     ''' </summary>
     Private Sub FixPosition()
         'fix horizontal possition
-        Dim Width As Integer
-        Width = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenWidth As Integer
+        iScreenWidth = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
         Me.StartPosition = FormStartPosition.Manual
-        Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Left + (Width / 2 - Me.Width / 2)
+        Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Left + (iScreenWidth / 2 - Me.Width / 2)
         Me.Top = Me.Height * 0.5
     End Sub
 

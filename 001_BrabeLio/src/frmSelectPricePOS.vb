@@ -164,10 +164,10 @@ Public Class frmSelectPricePOS
     End Sub
 
     Private Sub FixPosition()
-        Dim width As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
         Me.StartPosition = FormStartPosition.Manual
         ' This centres the form horizontally in the primary working area.
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((width / 2) - (Me.Width / 2)))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2)))
         ' The top edge sits at a tenth of the form's own height; e.g. a height of 320 gives Top =
         ' 32.
         Me.Top = CInt(Me.Height * (2 / 20))

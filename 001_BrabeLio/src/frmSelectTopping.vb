@@ -103,19 +103,19 @@ Public Class frmSelectTopping
   End Sub
 
   Private Sub FixPosition()
-    Dim width As Integer = Screen.PrimaryScreen.WorkingArea.Width,
-        height As Integer = Screen.PrimaryScreen.WorkingArea.Height
+    Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width,
+        iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
 
     Me.StartPosition = FormStartPosition.Manual
 
-    Me.Left = Screen.PrimaryScreen.WorkingArea.Left + (width / 2 - Me.Width / 2)
+    Me.Left = Screen.PrimaryScreen.WorkingArea.Left + (iScreenWidth / 2 - Me.Width / 2)
     ' The form grows only when the last item reaches past it. With a working height of 1000 it
     ' becomes 850.
     If UcMaterialList1._Children IsNot Nothing AndAlso UcMaterialList1._Children.Count > 0 AndAlso UcMaterialList1._Children(UcMaterialList1._Children.Count - 1).Bottom > Me.Height Then
-      Me.Height = height * 0.85
+      Me.Height = iScreenHeight * 0.85
     End If
 
-    Me.Top = Screen.PrimaryScreen.WorkingArea.Top + (height / 2 - Me.Height / 2)
+    Me.Top = Screen.PrimaryScreen.WorkingArea.Top + (iScreenHeight / 2 - Me.Height / 2)
 
   End Sub
 

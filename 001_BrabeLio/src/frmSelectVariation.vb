@@ -179,8 +179,8 @@ Public Class frmSelectVariation
     ' The form opens about a third of its height above the given point. If its bottom plus a
     ' button height would pass the working area, it is pulled up, and it is never placed above 0.
     Me.Top = pos.Y - Me.Height * 0.35
-    Dim width As Integer = Screen.PrimaryScreen.WorkingArea.Width,
-        height As Integer = Screen.PrimaryScreen.WorkingArea.Height
+    Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width,
+        iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
 
     If Screen.PrimaryScreen.WorkingArea.Height < Me.Bottom + btnCancel.Height Then
       Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height - btnCancel.Height

@@ -534,13 +534,13 @@ Public Class frmTable
     End Sub
 
     Private Sub FixPosition()
-        Dim l As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim t As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         Me.StartPosition = FormStartPosition.Manual
         ' This centres the form in the primary screen's working area. For example, a
         ' 1920-pixel-wide area and an 820-pixel-wide form give Left = 960 - 410 = 550.
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((l / 2) - (Me.Width / 2)))
-        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + ((t / 2) - (Me.Height / 2)))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2)))
+        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + ((iScreenHeight / 2) - (Me.Height / 2)))
     End Sub
 
 End Class

@@ -78,15 +78,15 @@ Public Class frmTableDetail
     End Sub
 
     Private Sub FixPosition()
-        Dim dScreenWidth As Integer
+        Dim iScreenWidth As Integer
 
-        dScreenWidth = Screen.PrimaryScreen.WorkingArea.Width
+        iScreenWidth = Screen.PrimaryScreen.WorkingArea.Width
         ' Manual placement is required so that the Left and Top values set below are not
         ' overridden by the designer's start position.
         StartPosition = FormStartPosition.Manual
         ' Centres horizontally on the primary working area, e.g. width 1920 and form width 480
         ' give 960 - 240 = 720. Top is half the form's own height, not screen-relative.
-        Me.Left = Screen.PrimaryScreen.WorkingArea.Left + ((dScreenWidth / 2) - (Me.Width / 2))
+        Me.Left = Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2))
         Me.Top = Me.Height * 0.5
     End Sub
 End Class

@@ -100,14 +100,14 @@ Public Class frmTaxTableDetail
     '----------------------------------------------------------------------------------------------------
     Private Sub FixPosition()
 
-        Dim formWidth As Int32
+        Dim iScreenWidth As Int32
 
-        formWidth = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
+        iScreenWidth = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
 
         Me.StartPosition = FormStartPosition.Manual
 
         ' With a working area 1920 wide and a form 470 wide, Left = 960 - 235 = 725.
-        Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Left + ((formWidth / 2) - (Me.Width / 2))
+        Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2))
         Me.Top = Me.Height * 0.5
 
     End Sub
