@@ -39,7 +39,7 @@ Public Class frmSelectPricePOS
 
     Private m_Keyboard As Process = Nothing
 
-    Private m_frm As frmFloatKeyboard
+    Private m_frmFloatKeyboard As frmFloatKeyboard
 
     Public _OK As Boolean = False
     Public _MultiplyValueBy As Decimal = 1D
@@ -64,7 +64,7 @@ Public Class frmSelectPricePOS
         End If
         ' Disposed, not closed: Mono closes no window while a modal form (this one) is active, and
         ' the keypad stayed open after its dialog.
-        If m_frm IsNot Nothing Then m_frm.Dispose()
+        If m_frmFloatKeyboard IsNot Nothing Then m_frmFloatKeyboard.Dispose()
 
     End Sub
 
@@ -87,13 +87,13 @@ Public Class frmSelectPricePOS
         ' in frmChangeOrderPrice); otherwise the program's own keypad (frmFloatKeyboard) types into
         ' the price box, beside this form. A missing Windows keyboard does not stop the form.
         If Not g_OnTextBoxesPopKeyboard Then
-            m_frm = New frmFloatKeyboard
-            m_frm.txtdPrice = txtdPrice
-            m_frm.StartPosition = FormStartPosition.Manual
-            m_frm.Location = New Point(Me.Right, Me.Top)
+            m_frmFloatKeyboard = New frmFloatKeyboard
+            m_frmFloatKeyboard.txtdPrice = txtdPrice
+            m_frmFloatKeyboard.StartPosition = FormStartPosition.Manual
+            m_frmFloatKeyboard.Location = New Point(Me.Right, Me.Top)
             ' Shown once the dialog's modal loop runs: Mono disables every window that exists when a
             ' dialog goes modal, and the keypad would take no clicks.
-            BeginInvoke(New MethodInvoker(Sub() If Visible Then m_frm.Show(Me)))
+            BeginInvoke(New MethodInvoker(Sub() If Visible Then m_frmFloatKeyboard.Show(Me)))
         Else
             Try
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
