@@ -255,7 +255,7 @@ Public Class frmSelectPricePOS
 
     Private Sub btn_BackSpace_Click(sender As System.Object, e As System.EventArgs) Handles btn_BackSpace.Click
 
-        Dim i As Integer = txtdPrice._SelectionStart
+        Dim iSelStart As Integer = txtdPrice._SelectionStart
 
         ' With a selection, only the selected text is removed; with none, the character before the
         ' caret is removed.
@@ -263,14 +263,14 @@ Public Class frmSelectPricePOS
             If txtdPrice.Text.Length = txtdPrice._SelectionLength Then
                 txtdPrice.Text = ""
             Else
-                Dim s As String = ""
+                Dim sText As String = ""
                 If Not txtdPrice._SelectionStart <= 0 Then
-                    s = s & txtdPrice.Text.Substring(0, txtdPrice._SelectionStart)
+                    sText = sText & txtdPrice.Text.Substring(0, txtdPrice._SelectionStart)
                 End If
                 If txtdPrice._SelectionStart + txtdPrice._SelectionLength < txtdPrice.Text.Length Then
-                    s = s & txtdPrice.Text.Substring(txtdPrice._SelectionStart + txtdPrice._SelectionLength)
+                    sText = sText & txtdPrice.Text.Substring(txtdPrice._SelectionStart + txtdPrice._SelectionLength)
                 End If
-                txtdPrice.Text = s
+                txtdPrice.Text = sText
             End If
         Else
             If txtdPrice._SelectionStart > 0 Then
@@ -280,9 +280,9 @@ Public Class frmSelectPricePOS
             End If
         End If
 
-        If i > 0 Then
+        If iSelStart > 0 Then
             ' The caret moves one place left but never below zero.
-            txtdPrice._SelectionStart = i - 1
+            txtdPrice._SelectionStart = iSelStart - 1
         Else
             txtdPrice._SelectionStart = 0
         End If
