@@ -88,7 +88,7 @@ Public Class frmSelectDeliveryFee
     ''' Only the CurrentOrder_SetDeliveryFee message type sends the amount on. For other types the
     ''' caller reads _OK, _DeliveryFeeID and _DeliveryFeeDescr after the form closes.
     ''' </summary>
-    Private Sub UcItem1_Click(sender As Object, e As EventArgs)
+    Private Sub Item_Click(sender As Object, e As EventArgs)
         Dim ucItem As ucItemDeliveryFee = DirectCast(sender, ucItemDeliveryFee)
         _OK = True
         _DeliveryFeeID = ucItem._ID
@@ -113,7 +113,7 @@ Public Class frmSelectDeliveryFee
             Else
                 oItem = _AddItem(0, "0.00")
             End If
-            AddHandler oItem.Click, AddressOf UcItem1_Click
+            AddHandler oItem.Click, AddressOf Item_Click
             Dim DB As New BrabeLioDataContext(g_strConnectionString)
             Dim DeliveryFees As IQueryable(Of tDeliveryFee) = From t In DB.tDeliveryFees _
                                               Order By t.Amount _
@@ -136,7 +136,7 @@ Public Class frmSelectDeliveryFee
                                 ' The custom button needs its handler here because oItem is
                                 ' replaced on the next line. The row added after it gets its
                                 ' handler below the If.
-                                AddHandler oItem.Click, AddressOf UcItem1_Click
+                                AddHandler oItem.Click, AddressOf Item_Click
                                 oItem = _AddItem(Amount, Amount.ToString("####0.00"))
                                 bExtraFeeAdded = True
                             Else
@@ -150,13 +150,13 @@ Public Class frmSelectDeliveryFee
                     End If
                     oItem._ID = oDeliveryFee.ID
 
-                    AddHandler oItem.Click, AddressOf UcItem1_Click
+                    AddHandler oItem.Click, AddressOf Item_Click
                 Next
                 ' A custom fee above every table amount goes last. A custom fee of 0 was already
                 ' placed at the top.
                 If _ExtraFee > 0 AndAlso bExtraFeeAdded = False Then
                     oItem = _AddItem(_ExtraFee, _ExtraFeeText & _ExtraFee.ToString("####0.00"))
-                    AddHandler oItem.Click, AddressOf UcItem1_Click
+                    AddHandler oItem.Click, AddressOf Item_Click
                 End If
             End If
         Catch ex As Exception

@@ -88,7 +88,7 @@ Public Class frmSelectOrderStatus
         Me.Close()
     End Sub
 
-    Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Item_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim ucItem As ucItemBase
         ucItem = CType(sender, ucItemBase)
         ' Clicks on the Cancelled entry do nothing here, so the dialog stays open and no status
@@ -166,7 +166,7 @@ Public Class frmSelectOrderStatus
             ' this item's status whether the item can be clicked. Disabled items stay visible.
             ucItem.Enabled = g_IsOrderStatusEnabled(_OrderStarted, _iStatus, iStat, True, False)
             Me.Controls.Add(ucItem)
-            AddHandler ucItem.Click, AddressOf Me.UcItem1_Click
+            AddHandler ucItem.Click, AddressOf Me.Item_Click
             ucItem.Visible = True
         Catch EX As Exception
             g_ErrorMessage("adding item", EX.Message, "Attention", True)

@@ -55,7 +55,7 @@ Public Class frmSelectOrderType
         FixPosition(m_PosCursor)
         g_SetIcon(Me)
     End Sub
-    Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Item_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim clsOrderType As clsSelectOrderTypeItem = sender
         _OK = True
@@ -113,7 +113,7 @@ Public Class frmSelectOrderType
             End If
 
             Me.Controls.Add(ucIt)
-            AddHandler ucIt.Click, AddressOf UcItem1_Click
+            AddHandler ucIt.Click, AddressOf Item_Click
             ucIt.Visible = True
         Catch ex As Exception
             ' The result is Nothing only if construction failed. Any later failure returns a

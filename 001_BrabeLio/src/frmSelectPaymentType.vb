@@ -65,7 +65,7 @@ Public Class frmSelectPaymentType
     Private Sub frmSelectPaymentType_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
 
     End Sub
-    Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Item_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim btn As ucItemBase = sender
         ' ID 1 must match the fee button created in LoadTables.
@@ -115,7 +115,7 @@ Public Class frmSelectPaymentType
             ucIt._InitControl()
             _Children.Add(ucIt)
             Me.Controls.Add(ucIt)
-            AddHandler ucIt.Click, AddressOf UcItem1_Click
+            AddHandler ucIt.Click, AddressOf Item_Click
             ucIt.Visible = True
         Catch ex As Exception
             g_ErrorMessage("adding item", ex.Message, "Attention", True)

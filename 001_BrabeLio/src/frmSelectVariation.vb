@@ -74,7 +74,7 @@ Public Class frmSelectVariation
     Close()
   End Sub
 
-  Private Sub UcItem1_Click(sender As Object, e As EventArgs)
+  Private Sub Item_Click(sender As Object, e As EventArgs)
     Dim UcItem As ucItemFood
     UcItem = sender
     ' Any item click ends the dialog with that item's ID, description and price.
@@ -112,13 +112,13 @@ Public Class frmSelectVariation
         If _VariationID > 0 AndAlso _VariationID = g_GetFieldDecimal(newFoodVariation._VariationID) Then
           ucItemFoodVariation.BackColor = Color.LightCyan
         End If
-        AddHandler ucItemFoodVariation.Click, AddressOf UcItem1_Click
+        AddHandler ucItemFoodVariation.Click, AddressOf Item_Click
       Next
       If _bSelectAllMode Then
         ' The ID -2 marks "Select ALL". Clicking it returns _VariationID = -2 with price 0, and
         ' _AllIDs holds every listed ID.
         ucItemFoodVariation = _AddItem(-2, "Select ALL", 0)
-        AddHandler ucItemFoodVariation.Click, AddressOf UcItem1_Click
+        AddHandler ucItemFoodVariation.Click, AddressOf Item_Click
       End If
     Catch ex As Exception
 

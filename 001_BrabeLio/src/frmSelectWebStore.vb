@@ -52,7 +52,7 @@ Public Class frmSelectWebStore
 
     End Sub
 
-    Private Sub UcItem1_Click(sender As Object, e As EventArgs)
+    Private Sub Item_Click(sender As Object, e As EventArgs)
 
         Dim cItem As clsSelectWebStoreItem = CType(sender, clsSelectWebStoreItem)
 
@@ -122,7 +122,7 @@ Public Class frmSelectWebStore
             _Children.Add(retVal)
 
             Me.Controls.Add(retVal)
-            AddHandler retVal.Click, AddressOf Me.UcItem1_Click
+            AddHandler retVal.Click, AddressOf Me.Item_Click
             retVal.Visible = True
 
         Catch ex As Exception
