@@ -130,30 +130,30 @@ Public Class frmSelectVariation
     Dim newVariation As ucItemFood = Nothing
 
     Try
-      Dim list As String = "0123456789",
-            number As Integer
+      Dim sDigits As String = "0123456789",
+            iCount As Integer
 
       ' The current count is also the zero-based position of the new item.
-      number = _Count()
+      iCount = _Count()
 
       newVariation = New ucItemFood
-      newVariation._TabIndex = number + 1
+      newVariation._TabIndex = iCount + 1
       newVariation._ID = ID
       newVariation._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
       newVariation._ParentGroupList = Nothing
       ' Items stack vertically with a gap of 10% of the item height. With height 40 the step is
       ' 44, so the third item (number 2) sits at Y = 10 + 88 = 98.
-      newVariation._Location = New Point(_StartingPositionChildren.X, _StartingPositionChildren.Y + (number * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1)))
+      newVariation._Location = New Point(_StartingPositionChildren.X, _StartingPositionChildren.Y + (iCount * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1)))
 
       ' The form only grows, to the starting height plus one step per item. The third item at
       ' height 40 needs m_Height + 132.
-      If Me.Height < (number + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height Then
-        Me.Height = (number + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height
+      If Me.Height < (iCount + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height Then
+        Me.Height = (iCount + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height
       End If
 
       ' A leading "digit." prefix is dropped from the label, so "1.Large" at 2.5 shows as "Large
       ' (2.50)".
-      If sDescr.Length >= 2 AndAlso sDescr.Substring(1, 1) = "." AndAlso list.IndexOf(sDescr.Substring(0, 1)) >= 0 Then
+      If sDescr.Length >= 2 AndAlso sDescr.Substring(1, 1) = "." AndAlso sDigits.IndexOf(sDescr.Substring(0, 1)) >= 0 Then
         newVariation._Descr = sDescr.Substring(2) + " (" + dPrice.ToString("#,###,##0.00") + ")"
       Else
         newVariation._Descr = sDescr + " (" + dPrice.ToString("#,###,##0.00") + ")"
