@@ -40,7 +40,7 @@ Partial Public Class frmSetup
 
         'Add any initialization after the InitializeComponent() call
         m_Parent = par
-        tmpPen = New Pen(Color.Black, 3)
+        m_FramePen = New Pen(Color.Black, 3)
     End Sub
 
 End Class

@@ -375,7 +375,7 @@ Partial Public Class frmSetup
         ' g_DrawBackground paints the mode of g_ColorMode: the button's mode is set around the call.
         g_ColorMode = CType(Array.IndexOf(m_ColorButtons, btn), enumPaintMode)
         g_DrawBackground(e.Graphics, btn.Width, btn.Height)
-        If g_ColorMode = eInUse Then e.Graphics.DrawRectangle(tmpPen, 1, 1, btn.Width - 3, btn.Height - 3)
+        If g_ColorMode = eInUse Then e.Graphics.DrawRectangle(m_FramePen, 1, 1, btn.Width - 3, btn.Height - 3)
         g_ColorMode = eInUse
     End Sub
 

@@ -19,7 +19,7 @@ Partial Public Class frmSetup
     ''' A Pen holds a GDI+ handle and implements IDisposable. When this field is given a new Pen,
     ''' the previous one should be disposed, or its handle stays held until finalisation.
     ''' </summary>
-    Private tmpPen As Pen
+    Private m_FramePen As Pen
 
     Private m_SynchClass As clsSynch
 
