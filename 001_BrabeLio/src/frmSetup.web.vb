@@ -17,7 +17,7 @@ Partial Public Class frmSetup
             g_DBParameter.GetDBParameter(chk.Name.Substring(3), sValue, "0", False, False)
             chk.Checked = sValue = "1"
         Next
-        For Each ctl As Control In m_WebTextControls()
+        For Each ctl As Control In WebTextControls()
             If TypeOf ctl Is NumericUpDown Then
                 g_DBParameter.GetDBParameter(ctl.Name.Substring(3), sValue, CType(ctl, NumericUpDown).Value.ToString(Globalization.CultureInfo.InvariantCulture), False, False)
                 CType(ctl, NumericUpDown).Value = CDec(Val(sValue))
@@ -31,7 +31,7 @@ Partial Public Class frmSetup
         Dim aDefaults() As String = {"08:00", "20:00", ""}
         For i As Integer = 0 To aPickers.Length - 1
             g_DBParameter.GetDBParameter(aPickers(i).Name.Substring(2), sValue, aDefaults(i), False, False)
-            If sValue.Length > 0 Then aPickers(i).Value = Date.ParseExact(sValue, m_DateFormat(aPickers(i)), Globalization.CultureInfo.InvariantCulture)
+            If sValue.Length > 0 Then aPickers(i).Value = Date.ParseExact(sValue, DateFormatOf(aPickers(i)), Globalization.CultureInfo.InvariantCulture)
         Next
         g_DBParameter.GetDBParameter("Currency", sValue, "", False, False)
         SelectValue(cmbCurrency, sValue)
@@ -72,7 +72,7 @@ Partial Public Class frmSetup
     ''' <summary>
     ''' The web shop's text and number boxes; each is stored under its name without "txt".
     ''' </summary>
-    Private Function m_WebTextControls() As Control()
+    Private Function WebTextControls() As Control()
         Return New Control() {txtWebsite, txtWebTimeZone, txtWebSiteDiscount, txtWebPageDiscountMessage, txtWebStoreLatitude, txtWebStoreLongitude,
                               txtWebPaypalMerchantID, txtWebSMTPEmail, txtWebSMTPUserName, txtWebSMTPPassword, txtWebSMTPOutgoingServer,
                               txtWebSMTPServerPort, txtWebSMTPSecurityTlsSsl, txtWebOrderNumberStep, txtWebOrderNumberLength}
@@ -82,7 +82,7 @@ Partial Public Class frmSetup
     ''' The opening hours are stored as HH:mm (as the store's own ones are), the discount's end as a
     ''' date.
     ''' </summary>
-    Private Function m_DateFormat(ByVal dt As DateTimePicker) As String
+    Private Function DateFormatOf(ByVal dt As DateTimePicker) As String
         Return If(dt Is dtDiscountEndDate, "yyyy-MM-dd", "HH:mm")
     End Function
 
@@ -121,7 +121,7 @@ Partial Public Class frmSetup
     Private Sub dtWeb_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageOpenTime.ValueChanged, dtWebPageCloseTime.ValueChanged, dtDiscountEndDate.ValueChanged
         If Not m_InitControls Then
             Dim dt As DateTimePicker = CType(sender, DateTimePicker)
-            g_DBParameter.SetDBParameter(dt.Name.Substring(2), dt.Value.ToString(m_DateFormat(dt), Globalization.CultureInfo.InvariantCulture), False, False)
+            g_DBParameter.SetDBParameter(dt.Name.Substring(2), dt.Value.ToString(DateFormatOf(dt), Globalization.CultureInfo.InvariantCulture), False, False)
             g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
         End If
     End Sub
