@@ -507,19 +507,19 @@ Public Class frmSetupWebStore
     End Sub
 
     Public Function gGetUpdateValueStr(ByVal newValue As Object, ByVal oldValue As Object, ByVal strFieldsName As String, ByRef ReturnedQueryString As String) As Boolean
-        Dim bSame As Boolean
+        Dim bChanged As Boolean
         'check if same type, and not equal from the old value
         If (newValue IsNot Nothing OrElse oldValue Is Nothing) AndAlso (newValue Is Nothing OrElse oldValue IsNot Nothing) AndAlso newValue.GetType().Name = oldValue.GetType().Name Then
             'compare if not same, check if is not same as DbNull 
 
-            bSame = Not TypeOf newValue Is DBNull AndAlso (Not newValue.ToString.Equals(oldValue.ToString))
+            bChanged = Not TypeOf newValue Is DBNull AndAlso (Not newValue.ToString.Equals(oldValue.ToString))
 
         Else
-            bSame = True
+            bChanged = True
         End If
 
         ' do update
-        If bSame Then
+        If bChanged Then
 
             If TypeOf newValue Is DBNull Then
                 ReturnedQueryString += strFieldsName + " = NULL ,"
