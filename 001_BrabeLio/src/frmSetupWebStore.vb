@@ -224,10 +224,10 @@ Public Class frmSetupWebStore
             myFileStream.Close()
             sh_FileName = sFilename
             sh_LabelIndicatorString = "/"
-            Dim dtThread As Threading.Thread = New Threading.Thread(AddressOf UploadFtpFile)
+            Dim oThread As Threading.Thread = New Threading.Thread(AddressOf UploadFtpFile)
             Me.Cursor = Cursors.WaitCursor
             EnableControls(False)
-            dtThread.Start()
+            oThread.Start()
         Catch ex As Exception
             g_ErrorMessage("Updateting Catalog", ex.Message, "Attention", False)
         End Try
@@ -238,10 +238,10 @@ Public Class frmSetupWebStore
         Try
             sh_LabelIndicatorString = "0"
 
-            Dim dtThread As Threading.Thread = New Threading.Thread(AddressOf DownloadFtpFile)
+            Dim oThread As Threading.Thread = New Threading.Thread(AddressOf DownloadFtpFile)
             Me.Cursor = Cursors.WaitCursor
             EnableControls(False)
-            dtThread.Start()
+            oThread.Start()
         Catch ex As Exception
             g_ErrorMessage("Updateting Catalog From Master", ex.Message, "Attention", False)
         End Try
