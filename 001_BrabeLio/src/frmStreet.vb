@@ -112,8 +112,8 @@ Public Class frmStreet
             Dim SelectedID As Decimal = m_SelectedID
             If m_bInsertMode Then SelectedID = 0
             Dim db As New BrabeLioDataContext(g_strConnectionString)
-            Dim dp As tStreet = (From t In db.tStreets Where t.Descr = sDescr AndAlso Not t.IsDeleted AndAlso t.ID <> SelectedID Select t).FirstOrDefault
-            If dp IsNot Nothing Then
+            Dim oExisting As tStreet = (From t In db.tStreets Where t.Descr = sDescr AndAlso Not t.IsDeleted AndAlso t.ID <> SelectedID Select t).FirstOrDefault
+            If oExisting IsNot Nothing Then
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 5, "Street Already Exists in Database"), MsgBoxStyle.OkOnly)
                 btnCancel_Click(Me, Nothing)
                 Exit Sub
