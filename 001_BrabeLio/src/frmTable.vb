@@ -170,8 +170,8 @@ Public Class frmTable
                                                            Select t)
                                         If Not tTableEXIST Is Nothing Then
                                             For Each tTableObj In tTableEXIST
-                                                Dim drAREX As DataRow = g_GetRow(m_DataDetail._DataSet, g_GetFieldDecimal(tTableObj.ID), "ID")
-                                                If drAREX Is Nothing Then
+                                                Dim drDetail As DataRow = g_GetRow(m_DataDetail._DataSet, g_GetFieldDecimal(tTableObj.ID), "ID")
+                                                If drDetail Is Nothing Then
                                                     tTableObj.IsDeleted = True
                                                 End If
                                             Next
