@@ -115,16 +115,16 @@ Public Class frmTaxTable
                 ' row.
                 btnCancel_Click(Me, Nothing)
             ElseIf m_bInsertMode Then
-                Dim db2 As New BrabeLioDataContext(g_strConnectionString)
+                Dim dbInsert As New BrabeLioDataContext(g_strConnectionString)
 
                 Dim entity As New tTaxTable
                 entity.Descr = txtDescr.Text
                 entity.sRegisterMachineVATNo = txtsRegisterMachineVATNo.Text
                 entity.IsDirty = True
-                db2.tTaxTables.InsertOnSubmit(entity)
+                dbInsert.tTaxTables.InsertOnSubmit(entity)
                 ' This first SubmitChanges must run before the detail loop, because the details
                 ' take entity.ID as their TaxTableID.
-                db2.SubmitChanges()
+                dbInsert.SubmitChanges()
 
 
                 For Each drDetail As DataRow In m_DataDetail._DataSet.Tables(0).Rows
@@ -133,10 +133,10 @@ Public Class frmTaxTable
                         detailEntity.TaxTableID = entity.ID
                         detailEntity.TaxTypeID = g_GetFieldDecimal(drDetail("TaxTypeID"))
 
-                        db2.tTaxTableDetails.InsertOnSubmit(detailEntity)
+                        dbInsert.tTaxTableDetails.InsertOnSubmit(detailEntity)
                     End If
                 Next
-                db2.SubmitChanges()
+                dbInsert.SubmitChanges()
                 InitTable()
 
             Else
@@ -145,11 +145,11 @@ Public Class frmTaxTable
                     If theRow IsNot Nothing Then
                         Try
                             Dim theID As Decimal = g_GetFieldDecimal(theRow.Cells("ID").Value)
-                            Dim db2 As New BrabeLioDataContext(g_strConnectionString)
+                            Dim dbEdit As New BrabeLioDataContext(g_strConnectionString)
 
                             Dim detailEntity As tTaxTableDetail = Nothing
 
-                            Dim entity = (From t In db2.tTaxTables
+                            Dim entity = (From t In dbEdit.tTaxTables
                                           Where t.ID = theID
                                           Select t).FirstOrDefault
 
@@ -161,7 +161,7 @@ Public Class frmTaxTable
                                 ' When g_GetRow finds no local detail row for a stored detail's
                                 ' ID, that stored detail is deleted. This is how removals made in
                                 ' the grid reach the database.
-                                Dim lstDetailsToBeDeleted = From t In db2.tTaxTableDetails
+                                Dim lstDetailsToBeDeleted = From t In dbEdit.tTaxTableDetails
                                                  Where
                                                    t.TaxTableID = CType(theID, Decimal?)
                                                  Select t
@@ -169,7 +169,7 @@ Public Class frmTaxTable
                                     For Each t In lstDetailsToBeDeleted
                                         Dim dr As DataRow = g_GetRow(m_DataDetail._DataSet, CType(g_GetFieldDecimal(t.ID), Double), "ID")
                                         If dr Is Nothing Then
-                                            db2.tTaxTableDetails.DeleteOnSubmit(t)
+                                            dbEdit.tTaxTableDetails.DeleteOnSubmit(t)
                                         End If
                                     Next
                                 End If
@@ -184,7 +184,7 @@ Public Class frmTaxTable
                                         ' or negative IDs come from btnAddDetail_Click and are
                                         ' inserted.
                                         If theDetailID > 0 Then
-                                            detailEntity = (From t In db2.tTaxTableDetails
+                                            detailEntity = (From t In dbEdit.tTaxTableDetails
                                                      Where t.ID = theDetailID
                                                      Select t).FirstOrDefault
                                             ' If the stored detail is gone by the time of saving,
@@ -192,12 +192,12 @@ Public Class frmTaxTable
                                             If detailEntity Is Nothing Then
                                                 detailEntity = New tTaxTableDetail
                                                 detailEntity.TaxTableID = entity.ID
-                                                db2.tTaxTableDetails.InsertOnSubmit(detailEntity)
+                                                dbEdit.tTaxTableDetails.InsertOnSubmit(detailEntity)
                                             End If
                                         Else
                                             detailEntity = New tTaxTableDetail
                                             detailEntity.TaxTableID = entity.ID
-                                            db2.tTaxTableDetails.InsertOnSubmit(detailEntity)
+                                            dbEdit.tTaxTableDetails.InsertOnSubmit(detailEntity)
                                         End If
                                         If Not detailEntity Is Nothing Then
                                             detailEntity.TaxTypeID = g_GetFieldDecimal(drDetail("TaxTypeID"))
@@ -205,7 +205,7 @@ Public Class frmTaxTable
                                     End If
                                 Next
 
-                                db2.SubmitChanges()
+                                dbEdit.SubmitChanges()
 
                                 InitTable()
 
@@ -248,9 +248,9 @@ Public Class frmTaxTable
                             If MessageBox.Show(g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Are you sure you want to delete the selected Tax Table"), "Delete", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                                 Dim theID As Decimal = g_GetFieldDecimal(theRow.Cells("ID").Value)
 
-                                Dim db2 As New BrabeLioDataContext(g_strConnectionString)
+                                Dim dbDelete As New BrabeLioDataContext(g_strConnectionString)
 
-                                Dim entity = (From t In db2.tTaxTables
+                                Dim entity = (From t In dbDelete.tTaxTables
                                              Where t.ID = theID
                                              Select t).FirstOrDefault
 
@@ -259,7 +259,7 @@ Public Class frmTaxTable
                                     ' set and is hidden by the filter in InitTable.
                                     entity.IsDeleted = True
                                     entity.IsDirty = True
-                                    db2.SubmitChanges()
+                                    dbDelete.SubmitChanges()
 
                                     InitTable()
                                 End If
