@@ -11,7 +11,7 @@ Public Class frmTaxType
     ''' </summary>
     Private m_bInitControls As Boolean = True
     Private m_bInsertMode As Boolean = False
-    Private m_GotFocusFee As Boolean = False
+    Private m_GotFocusValue As Boolean = False
     Private m_GotFocusdMinOrderTotal As Boolean = False
     Private m_GotFocusFeeQuickEdit As Boolean = False
 
@@ -36,13 +36,13 @@ Public Class frmTaxType
     Private Sub txtdValue_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdValue.Click
         ' Selects the whole value only on the first click after the field gains focus. LostFocus
         ' resets the flag, so later clicks just place the caret.
-        If Not m_GotFocusFee Then
-            m_GotFocusFee = True
+        If Not m_GotFocusValue Then
+            m_GotFocusValue = True
             txtdValue.Select(0, txtdValue.Text.Length)
         End If
     End Sub
     Private Sub txtdValue_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdValue.LostFocus
-        m_GotFocusFee = False
+        m_GotFocusValue = False
     End Sub
     Private Sub grdTaxType_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdTaxType.SelectionChanged
         txtDescr.Enabled = True
@@ -83,8 +83,8 @@ Public Class frmTaxType
             ' The duplicate test ignores case and surrounding spaces, so " vat " matches "VAT". It
             ' skips the row being edited by ID. In insert mode m_SelectedID is 0, so every row is
             ' compared.
-            Dim t = (From tt In dbk.tTaxTypes Where tt.Descr.Trim.ToUpper = txtDescr.Text.Trim.ToUpper AndAlso tt.ID <> m_SelectedID Select tt).FirstOrDefault
-            If Not t Is Nothing Then
+            Dim oExisting = (From tt In dbk.tTaxTypes Where tt.Descr.Trim.ToUpper = txtDescr.Text.Trim.ToUpper AndAlso tt.ID <> m_SelectedID Select tt).FirstOrDefault
+            If Not oExisting Is Nothing Then
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Tax Type Already Exists in Database"))
                 ' Reloads the selected row into the fields and drops the edit. After Exit Try,
                 ' edit mode and insert mode are still switched off below.
@@ -94,12 +94,12 @@ Public Class frmTaxType
 
             If m_bInsertMode Then
                 Dim db As New BrabeLioDataContext(g_strConnectionString)
-                Dim oLoc As New tTaxType
-                oLoc.Descr = txtDescr.Text
-                oLoc.dValue = g_GetFieldDecimal(txtdValue.Value)
+                Dim oTax As New tTaxType
+                oTax.Descr = txtDescr.Text
+                oTax.dValue = g_GetFieldDecimal(txtdValue.Value)
                 ' Marks the row as changed so it is picked up for syncing.
-                oLoc.IsDirty = True
-                db.tTaxTypes.InsertOnSubmit(oLoc)
+                oTax.IsDirty = True
+                db.tTaxTypes.InsertOnSubmit(oTax)
                 db.SubmitChanges()
                 ' Rebuilding the grid raises SelectionChanged, which reloads the fields from the
                 ' new selection.
@@ -158,16 +158,16 @@ Public Class frmTaxType
     ''' added twice.
     ''' </summary>
     Private Sub txtDescr_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDescr.KeyPress
-        Dim iPhoneLen As Integer = txtDescr.Text.Length
+        Dim iTextLen As Integer = txtDescr.Text.Length
         Dim strTemp As String = txtDescr.Text
-        If iPhoneLen > 0 Then
-            If strTemp(iPhoneLen - 1) = " " Then
-                If txtDescr.SelectionStart = iPhoneLen Then
+        If iTextLen > 0 Then
+            If strTemp(iTextLen - 1) = " " Then
+                If txtDescr.SelectionStart = iTextLen Then
                     If Not e.KeyChar = ControlChars.Back Then
                         e.Handled = True
                         txtDescr.Text += e.KeyChar.ToString.ToUpper    'display pressed keyChar
                         '------set cursor to end ------
-                        txtDescr.SelectionStart = iPhoneLen + 1
+                        txtDescr.SelectionStart = iTextLen + 1
                         '--- call key up
                         txtDescr_KeyUp(Me, Nothing)
                     End If
@@ -205,16 +205,16 @@ Public Class frmTaxType
     End Sub
     '==============================================================================================================================================================================
     Private Sub InitTable()
-        Dim s As String = ""
+        Dim sSQL As String = ""
         '---
         grdTaxType.DataSource = Nothing
         If Not m_Data Is Nothing Then m_Data.Dispose()
         m_Data = New clsData
-        s = " SELECT tTaxType.ID, tTaxType.Descr, tTaxType.dValue " & _
+        sSQL = " SELECT tTaxType.ID, tTaxType.Descr, tTaxType.dValue " & _
           "          FROM   tTaxType  " & _
           " ORDER BY tTaxType.Descr"
         '-----------------------------------------------------------------------
-        m_Data._AddTable(s, "tTaxType", "ID")
+        m_Data._AddTable(sSQL, "tTaxType", "ID")
         '-----------------------------------------------------------------------
         PrepareDataset(m_Data._DataSet)
         grdTaxType.DataSource = m_clsDataManager.p_DataSet.Tables(0)
