@@ -162,13 +162,13 @@ Public Class frmTopping
     ''' This handles TextChanged rather than ValueChanged, so typing turns on edit mode before the
     ''' value is committed.
     ''' </summary>
-    Private Sub txtdPrice_ValueChanged(sender As Object, e As EventArgs) Handles txtdPrice.TextChanged
+    Private Sub txtdPrice_TextChanged(sender As Object, e As EventArgs) Handles txtdPrice.TextChanged
         If Not m_bInitControls Then
             EnableControlsForEditMode(True)
         End If
     End Sub
 
-    Private Sub txtdQty_ValueChanged(sender As Object, e As EventArgs) Handles txtdQty.TextChanged
+    Private Sub txtdQty_TextChanged(sender As Object, e As EventArgs) Handles txtdQty.TextChanged
         If Not m_bInitControls Then
             EnableControlsForEditMode(True)
         End If
