@@ -187,11 +187,11 @@ Public Class frmTopping
                 row = grdToppingVariation.SelectedRows(0)
                 If row IsNot Nothing Then
                     Try
-                        Dim frmSelectPrice As New frmSelectPrice(row.Cells("VariationDescr").Value)
-                        frmSelectPrice._Price = row.Cells("dPrice").Value
-                        frmSelectPrice.ShowDialog()
-                        If (frmSelectPrice._OK) Then
-                            row.Cells("dPrice").Value = frmSelectPrice._Price
+                        Dim frmPrice As New frmSelectPrice(row.Cells("VariationDescr").Value)
+                        frmPrice._Price = row.Cells("dPrice").Value
+                        frmPrice.ShowDialog()
+                        If (frmPrice._OK) Then
+                            row.Cells("dPrice").Value = frmPrice._Price
                             grdToppingVariation.Refresh()
                             ' Deselecting the row raises SelectionChanged again. The guard stops
                             ' the price dialog from reopening.
@@ -222,14 +222,14 @@ Public Class frmTopping
 
     Private Sub btnSetVariationValues_Click(sender As Object, e As EventArgs) Handles btnSetVariationValues.Click
         Try
-            Dim frmSelectPrice As New frmSelectPrice(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "All Variations"))
-            frmSelectPrice._Price = 0
-            frmSelectPrice.ShowDialog()
-            If (frmSelectPrice._OK) Then
+            Dim frmPrice As New frmSelectPrice(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "All Variations"))
+            frmPrice._Price = 0
+            frmPrice.ShowDialog()
+            If (frmPrice._OK) Then
                 ' Every variation row gets the same price, for example 0.50 on each.
                 m_bInitControls = True
                 For Each row As DataGridViewRow In grdToppingVariation.Rows
-                    row.Cells("dPrice").Value = frmSelectPrice._Price
+                    row.Cells("dPrice").Value = frmPrice._Price
                 Next
                 grdToppingVariation.Refresh()
                 m_bInitControls = False
