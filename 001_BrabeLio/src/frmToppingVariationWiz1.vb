@@ -149,8 +149,8 @@ Public Class frmToppingVariationWiz1
         cmbSelectedGroup.Items.Clear()
         ' Combo items are added in list order, so combo index i always maps to
         ' m_FoodGroupsList(i). btnNext_Click and InitComboVariation rely on this.
-        For Each Variationitem As cls_Item_ID_Descr In m_FoodGroupsList
-            cmbSelectedGroup.Items.Add(Variationitem._Descr)
+        For Each FoodGroupItem As cls_Item_ID_Descr In m_FoodGroupsList
+            cmbSelectedGroup.Items.Add(FoodGroupItem._Descr)
         Next
         m_bInitControls = False
     End Sub
