@@ -127,7 +127,7 @@ Public Class frmUser
                 Else
 
                     Dim l_tPerson As tPerson
-                    Dim l_tUser1 As tUser
+                    Dim l_tNewUser As tUser
                     If m_bInsertMode Then
                         ' insert person first
                         l_DataContext = New BrabeLioDataContext(g_strConnectionString)
@@ -136,17 +136,17 @@ Public Class frmUser
                         l_DataContext.SubmitChanges()
 
                         ' insert user
-                        l_tUser1 = New tUser
-                        l_tUser1.UserName = txtUserName.Text
-                        l_tUser1.sIDPassword = txtsIDPassword.Text
-                        l_tUser1.sPassword = txtsPassword.Text
-                        l_tUser1.PersonID = l_tPerson.ID
+                        l_tNewUser = New tUser
+                        l_tNewUser.UserName = txtUserName.Text
+                        l_tNewUser.sIDPassword = txtsIDPassword.Text
+                        l_tNewUser.sPassword = txtsPassword.Text
+                        l_tNewUser.PersonID = l_tPerson.ID
 
-                        l_DataContext.tUsers.InsertOnSubmit(l_tUser1)
+                        l_DataContext.tUsers.InsertOnSubmit(l_tNewUser)
                         l_DataContext.SubmitChanges()
 
                         g_ExecuteNonQuery(" INSERT INTO tFoodGroupUser (FoodGroupID, UserID, iOrder, iColumn, iColor, IsExpandable, IsParentButtonOnTop, iCatalogStyle) " & _
-                            " SELECT FoodGroupID, " & l_tUser1.ID.ToString & ", iOrder, iColumn, iColor, IsExpandable, IsParentButtonOnTop, iCatalogStyle " & _
+                            " SELECT FoodGroupID, " & l_tNewUser.ID.ToString & ", iOrder, iColumn, iColor, IsExpandable, IsParentButtonOnTop, iCatalogStyle " & _
                             " FROM tFoodGroupUser WHERE UserID = " & g_AdminUserID.ToString)
 
                         InitTable()
@@ -376,7 +376,7 @@ Public Class frmUser
     End Sub
 
     Private Sub txtUserPasswordLength_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUserPasswordLength.Validated
-        Dim l_sc As String = ""
+        Dim l_sNewPassword As String = ""
         g_DBParameter.SetDBParameter("UserPasswordLength", txtUserPasswordLength.Text, False, False)
         If g_iUserPasswordLength <> txtUserPasswordLength.Value Then
             Try
@@ -388,11 +388,11 @@ Public Class frmUser
                     g_iUserPasswordLength = Convert.ToInt32(txtUserPasswordLength.Value)
                     txtsIDPassword.MaxLength = g_iUserPasswordLength
 
-                    l_sc = g_Repeat("0"c, g_iUserPasswordLength)
-                    l_tUser.sIDPassword = l_sc
+                    l_sNewPassword = g_Repeat("0"c, g_iUserPasswordLength)
+                    l_tUser.sIDPassword = l_sNewPassword
 
                     l_DataContext.SubmitChanges()
-                    MessageBox.Show("The Admin login password is changed to " & l_sc, "Information")
+                    MessageBox.Show("The Admin login password is changed to " & l_sNewPassword, "Information")
                     InitTable()
                 End If
 
@@ -403,7 +403,7 @@ Public Class frmUser
     End Sub
 
     Private Sub txtAdminPasswordLength_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAdminPasswordLength.Validated
-        Dim l_sc As String = ""
+        Dim l_sNewPassword As String = ""
         g_DBParameter.SetDBParameter("AdminPasswordLength", txtAdminPasswordLength.Text, False, False)
         If g_iAdminPasswordLength <> txtAdminPasswordLength.Value Then
             Try
@@ -415,10 +415,10 @@ Public Class frmUser
                     g_iAdminPasswordLength = Convert.ToInt32(txtAdminPasswordLength.Value)
                     txtsPassword.MaxLength = g_iAdminPasswordLength
                     txtsPassword1.MaxLength = g_iAdminPasswordLength
-                    l_sc = g_Repeat("0"c, g_iAdminPasswordLength)
-                    l_tUser.sPassword = l_sc
+                    l_sNewPassword = g_Repeat("0"c, g_iAdminPasswordLength)
+                    l_tUser.sPassword = l_sNewPassword
                     l_DataContext.SubmitChanges()
-                    MessageBox.Show("The Admin password is changed to " & l_sc, "Information")
+                    MessageBox.Show("The Admin password is changed to " & l_sNewPassword, "Information")
                     InitTable()
                 End If
 
@@ -439,19 +439,19 @@ Public Class frmUser
     End Sub
 
     Private Sub InitTable()
-        Dim sSC As String = ""
+        Dim sSQL As String = ""
         grdUser.DataSource = Nothing
         If Not m_Data Is Nothing Then m_Data.Dispose()
         m_Data = New clsData
 
-        sSC = _
+        sSQL = _
            " SELECT tUser.ID, tUser.UserName, tUser.sPassword, tUser.sIDPassword, tUser.PersonID, " & _
            "         ISNULL(tPersonWaiter.ID, 0) PersonWaiterID , ISNULL(tPersonDriver.ID, 0) PersonDriverID   " & _
            "        FROM   tUser   " & _
            "LEFT JOIN  tPersonWaiter on tPersonWaiter.PersonID = tUser.PersonID " & _
            " LEFT JOIN  tPersonDriver on tPersonDriver.PersonID = tUser.PersonID " & _
            " WHERE  tUser.isDeleted = 0 ORDER BY tUser.ID"
-        m_Data._AddTable(sSC, "tUser", "ID")
+        m_Data._AddTable(sSQL, "tUser", "ID")
         ' set visuals
         PrepareDataset(m_Data._DataSet)
 
