@@ -49,12 +49,12 @@ Public Class frmSelectFood
         ' pieces already on open order lines: 10 available and 10 ordered clears it, 11 and 10
         ' keeps it.
         If _bForceUnselect = False AndAlso grdBundleDetail.SelectedRows.Count > 0 Then
-            Dim dataRow As DataGridViewRow
+            Dim oRow As DataGridViewRow
 
-            dataRow = grdBundleDetail.SelectedRows.Item(0)
+            oRow = grdBundleDetail.SelectedRows.Item(0)
 
-            If g_GetFieldBoolean(dataRow.Cells("hasQtyAvailability").Value) Then
-                If g_GetFieldDecimal(dataRow.Cells("dAvailableQty").Value) > g_GetFieldDecimal(dataRow.Cells("SumPieces").Value) Then
+            If g_GetFieldBoolean(oRow.Cells("hasQtyAvailability").Value) Then
+                If g_GetFieldDecimal(oRow.Cells("dAvailableQty").Value) > g_GetFieldDecimal(oRow.Cells("SumPieces").Value) Then
                     'a ok, are some pieces left
                 Else
                     ' Both ClearSelection and CurrentCell = Nothing fire SelectionChanged again,
@@ -73,32 +73,32 @@ Public Class frmSelectFood
         ' nothing and the form stays open.
         If grdBundleDetail.SelectedRows.Count > 0 Then
             Dim l_FoodVariationID As Decimal = 0
-            Dim dataRow As DataGridViewRow
+            Dim oRow As DataGridViewRow
 
-            dataRow = grdBundleDetail.SelectedRows.Item(0)
+            oRow = grdBundleDetail.SelectedRows.Item(0)
 
             Dim h_frmSelectVariation As frmSelectVariation
 
-            If Not dataRow Is Nothing Then
+            If Not oRow Is Nothing Then
                 ' FoodVariationID is the largest bundle variation ID for this food. It stands only
                 ' when there is no variation choice below.
-                _FoodVariationID = dataRow.Cells("FoodVariationID").Value
+                _FoodVariationID = oRow.Cells("FoodVariationID").Value
                 _FoodVariationDescr = "" 'get the variation from the other grid
                 _OK = True
-                _FoodID = dataRow.Cells("FoodID").Value
-                _FoodVAT = g_GetFieldDecimal(dataRow.Cells("FoodVAT").Value)
-                _FoodDescr = g_GetFieldText(dataRow.Cells("FoodDescr").Value, "")
-                _FoodGroupDescr = g_GetFieldText(dataRow.Cells("FoodGroupDescr").Value, "")
-                _hasQtyAvailability = g_GetFieldBoolean(dataRow.Cells("hasQtyAvailability").Value)
-                _TaxTableID = g_GetFieldDecimal(dataRow.Cells("TaxTableID").Value)
+                _FoodID = oRow.Cells("FoodID").Value
+                _FoodVAT = g_GetFieldDecimal(oRow.Cells("FoodVAT").Value)
+                _FoodDescr = g_GetFieldText(oRow.Cells("FoodDescr").Value, "")
+                _FoodGroupDescr = g_GetFieldText(oRow.Cells("FoodGroupDescr").Value, "")
+                _hasQtyAvailability = g_GetFieldBoolean(oRow.Cells("hasQtyAvailability").Value)
+                _TaxTableID = g_GetFieldDecimal(oRow.Cells("TaxTableID").Value)
                 ' MaxPrice is the highest variation price of the food in the bundle. A variation
                 ' picked below replaces it.
-                _CurrentFoodPrice = g_GetFieldDecimal(dataRow.Cells("MaxPrice").Value)
+                _CurrentFoodPrice = g_GetFieldDecimal(oRow.Cells("MaxPrice").Value)
 
                 ' Only foods with more than one variation row ask for a variation. Otherwise the
                 ' row's own variation and price are returned.
-                If g_GetFieldInteger(dataRow.Cells("VariationCnt").Value) > 1 Then
-                    h_frmSelectVariation = New frmSelectVariation(clsMessageProcessor.enumType.Unknown, Cursor.Position, GetVariationsList(g_GetFieldDecimal(dataRow.Cells("FoodID").Value)))
+                If g_GetFieldInteger(oRow.Cells("VariationCnt").Value) > 1 Then
+                    h_frmSelectVariation = New frmSelectVariation(clsMessageProcessor.enumType.Unknown, Cursor.Position, GetVariationsList(g_GetFieldDecimal(oRow.Cells("FoodID").Value)))
                     h_frmSelectVariation._ParentButton = Nothing
                     h_frmSelectVariation._ChildButtonHeight = 30
                     h_frmSelectVariation._ChildButtonWidth = 28

@@ -26,13 +26,13 @@ Public Class frmSelectPersonSupplier
     Private Sub btnReturnSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReturnSelected.Click
         ' With no rows or no selection, the click does nothing.
         If grdPersonSupplier.SelectedRows.Count > 0 Then
-            Dim dataGridViewRow As DataGridViewRow = grdPersonSupplier.SelectedRows(0)
-            If dataGridViewRow IsNot Nothing Then
+            Dim row As DataGridViewRow = grdPersonSupplier.SelectedRows(0)
+            If row IsNot Nothing Then
                 Try
                     ' _OK is set only after both cells are read, so if either read throws, the
                     ' dialog stays open with _OK False.
-                    _SelectedID = g_GetFieldDecimal(dataGridViewRow.Cells("ID").Value)
-                    _sName = g_GetFieldText(dataGridViewRow.Cells("sName").Value, "")
+                    _SelectedID = g_GetFieldDecimal(row.Cells("ID").Value)
+                    _sName = g_GetFieldText(row.Cells("sName").Value, "")
                     _OK = True
                     Me.Close()
                 Catch ex As Exception
