@@ -481,7 +481,6 @@ Public Class frmPayment
     End Sub
 
     Private Function CreateAllMoneyMove() As Boolean
-        Dim bReturn As Boolean = False
         Dim dbData As New BrabeLioDataContext(g_strConnectionString), dbMoneyMove As tMoneyMove = Nothing, dbMoneyMoveDetail As tMoneyMoveDetail
         Dim dTotal As Decimal = _Total, dbOrder As tOrder, dAmount As Decimal
         Try
@@ -542,8 +541,7 @@ Public Class frmPayment
                     dPoints = Math.Floor(dPoints)
                     g_DoUpdateRow(" ID = (SELECT CustomerID FROM tCustomerContact WHERE ID = " & dbOrder.CustomerContactID.ToString & " )", " dPointsEarned = dPointsEarned + " & dPoints.ToString, "tCustomer")
                 End If
-                bReturn = True
-                Return bReturn
+                Return True
             End If
         Catch ex As Exception
             g_ErrorMessage("creating payment", ex.Message, "Attention", False)
