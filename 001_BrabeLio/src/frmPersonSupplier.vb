@@ -75,13 +75,13 @@ Public Class frmPersonSupplier
             ' Names are compared trimmed and upper-cased, and deleted rows are ignored. The
             ' current row is excluded, so renaming a supplier to its own name is allowed. In
             ' insert mode the ID is 0, so every active row is checked.
-            Dim cat = (From t As tPersonSupplier In db.tPersonSuppliers
+            Dim ExistingSupplier = (From t As tPersonSupplier In db.tPersonSuppliers
                       Where t.sName.Trim.ToUpper = txtsName.Text.Trim.ToUpper _
                       And t.IsDeleted = 0 _
                       And t.ID <> m_SelectedID _
                       Select t).FirstOrDefault
 
-            If cat IsNot Nothing Then
+            If ExistingSupplier IsNot Nothing Then
                 MsgBox("Supplier Already Exists in Database")
                 ' Discards the typed name and restores the selected row's name.
                 btnCancel_Click(Me, Nothing)
@@ -140,7 +140,7 @@ Public Class frmPersonSupplier
     End Sub
 
 
-    Private Sub txtDescr_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtsName.TextChanged
+    Private Sub txtsName_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtsName.TextChanged
         If (Not m_bInitControls) Then
             EnableControlsForEditMode(True)
         End If
@@ -151,7 +151,7 @@ Public Class frmPersonSupplier
     ''' Upper-cases the text once its trimmed length reaches one, which capitalises the first
     ''' letter. The caret is then put back after it.
     ''' </summary>
-    Private Sub txtsPersonSupplierName_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtsName.KeyUp
+    Private Sub txtsName_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtsName.KeyUp
         If txtsName.Text.Trim.Length > 0 Then
 
             If (txtsName.Text.Trim.Length = 1) Then
@@ -178,7 +178,7 @@ Public Class frmPersonSupplier
             e.Handled = True
             Me.txtsName.Text &= e.KeyChar.ToString.ToUpper
             Me.txtsName.SelectionStart = i + 1
-            txtsPersonSupplierName_KeyUp(Me, Nothing)
+            txtsName_KeyUp(Me, Nothing)
         End If
     End Sub
 

@@ -77,7 +77,7 @@ Public Class frmSelectDeliveryFee
     ''' Clicking outside the form, or pressing Cancel, ends here: nothing is chosen and focus
     ''' returns to the main window.
     ''' </summary>
-    Private Sub frmStatementLineEdit_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmSelectDeliveryFee_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
         _OK = False
         g_MessageProcessor._PocessMessage(clsMessageProcessor.enumType.Focus_MainWindow, Nothing, Nothing, Nothing, Nothing)
         Me.Close()
@@ -88,7 +88,7 @@ Public Class frmSelectDeliveryFee
     ''' Only the CurrentOrder_SetDeliveryFee message type sends the amount on. For other types the
     ''' caller reads _OK, _DeliveryFeeID and _DeliveryFeeDescr after the form closes.
     ''' </summary>
-    Private Sub UcItem1_Click(sender As Object, e As EventArgs)
+    Private Sub Item_Click(sender As Object, e As EventArgs)
         Dim ucItem As ucItemDeliveryFee = DirectCast(sender, ucItemDeliveryFee)
         _OK = True
         _DeliveryFeeID = ucItem._ID
@@ -113,7 +113,7 @@ Public Class frmSelectDeliveryFee
             Else
                 oItem = _AddItem(0, "0.00")
             End If
-            AddHandler oItem.Click, AddressOf UcItem1_Click
+            AddHandler oItem.Click, AddressOf Item_Click
             Dim DB As New BrabeLioDataContext(g_strConnectionString)
             Dim DeliveryFees As IQueryable(Of tDeliveryFee) = From t In DB.tDeliveryFees _
                                               Order By t.Amount _
@@ -136,7 +136,7 @@ Public Class frmSelectDeliveryFee
                                 ' The custom button needs its handler here because oItem is
                                 ' replaced on the next line. The row added after it gets its
                                 ' handler below the If.
-                                AddHandler oItem.Click, AddressOf UcItem1_Click
+                                AddHandler oItem.Click, AddressOf Item_Click
                                 oItem = _AddItem(Amount, Amount.ToString("####0.00"))
                                 bExtraFeeAdded = True
                             Else
@@ -150,13 +150,13 @@ Public Class frmSelectDeliveryFee
                     End If
                     oItem._ID = oDeliveryFee.ID
 
-                    AddHandler oItem.Click, AddressOf UcItem1_Click
+                    AddHandler oItem.Click, AddressOf Item_Click
                 Next
                 ' A custom fee above every table amount goes last. A custom fee of 0 was already
                 ' placed at the top.
                 If _ExtraFee > 0 AndAlso bExtraFeeAdded = False Then
                     oItem = _AddItem(_ExtraFee, _ExtraFeeText & _ExtraFee.ToString("####0.00"))
-                    AddHandler oItem.Click, AddressOf UcItem1_Click
+                    AddHandler oItem.Click, AddressOf Item_Click
                 End If
             End If
         Catch ex As Exception
@@ -170,34 +170,34 @@ Public Class frmSelectDeliveryFee
     ''' needs at least 187.2 plus m_Height.
     ''' </summary>
     Public Function _AddItem(ByVal Amount As Decimal, ByVal sDescr As String) As ucItemDeliveryFee
-        Dim ucItemMatrial As ucItemDeliveryFee = Nothing
+        Dim ucItem As ucItemDeliveryFee = Nothing
         Try
             Dim iCount As Integer = _Count
 
-            ucItemMatrial = New ucItemDeliveryFee
-            ucItemMatrial._TabIndex = iCount + 1 'Set TabIndex First
-            ucItemMatrial._Amount = Amount
-            ucItemMatrial._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
-            ucItemMatrial._Location = New Point(_StartingPositionChildren.X, CInt(_StartingPositionChildren.Y + iCount * (_StartingSizeCildren.Height * 1.2)))
+            ucItem = New ucItemDeliveryFee
+            ucItem._TabIndex = iCount + 1 'Set TabIndex First
+            ucItem._Amount = Amount
+            ucItem._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
+            ucItem._Location = New Point(_StartingPositionChildren.X, CInt(_StartingPositionChildren.Y + iCount * (_StartingSizeCildren.Height * 1.2)))
 
-            If Height < CInt(iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height Then
+            If Height < (iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height Then
                 Height = CInt((iCount + 1) * (_StartingSizeCildren.Height * 1.2) + m_Height)
             End If
 
-            ucItemMatrial._Descr = sDescr
-            ucItemMatrial.Font = New Font(btnCancel.Font.FontFamily, btnCancel.Font.Size)
+            ucItem._Descr = sDescr
+            ucItem.Font = New Font(btnCancel.Font.FontFamily, btnCancel.Font.Size)
 
-            ucItemMatrial._InitControl()
-            _Children.Add(ucItemMatrial)
+            ucItem._InitControl()
+            _Children.Add(ucItem)
 
-            Controls.Add(ucItemMatrial)
-            ucItemMatrial.Visible = True
+            Controls.Add(ucItem)
+            ucItem.Visible = True
         Catch ex As Exception
             g_ErrorMessage("adding item", ex.Message, "Attention", True)
         End Try
 
         ' If an exception occurs, the error is shown and Nothing is returned.
-        Return ucItemMatrial
+        Return ucItem
 
     End Function
     ''' <summary>
@@ -212,8 +212,8 @@ Public Class frmSelectDeliveryFee
         Dim iWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
         Dim iHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
 
-        If Screen.PrimaryScreen.WorkingArea.Height < CInt(Bottom + btnCancel.Height) Then
-            Top = CInt(Screen.PrimaryScreen.WorkingArea.Height - Height - btnCancel.Height)
+        If Screen.PrimaryScreen.WorkingArea.Height < Bottom + btnCancel.Height Then
+            Top = Screen.PrimaryScreen.WorkingArea.Height - Height - btnCancel.Height
         End If
         If Right > iWidth Then
             Left = CInt(iWidth - (Width + Width * 0.5))
@@ -224,6 +224,6 @@ Public Class frmSelectDeliveryFee
     End Sub
 #End Region
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        frmStatementLineEdit_Deactivate(sender, Nothing)
+        frmSelectDeliveryFee_Deactivate(sender, Nothing)
     End Sub
 End Class

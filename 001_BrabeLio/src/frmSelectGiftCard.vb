@@ -15,7 +15,7 @@ Public Class frmSelectGiftCard
         Me._CustomerID = CustomerID
     End Sub
 
-    Private Sub frmBundleDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectGiftCard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitTable()
 
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
@@ -108,11 +108,11 @@ Public Class frmSelectGiftCard
         End Try
     End Function
     Private Sub FixPosition()
-        Dim iFormWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim iFormHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         Me.StartPosition = FormStartPosition.Manual
-        Me.Left = CInt(iFormWidth / 2 - Me.Width / 2)
-        Me.Top = CInt(iFormHeight * 0.15)
+        Me.Left = CInt(iScreenWidth / 2 - Me.Width / 2)
+        Me.Top = CInt(iScreenHeight * 0.15)
     End Sub
 
 End Class

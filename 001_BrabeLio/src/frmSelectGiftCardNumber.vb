@@ -12,7 +12,7 @@ Public Class frmSelectGiftCardNumber
         Me.Text = sTitle
     End Sub
 
-    Private Sub frmSelectMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectGiftCardNumber_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FixPosition()
         g_SetIcon(Me)
     End Sub
@@ -40,7 +40,7 @@ Public Class frmSelectGiftCardNumber
         End If
     End Sub
 
-    Private Sub txtdPrice_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDescr.LostFocus
+    Private Sub txtDescr_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDescr.LostFocus
         m_GotFocus = False
     End Sub
 
@@ -57,9 +57,9 @@ Public Class frmSelectGiftCardNumber
         Me.Close()
     End Sub
     Private Sub FixPosition()
-        Dim iFormWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
         Me.StartPosition = FormStartPosition.Manual
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iFormWidth / 2) - (Me.Width / 2)))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2)))
         Me.Top = CInt(Me.Height * 0.5)
     End Sub
 End Class

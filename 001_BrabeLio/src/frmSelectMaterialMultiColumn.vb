@@ -32,7 +32,7 @@ Public Class frmSelectMaterialMultiColumn
     End Sub
 
 #Region "Form Events"
-    Private Sub frmSelectMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectMaterialMultiColumn_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim SQLstring As String
         Dim xWhereExpr As String = ""
 
@@ -139,37 +139,37 @@ Public Class frmSelectMaterialMultiColumn
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub FixPosition()
-        Dim sWidth As Integer
-        Dim sHeight As Integer
-        Dim ftheSizeFactor As Integer
+        Dim iScreenWidth As Integer
+        Dim iScreenHeight As Integer
+        Dim iSizeFactor As Integer
 
-        sWidth = Screen.PrimaryScreen.WorkingArea.Width
-        sHeight = Screen.PrimaryScreen.WorkingArea.Height
-        ftheSizeFactor = GetTheSizeFactor()
+        iScreenWidth = Screen.PrimaryScreen.WorkingArea.Width
+        iScreenHeight = Screen.PrimaryScreen.WorkingArea.Height
+        iSizeFactor = GetTheSizeFactor()
         ' Manual placement makes the Left and Top values below take effect instead of
         ' CenterScreen.
         StartPosition = FormStartPosition.Manual
         'If it has muliple columns then use a different logic to position
         If UcMaterialList1._ColumnNo > 1 Then
             ' At small factors the label is shrunk to 24 so the list gets the freed height.
-            If ftheSizeFactor < 4 Then
+            If iSizeFactor < 4 Then
                 lblMSG.Height = 24
                 UcMaterialList1.Top = lblMSG.Bottom + 2
                 UcMaterialList1.Height = btnCancel.Top - 4 - UcMaterialList1.Top
             End If
             'set the form size to 96% of the screen height
-            Me.Height = CInt(sHeight * 0.96)
+            Me.Height = CInt(iScreenHeight * 0.96)
             ' The list is refreshed after the height change so its measured width matches the new
             ' layout.
             UcMaterialList1._RefreshList(False)
             Me.Width = UcMaterialList1._ListSize.Width + (UcMaterialList1.Left + 10) * 2
             lblMSG.Width = UcMaterialList1.Width
-            Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (sWidth / 2 - Me.Width / 2))
+            Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (iScreenWidth / 2 - Me.Width / 2))
         End If
         ' Centred within the working area, offset by its Left and Top, so taskbars and secondary
         ' screen origins are respected.
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (sWidth / 2 - Me.Width / 2))
-        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + (sHeight / 2 - Me.Height / 2))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + (iScreenWidth / 2 - Me.Width / 2))
+        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + (iScreenHeight / 2 - Me.Height / 2))
 
     End Sub
 
@@ -235,17 +235,17 @@ Public Class frmSelectMaterialMultiColumn
     ''' <returns>Integer with the size factor</returns>
     ''' <remarks></remarks>
     Private Function GetTheSizeFactor() As Integer
-        Dim xvalue As String = ""
-        Dim size As Integer = 3
-        g_DBParameter.GetDBParameter("SelectMaterialMultiCol_ButtonSizeFactor", xvalue, "3", False, False)
+        Dim sSizeFactor As String = ""
+        Dim iSizeFactor As Integer = 3
+        g_DBParameter.GetDBParameter("SelectMaterialMultiCol_ButtonSizeFactor", sSizeFactor, "3", False, False)
         Try
             ' A missing or unparsable stored value yields 3. A stored number outside 1 to 8 is
             ' returned as is and only handled by SetFormSize's default case.
-            size = Integer.Parse(xvalue)
+            iSizeFactor = Integer.Parse(sSizeFactor)
         Catch ex As Exception
-            size = 3
+            iSizeFactor = 3
         End Try
-        Return size
+        Return iSizeFactor
 
     End Function
 

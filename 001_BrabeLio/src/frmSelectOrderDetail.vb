@@ -23,7 +23,7 @@ Public Class frmSelectOrderDetail
     Private m_bRecomputeTotal As Boolean = False
 
     '-------------------------------------------------------------------------
-    Private Sub frmSelectOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectOrderDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         InitTable()
         g_SetIcon(Me)
     End Sub
@@ -79,8 +79,8 @@ Public Class frmSelectOrderDetail
         ' Example: lines of 10.00 and 5.00 with 5.00 edited to 7.00 give 17.00.
         If bPrice_changed Then
             txtTotal.Value = 0
-            For Each rowobsload As DataRow In _DataSelected._DataSet.Tables(0).Rows
-                txtTotal.Value = txtTotal.Value + g_GetFieldDecimal(rowobsload("dTotal"))
+            For Each rowLine As DataRow In _DataSelected._DataSet.Tables(0).Rows
+                txtTotal.Value = txtTotal.Value + g_GetFieldDecimal(rowLine("dTotal"))
             Next
         End If
 
@@ -263,7 +263,7 @@ Public Class frmSelectOrderDetail
     End Sub
 
     '-------------------------------------------------------------------------
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
     '-------------------------------------------------------------------------

@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 Public Class frmSelectOrderStatus
     Public _OK As Boolean = False
     Public _iStatus As Integer
-    Public _VariationDescr As String = ""
+    Public _StatusDescr As String = ""
     Public _ControlDistance As Integer = g_ControlDistance
     Public _StartingPositionChildren As New System.Drawing.Point(0, 0)
     Public _StartingSizeCildren As New System.Drawing.Size(0, 0)
@@ -56,7 +56,7 @@ Public Class frmSelectOrderStatus
         m_PosCursor = pos
     End Sub
 
-    Private Sub frmSelectVariation_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSelectOrderStatus_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 
@@ -88,7 +88,7 @@ Public Class frmSelectOrderStatus
         Me.Close()
     End Sub
 
-    Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Item_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim ucItem As ucItemBase
         ucItem = CType(sender, ucItemBase)
         ' Clicks on the Cancelled entry do nothing here, so the dialog stays open and no status
@@ -96,7 +96,7 @@ Public Class frmSelectOrderStatus
         If ucItem._ID <> enumOrderStatus.Cancelled Then
             _OK = True
             _iStatus = ucItem._ID
-            _VariationDescr = ucItem._Descr
+            _StatusDescr = ucItem._Descr
             Me.Close()
             g_MessageProcessor._PocessMessage(clsMessageProcessor.enumType.OrderList_StatusChange, _ParentButton, _iStatus, _OrderID, Nothing)
         End If
@@ -166,7 +166,7 @@ Public Class frmSelectOrderStatus
             ' this item's status whether the item can be clicked. Disabled items stay visible.
             ucItem.Enabled = g_IsOrderStatusEnabled(_OrderStarted, _iStatus, iStat, True, False)
             Me.Controls.Add(ucItem)
-            AddHandler ucItem.Click, AddressOf Me.UcItem1_Click
+            AddHandler ucItem.Click, AddressOf Me.Item_Click
             ucItem.Visible = True
         Catch EX As Exception
             g_ErrorMessage("adding item", EX.Message, "Attention", True)
@@ -183,10 +183,10 @@ Public Class frmSelectOrderStatus
         Me.StartPosition = FormStartPosition.Manual
         Me.Left = pos.X
         Me.Top = pos.Y - Me.Height * 0.5
-        Dim Width As Integer
-        Dim Height As Integer
-        Width = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
-        Height = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer
+        Dim iScreenHeight As Integer
+        iScreenWidth = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
+        iScreenHeight = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
         If System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height < Me.Bottom + Me.btnCancel.Height Then _
             Me.Top = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height - Me.btnCancel.Height
         If Me.Top < 0 Then Me.Top = 0

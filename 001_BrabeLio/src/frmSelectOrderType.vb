@@ -49,13 +49,13 @@ Public Class frmSelectOrderType
         Public _ListOfIDs As String = ""
     End Class
 
-    Private Sub frmSelectOrderStatus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectOrderType_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
         g_cLanguage._ProcessForm(Me)
         FixPosition(m_PosCursor)
         g_SetIcon(Me)
     End Sub
-    Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Item_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim clsOrderType As clsSelectOrderTypeItem = sender
         _OK = True
@@ -113,7 +113,7 @@ Public Class frmSelectOrderType
             End If
 
             Me.Controls.Add(ucIt)
-            AddHandler ucIt.Click, AddressOf UcItem1_Click
+            AddHandler ucIt.Click, AddressOf Item_Click
             ucIt.Visible = True
         Catch ex As Exception
             ' The result is Nothing only if construction failed. Any later failure returns a
@@ -134,8 +134,8 @@ Public Class frmSelectOrderType
         Me.StartPosition = FormStartPosition.Manual
         Me.Left = pos.X
         Me.Top = pos.Y - Me.Height * 0.5
-        Dim wx As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim wy As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         If Screen.PrimaryScreen.WorkingArea.Height < Me.Bottom + Me.btnCancel.Height Then
             Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height - Me.btnCancel.Height
         End If

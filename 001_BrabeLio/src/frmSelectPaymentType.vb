@@ -32,14 +32,14 @@ Public Class frmSelectPaymentType
         _Children = New List(Of ucItemFood)
         m_PosCursor = pos
     End Sub
-    Private Sub frmSelectPaymentMethod_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSelectPaymentType_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
     ''' <summary>
     ''' The layout values must be set before LoadTables, because _AddItem sizes and places the items
     ''' from them.
     ''' </summary>
-    Private Sub frmSelectOrderStatus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectPaymentType_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strCreditCardFee As String = "0.0"
         m_Height = Me.Height
         _StartingSizeCildren.Height = Me.btnCancel.Height
@@ -62,10 +62,10 @@ Public Class frmSelectPaymentType
         g_SetIcon(Me)
 
     End Sub
-    Private Sub frmSelectOrderStatus_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
+    Private Sub frmSelectPaymentType_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
 
     End Sub
-    Private Sub UcItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Item_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim btn As ucItemBase = sender
         ' ID 1 must match the fee button created in LoadTables.
@@ -115,7 +115,7 @@ Public Class frmSelectPaymentType
             ucIt._InitControl()
             _Children.Add(ucIt)
             Me.Controls.Add(ucIt)
-            AddHandler ucIt.Click, AddressOf UcItem1_Click
+            AddHandler ucIt.Click, AddressOf Item_Click
             ucIt.Visible = True
         Catch ex As Exception
             g_ErrorMessage("adding item", ex.Message, "Attention", True)
@@ -129,8 +129,8 @@ Public Class frmSelectPaymentType
         Me.StartPosition = FormStartPosition.Manual
         Me.Left = pos.X
         Me.Top = pos.Y - Me.Height * 0.5
-        Dim wx As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim wy As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         If Screen.PrimaryScreen.WorkingArea.Height < Me.Bottom + Me.btnCancel.Height Then
             Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height - Me.btnCancel.Height
         End If

@@ -62,7 +62,7 @@ Public Class frmSelectPrice
         End If
     End Sub
 
-    Private Sub frmSelectMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectPrice_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ItemDescr As String = ""
         FixPosition()
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
@@ -140,10 +140,10 @@ Public Class frmSelectPrice
     ''' </summary>
     Private Sub FixPosition()
         'fix horizontal possition
-        Dim Width As Integer
-        Width = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenWidth As Integer
+        iScreenWidth = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
         Me.StartPosition = FormStartPosition.Manual
-        Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Left + (Width / 2 - Me.Width / 2)
+        Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Left + (iScreenWidth / 2 - Me.Width / 2)
         Me.Top = Me.Height * 0.5
     End Sub
 

@@ -39,7 +39,7 @@ Public Class frmSelectPricePOS
 
     Private m_Keyboard As Process = Nothing
 
-    Private m_frm As frmFloatKeyboard
+    Private m_frmFloatKeyboard As frmFloatKeyboard
 
     Public _OK As Boolean = False
     Public _MultiplyValueBy As Decimal = 1D
@@ -64,7 +64,7 @@ Public Class frmSelectPricePOS
         End If
         ' Disposed, not closed: Mono closes no window while a modal form (this one) is active, and
         ' the keypad stayed open after its dialog.
-        If m_frm IsNot Nothing Then m_frm.Dispose()
+        If m_frmFloatKeyboard IsNot Nothing Then m_frmFloatKeyboard.Dispose()
 
     End Sub
 
@@ -87,13 +87,13 @@ Public Class frmSelectPricePOS
         ' in frmChangeOrderPrice); otherwise the program's own keypad (frmFloatKeyboard) types into
         ' the price box, beside this form. A missing Windows keyboard does not stop the form.
         If Not g_OnTextBoxesPopKeyboard Then
-            m_frm = New frmFloatKeyboard
-            m_frm.txtdPrice = txtdPrice
-            m_frm.StartPosition = FormStartPosition.Manual
-            m_frm.Location = New Point(Me.Right, Me.Top)
+            m_frmFloatKeyboard = New frmFloatKeyboard
+            m_frmFloatKeyboard.txtdPrice = txtdPrice
+            m_frmFloatKeyboard.StartPosition = FormStartPosition.Manual
+            m_frmFloatKeyboard.Location = New Point(Me.Right, Me.Top)
             ' Shown once the dialog's modal loop runs: Mono disables every window that exists when a
             ' dialog goes modal, and the keypad would take no clicks.
-            BeginInvoke(New MethodInvoker(Sub() If Visible Then m_frm.Show(Me)))
+            BeginInvoke(New MethodInvoker(Sub() If Visible Then m_frmFloatKeyboard.Show(Me)))
         Else
             Try
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
@@ -164,10 +164,10 @@ Public Class frmSelectPricePOS
     End Sub
 
     Private Sub FixPosition()
-        Dim width As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
         Me.StartPosition = FormStartPosition.Manual
         ' This centres the form horizontally in the primary working area.
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((width / 2) - (Me.Width / 2)))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2)))
         ' The top edge sits at a tenth of the form's own height; e.g. a height of 320 gives Top =
         ' 32.
         Me.Top = CInt(Me.Height * (2 / 20))
@@ -255,7 +255,7 @@ Public Class frmSelectPricePOS
 
     Private Sub btn_BackSpace_Click(sender As System.Object, e As System.EventArgs) Handles btn_BackSpace.Click
 
-        Dim i As Integer = txtdPrice._SelectionStart
+        Dim iSelStart As Integer = txtdPrice._SelectionStart
 
         ' With a selection, only the selected text is removed; with none, the character before the
         ' caret is removed.
@@ -263,14 +263,14 @@ Public Class frmSelectPricePOS
             If txtdPrice.Text.Length = txtdPrice._SelectionLength Then
                 txtdPrice.Text = ""
             Else
-                Dim s As String = ""
+                Dim sText As String = ""
                 If Not txtdPrice._SelectionStart <= 0 Then
-                    s = s & txtdPrice.Text.Substring(0, txtdPrice._SelectionStart)
+                    sText = sText & txtdPrice.Text.Substring(0, txtdPrice._SelectionStart)
                 End If
                 If txtdPrice._SelectionStart + txtdPrice._SelectionLength < txtdPrice.Text.Length Then
-                    s = s & txtdPrice.Text.Substring(txtdPrice._SelectionStart + txtdPrice._SelectionLength)
+                    sText = sText & txtdPrice.Text.Substring(txtdPrice._SelectionStart + txtdPrice._SelectionLength)
                 End If
-                txtdPrice.Text = s
+                txtdPrice.Text = sText
             End If
         Else
             If txtdPrice._SelectionStart > 0 Then
@@ -280,9 +280,9 @@ Public Class frmSelectPricePOS
             End If
         End If
 
-        If i > 0 Then
+        If iSelStart > 0 Then
             ' The caret moves one place left but never below zero.
-            txtdPrice._SelectionStart = i - 1
+            txtdPrice._SelectionStart = iSelStart - 1
         Else
             txtdPrice._SelectionStart = 0
         End If

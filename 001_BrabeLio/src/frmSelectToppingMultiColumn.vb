@@ -24,7 +24,7 @@ Public Class frmSelectToppingMultiColumn
         m_FoodID = FoodID
         m_VariationID = VariationID
     End Sub
-    Private Sub frmSelectTopping_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectToppingMultiColumn_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim sSQL As String = ""
         Dim sForceQuestionFilter As String = ""
         Dim sPriceFilter As String = ""
@@ -165,11 +165,11 @@ Public Class frmSelectToppingMultiColumn
     End Sub
 
     Private Function GetTheSizeFactor() As Integer
-        Dim s As String = ""
+        Dim sSizeFactor As String = ""
         Dim iValue As Integer = 3
-        g_DBParameter.GetDBParameter("SelectToppingMultiCol_ButtonSizeFactor", s, "3", False, False)
+        g_DBParameter.GetDBParameter("SelectToppingMultiCol_ButtonSizeFactor", sSizeFactor, "3", False, False)
         Try
-            iValue = Integer.Parse(s)
+            iValue = Integer.Parse(sSizeFactor)
         Catch ex As Exception
             ' A stored value that cannot be parsed falls back to the default of 3.
             iValue = 3

@@ -48,7 +48,7 @@ Public Class frmSelectVariation
 
   End Sub
 
-  Private Sub frmStatementLineEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+  Private Sub frmSelectVariation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     ' This is the height before any items are added, used as the base when the form grows.
     m_Height = Me.Height
     ' _ChildButtonHeight must be set before showing. At 0 the items have zero height.
@@ -74,7 +74,7 @@ Public Class frmSelectVariation
     Close()
   End Sub
 
-  Private Sub UcItem1_Click(sender As Object, e As EventArgs)
+  Private Sub Item_Click(sender As Object, e As EventArgs)
     Dim UcItem As ucItemFood
     UcItem = sender
     ' Any item click ends the dialog with that item's ID, description and price.
@@ -112,13 +112,13 @@ Public Class frmSelectVariation
         If _VariationID > 0 AndAlso _VariationID = g_GetFieldDecimal(newFoodVariation._VariationID) Then
           ucItemFoodVariation.BackColor = Color.LightCyan
         End If
-        AddHandler ucItemFoodVariation.Click, AddressOf UcItem1_Click
+        AddHandler ucItemFoodVariation.Click, AddressOf Item_Click
       Next
       If _bSelectAllMode Then
         ' The ID -2 marks "Select ALL". Clicking it returns _VariationID = -2 with price 0, and
         ' _AllIDs holds every listed ID.
         ucItemFoodVariation = _AddItem(-2, "Select ALL", 0)
-        AddHandler ucItemFoodVariation.Click, AddressOf UcItem1_Click
+        AddHandler ucItemFoodVariation.Click, AddressOf Item_Click
       End If
     Catch ex As Exception
 
@@ -130,30 +130,30 @@ Public Class frmSelectVariation
     Dim newVariation As ucItemFood = Nothing
 
     Try
-      Dim list As String = "0123456789",
-            number As Integer
+      Dim sDigits As String = "0123456789",
+            iCount As Integer
 
       ' The current count is also the zero-based position of the new item.
-      number = _Count()
+      iCount = _Count()
 
       newVariation = New ucItemFood
-      newVariation._TabIndex = number + 1
+      newVariation._TabIndex = iCount + 1
       newVariation._ID = ID
       newVariation._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
       newVariation._ParentGroupList = Nothing
       ' Items stack vertically with a gap of 10% of the item height. With height 40 the step is
       ' 44, so the third item (number 2) sits at Y = 10 + 88 = 98.
-      newVariation._Location = New Point(_StartingPositionChildren.X, _StartingPositionChildren.Y + (number * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1)))
+      newVariation._Location = New Point(_StartingPositionChildren.X, _StartingPositionChildren.Y + (iCount * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1)))
 
       ' The form only grows, to the starting height plus one step per item. The third item at
       ' height 40 needs m_Height + 132.
-      If Me.Height < (number + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height Then
-        Me.Height = (number + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height
+      If Me.Height < (iCount + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height Then
+        Me.Height = (iCount + 1) * (_StartingSizeCildren.Height + _StartingSizeCildren.Height * 0.1) + m_Height
       End If
 
       ' A leading "digit." prefix is dropped from the label, so "1.Large" at 2.5 shows as "Large
       ' (2.50)".
-      If sDescr.Length >= 2 AndAlso sDescr.Substring(1, 1) = "." AndAlso list.IndexOf(sDescr.Substring(0, 1)) >= 0 Then
+      If sDescr.Length >= 2 AndAlso sDescr.Substring(1, 1) = "." AndAlso sDigits.IndexOf(sDescr.Substring(0, 1)) >= 0 Then
         newVariation._Descr = sDescr.Substring(2) + " (" + dPrice.ToString("#,###,##0.00") + ")"
       Else
         newVariation._Descr = sDescr + " (" + dPrice.ToString("#,###,##0.00") + ")"
@@ -179,8 +179,8 @@ Public Class frmSelectVariation
     ' The form opens about a third of its height above the given point. If its bottom plus a
     ' button height would pass the working area, it is pulled up, and it is never placed above 0.
     Me.Top = pos.Y - Me.Height * 0.35
-    Dim width As Integer = Screen.PrimaryScreen.WorkingArea.Width,
-        height As Integer = Screen.PrimaryScreen.WorkingArea.Height
+    Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width,
+        iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
 
     If Screen.PrimaryScreen.WorkingArea.Height < Me.Bottom + btnCancel.Height Then
       Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height - btnCancel.Height

@@ -8,7 +8,7 @@ Public Class frmSetupWebStore
     Private Shared sh_dDownloading As Boolean = False
 
 #Region "Form Load - UnLoad"
-    Private Sub frmSetup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSetupWebStore_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sTmpString As String = ""
         m_InitControls = True
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
@@ -155,13 +155,13 @@ Public Class frmSetupWebStore
         End If
     End Sub
 
-    Private Sub dtWebPageOpenTime_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageOpenTimeOwn.ValueChanged
+    Private Sub dtWebPageOpenTimeOwn_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageOpenTimeOwn.ValueChanged
         If Not m_InitControls Then
             g_DBParameter.SetDBParameter("WebPageOpenTimeOwn", dtWebPageOpenTimeOwn.Value.ToString("HH:mm"), False, False)
         End If
     End Sub
 
-    Private Sub dtWebPageCloseTime_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageCloseTimeOwn.ValueChanged
+    Private Sub dtWebPageCloseTimeOwn_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageCloseTimeOwn.ValueChanged
         If Not m_InitControls Then
             g_DBParameter.SetDBParameter("WebPageCloseTimeOwn", dtWebPageCloseTimeOwn.Value.ToString("HH:mm"), False, False)
         End If
@@ -224,10 +224,10 @@ Public Class frmSetupWebStore
             myFileStream.Close()
             sh_FileName = sFilename
             sh_LabelIndicatorString = "/"
-            Dim dtThread As Threading.Thread = New Threading.Thread(AddressOf UploadFtpFile)
+            Dim oThread As Threading.Thread = New Threading.Thread(AddressOf UploadFtpFile)
             Me.Cursor = Cursors.WaitCursor
             EnableControls(False)
-            dtThread.Start()
+            oThread.Start()
         Catch ex As Exception
             g_ErrorMessage("Updateting Catalog", ex.Message, "Attention", False)
         End Try
@@ -238,10 +238,10 @@ Public Class frmSetupWebStore
         Try
             sh_LabelIndicatorString = "0"
 
-            Dim dtThread As Threading.Thread = New Threading.Thread(AddressOf DownloadFtpFile)
+            Dim oThread As Threading.Thread = New Threading.Thread(AddressOf DownloadFtpFile)
             Me.Cursor = Cursors.WaitCursor
             EnableControls(False)
-            dtThread.Start()
+            oThread.Start()
         Catch ex As Exception
             g_ErrorMessage("Updateting Catalog From Master", ex.Message, "Attention", False)
         End Try
@@ -507,19 +507,19 @@ Public Class frmSetupWebStore
     End Sub
 
     Public Function gGetUpdateValueStr(ByVal newValue As Object, ByVal oldValue As Object, ByVal strFieldsName As String, ByRef ReturnedQueryString As String) As Boolean
-        Dim bSame As Boolean
+        Dim bChanged As Boolean
         'check if same type, and not equal from the old value
         If (newValue IsNot Nothing OrElse oldValue Is Nothing) AndAlso (newValue Is Nothing OrElse oldValue IsNot Nothing) AndAlso newValue.GetType().Name = oldValue.GetType().Name Then
             'compare if not same, check if is not same as DbNull 
 
-            bSame = Not TypeOf newValue Is DBNull AndAlso (Not newValue.ToString.Equals(oldValue.ToString))
+            bChanged = Not TypeOf newValue Is DBNull AndAlso (Not newValue.ToString.Equals(oldValue.ToString))
 
         Else
-            bSame = True
+            bChanged = True
         End If
 
         ' do update
-        If bSame Then
+        If bChanged Then
 
             If TypeOf newValue Is DBNull Then
                 ReturnedQueryString += strFieldsName + " = NULL ,"

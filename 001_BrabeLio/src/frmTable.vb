@@ -26,7 +26,7 @@ Public Class frmTable
     ''' </summary>
     Dim m_decLastNewID As Decimal = -1
 
-    Private Sub frmTableArea_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTable_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType().FullName)
         g_cLanguage._ProcessForm(Me)
 
@@ -95,7 +95,7 @@ Public Class frmTable
         grdTableArea.Rows(e.RowIndex).Height = 40
     End Sub
 
-    Private Sub grdTableAreaDetail_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTable.RowsAdded
+    Private Sub grdTable_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTable.RowsAdded
         grdTable.Rows(e.RowIndex).Height = 40
     End Sub
 
@@ -170,8 +170,8 @@ Public Class frmTable
                                                            Select t)
                                         If Not tTableEXIST Is Nothing Then
                                             For Each tTableObj In tTableEXIST
-                                                Dim drAREX As DataRow = g_GetRow(m_DataDetail._DataSet, g_GetFieldDecimal(tTableObj.ID), "ID")
-                                                If drAREX Is Nothing Then
+                                                Dim drDetail As DataRow = g_GetRow(m_DataDetail._DataSet, g_GetFieldDecimal(tTableObj.ID), "ID")
+                                                If drDetail Is Nothing Then
                                                     tTableObj.IsDeleted = True
                                                 End If
                                             Next
@@ -534,13 +534,13 @@ Public Class frmTable
     End Sub
 
     Private Sub FixPosition()
-        Dim l As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim t As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim iScreenWidth As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim iScreenHeight As Integer = Screen.PrimaryScreen.WorkingArea.Height
         Me.StartPosition = FormStartPosition.Manual
         ' This centres the form in the primary screen's working area. For example, a
         ' 1920-pixel-wide area and an 820-pixel-wide form give Left = 960 - 410 = 550.
-        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((l / 2) - (Me.Width / 2)))
-        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + ((t / 2) - (Me.Height / 2)))
+        Me.Left = CInt(Screen.PrimaryScreen.WorkingArea.Left + ((iScreenWidth / 2) - (Me.Width / 2)))
+        Me.Top = CInt(Screen.PrimaryScreen.WorkingArea.Top + ((iScreenHeight / 2) - (Me.Height / 2)))
     End Sub
 
 End Class

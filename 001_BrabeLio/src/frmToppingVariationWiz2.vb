@@ -13,7 +13,7 @@ Public Class frmToppingVariationWiz2
 
     Private m_LanguageFormID As Decimal = 0
 
-    Private Sub frmCrossCheckToppingVariation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmToppingVariationWiz2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' --- NEW LANGUAGE SYSTEM CHANGES ----
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType().FullName)
         g_cLanguage._ProcessForm(Me)
@@ -77,7 +77,7 @@ Public Class frmToppingVariationWiz2
     End Sub
 
     Private Sub InitDetailTable()
-        Dim m_sSQL As String = ""
+        Dim sSQL As String = ""
 
         ' The grid is unbound before the old data is disposed, so it never shows a disposed table.
         grdMaterialDetail.DataSource = Nothing
@@ -91,8 +91,8 @@ Public Class frmToppingVariationWiz2
         ' one, and has a non-deleted topping with no tToppingVariation row for that variation. The
         ' filters on tFoodGroup.ID and tTopping.IsDeleted drop any rows the outer joins leave
         ' empty.
-        m_sSQL = "                     SELECT distinct  tFood.id, ISNULL(tFoodGroup.Descr,'') + ' \ ' + tFood.Descr FoodDescr                 FROM tTopping                                                                                                                                       LEFT JOIN tFood ON tFood.ID = tTopping.FoodID                                                                                                      LEFT JOIN tFoodGroup ON tFood.FoodGroupID = tFoodGroup.ID                                                                                          RIGHT JOIN (                                                                                                                                                       select tFoodVariation.*, tVariation.Descr vardescr                                                                                                  from tFoodVariation                                                                                                                                   left join tVariation on tVariation.ID = tFoodVariation.VariationID                                                                                  where tFoodVariation.IsDeleted  = 0 AND                                                                                                      FoodID in ( SELECT FoodID FROM tFoodVariation WHERE tFoodVariation.IsDeleted =0  GROUP BY FoodID HAVING COUNT(*)>1)                                   ) q1 on q1.FoodID = tTopping.FoodID                                                                                                     left join tToppingVariation on tToppingVariation.ToppingID = tTopping.ID and tToppingVariation.VariationID = q1.VariationID                          where tTopping.IsDeleted = 0                                                                                                                     and q1.VariationID  = " & _VariationItem._ID.ToString & "        and tFoodGroup.ID  =  " & _FoodGroupItem._ID.ToString & "                    and  tToppingVariation.ID is null                                    "
-        m_DataDetail._AddTable(m_sSQL, "tTopping", "ID")
+        sSQL = "                     SELECT distinct  tFood.id, ISNULL(tFoodGroup.Descr,'') + ' \ ' + tFood.Descr FoodDescr                 FROM tTopping                                                                                                                                       LEFT JOIN tFood ON tFood.ID = tTopping.FoodID                                                                                                      LEFT JOIN tFoodGroup ON tFood.FoodGroupID = tFoodGroup.ID                                                                                          RIGHT JOIN (                                                                                                                                                       select tFoodVariation.*, tVariation.Descr vardescr                                                                                                  from tFoodVariation                                                                                                                                   left join tVariation on tVariation.ID = tFoodVariation.VariationID                                                                                  where tFoodVariation.IsDeleted  = 0 AND                                                                                                      FoodID in ( SELECT FoodID FROM tFoodVariation WHERE tFoodVariation.IsDeleted =0  GROUP BY FoodID HAVING COUNT(*)>1)                                   ) q1 on q1.FoodID = tTopping.FoodID                                                                                                     left join tToppingVariation on tToppingVariation.ToppingID = tTopping.ID and tToppingVariation.VariationID = q1.VariationID                          where tTopping.IsDeleted = 0                                                                                                                     and q1.VariationID  = " & _VariationItem._ID.ToString & "        and tFoodGroup.ID  =  " & _FoodGroupItem._ID.ToString & "                    and  tToppingVariation.ID is null                                    "
+        m_DataDetail._AddTable(sSQL, "tTopping", "ID")
 
         PrepareDatasetDetail(m_DataDetail._DataSet)
 
