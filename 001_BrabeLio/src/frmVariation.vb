@@ -46,7 +46,7 @@ Public Class frmVariation
     End Sub
 
 
-    Private Sub grdTopping_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdVariation.RowsAdded
+    Private Sub grdVariation_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdVariation.RowsAdded
         grdVariation.Rows(e.RowIndex).Height = 40
     End Sub
 

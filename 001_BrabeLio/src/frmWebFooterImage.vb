@@ -32,7 +32,7 @@ Public Class frmWebFooterImage
         End Try
     End Sub
 
-    Private Sub frmVariation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmWebFooterImage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Looked up by the form's full type name, so renaming the class or namespace changes which
         ' language entries apply.
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)

@@ -19,7 +19,7 @@ Public Class frmWebFooterItem
     'NO SELECTED ITEM FROM GRID WHEN NO RECORDS IN THE TABLE !!! 
 
 
-    Private Sub frmVariation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmWebFooterItem_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The language form ID must be looked up first, because every localized string in this
         ' form uses it, including the ones InitComboBoxes and InitTable fetch.
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)

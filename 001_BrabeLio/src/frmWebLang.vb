@@ -25,7 +25,7 @@ Public Class frmWebLang
 
     End Sub
 
-    Private Sub frmFood_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmWebLang_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim strLanguageCode As String = ""
 

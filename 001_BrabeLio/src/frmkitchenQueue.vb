@@ -60,7 +60,7 @@ Public Class frmKitchenQueue
     ''' Losing focus hands focus back to the main window and closes the popup, so clicking anywhere
     ''' outside it dismisses it.
     ''' </summary>
-    Private Sub frmUtil_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
+    Private Sub frmKitchenQueue_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         g_MessageProcessor._PocessMessage(clsMessageProcessor.enumType.Focus_MainWindow, Nothing, Nothing, Nothing, Nothing)
         Close()
     End Sub

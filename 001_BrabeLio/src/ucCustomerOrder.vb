@@ -497,8 +497,8 @@ Partial Public Class ucCustomerOrder
     End Sub
 #End Region '#Region "lstsPhone_Click"
 
-#Region "txtsStreetName_KeyUp"
-    Private Sub txtsStreetName_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtStreetID.KeyUp
+#Region "txtStreetID_KeyUp"
+    Private Sub txtStreetID_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtStreetID.KeyUp
         If m_PrevStreetNameText.Length = 0 Then
             s_StreetAbord = False
         End If
@@ -544,7 +544,7 @@ Partial Public Class ucCustomerOrder
         End If
         m_PrevStreetNameText = txtStreetID.Text
     End Sub
-#End Region '#Region "txtsStreetName_KeyUp"
+#End Region '#Region "txtStreetID_KeyUp"
     Private Sub txtStreetID_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtStreetID.KeyPress
         Dim iLen As Integer = txtStreetID.Text.Length
         Dim sText As String = txtStreetID.Text
@@ -562,7 +562,7 @@ Partial Public Class ucCustomerOrder
 
             ' The direct call updates m_PrevStreetNameText, so the real KeyUp that follows sees no
             ' change in length and does not refill again.
-            txtsStreetName_KeyUp(Me, Nothing)
+            txtStreetID_KeyUp(Me, Nothing)
         End If
     End Sub
 
@@ -576,8 +576,8 @@ Partial Public Class ucCustomerOrder
         End If
     End Sub
 
-#Region "txtsStreetName_Validated"
-    Private Sub txtsStreetName_Validated(sender As Object, e As System.EventArgs) Handles txtStreetID.Validated
+#Region "txtStreetID_Validated"
+    Private Sub txtStreetID_Validated(sender As Object, e As System.EventArgs) Handles txtStreetID.Validated
 
         _bToSave = True
         m_PrevStreetNameText = ""
@@ -611,6 +611,6 @@ Partial Public Class ucCustomerOrder
         End If
         _EnableControls()
     End Sub
-#End Region '#Region "txtsStreetName_Validated"
+#End Region '#Region "txtStreetID_Validated"
 
 End Class

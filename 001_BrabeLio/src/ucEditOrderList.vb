@@ -44,11 +44,11 @@ Public Class ucEditOrderList
     End Sub
 
 #Region "Events handling"
-    Private Sub ucOrderList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucEditOrderList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
-    Private Sub ucOrderListEdit_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub ucEditOrderList_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         _StartingSizeCildren.Width = Me.Width - (btnDown.Width + 4)
         _RefreshList()
         _EnableControls()

@@ -33,7 +33,7 @@ Public Class ucFoodAvailability
     End Sub
 
 
-    Private Sub ucMaterialListEdit_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub ucFoodAvailability_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim iCount As Integer = 0
         If Not Me.DesignMode Then
             ' For example, a 298-wide control with a 32-wide scrollbar, a 60-wide dish button and
@@ -64,7 +64,7 @@ Public Class ucFoodAvailability
         _StartingPositionChildren.X = 0
         _InitList(sFilter)
         ' Resize lays out the new children and sizes the scrollbar range.
-        ucMaterialListEdit_Resize(Me, Nothing)
+        ucFoodAvailability_Resize(Me, Nothing)
 
     End Sub
 

@@ -46,7 +46,7 @@ Public Class ucFoodQtyAvailability
 
 	End Sub
 
-    Private Sub ucMaterialListEdit_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub ucFoodQtyAvailability_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim i As Integer = 0
 
         ' Each row gets the width left after two buttons, three gaps, the quantity label and the
@@ -82,7 +82,7 @@ Public Class ucFoodQtyAvailability
 		_InitList(sFilter)
 		' Runs the resize logic to recompute the row width, lay out the rows and set the scroll
 		' range.
-		ucMaterialListEdit_Resize(Me, Nothing)
+		ucFoodQtyAvailability_Resize(Me, Nothing)
 	End Sub
 
 	Public Sub _RaiseAddClickEvent(ByVal ucItem As ucItemFoodQtyAvailability)

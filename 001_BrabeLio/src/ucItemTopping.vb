@@ -16,7 +16,7 @@ Public Class ucItemTopping
 
     Public Sub _Refresh()
 
-        ucItemMaterial_ParentChanged(Me, Nothing)
+        ucItemTopping_ParentChanged(Me, Nothing)
 
     End Sub
     Public Overrides Sub _InitControl()
@@ -24,7 +24,7 @@ Public Class ucItemTopping
         Me.Text = _Descr + " (" + _dPrice.ToString("0.00") + ")"
     End Sub
 
-    Private Sub ucItemMaterial_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ParentChanged
+    Private Sub ucItemTopping_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ParentChanged
         If Me.DesignMode = False Then
             Me.Text = _Descr + " (" + _dPrice.ToString("0.00") + ")"
         End If

@@ -38,7 +38,7 @@ Public Class ucMaterialList
         _Children = New List(Of ucItemMaterial)
     End Sub
 
-    Private Sub ucOrderList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucMaterialList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
     Private Sub ucMaterial_Click(ByVal sender As Object, ByVal e As EventArgs)

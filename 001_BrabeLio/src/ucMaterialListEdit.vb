@@ -40,7 +40,7 @@ Public Class ucMaterialListEdit
         _Children = New List(Of ucItemMaterial)
     End Sub
 
-    Private Sub ucOrderList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucMaterialListEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -51,7 +51,7 @@ Public Class ucMaterialListMultiColumn
 
     End Sub
 
-    Private Sub ucOrderList_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub ucMaterialListMultiColumn_Load(sender As Object, e As EventArgs) Handles Me.Load
 
     End Sub
 

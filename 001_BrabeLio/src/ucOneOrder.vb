@@ -239,7 +239,7 @@ Partial Public Class ucOneOrder
         btnSelectWithNumber.Visible = Me.Enabled
     End Sub
 
-    Private Sub ucOrderList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ucOneOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 

@@ -47,10 +47,10 @@ Public Class ucToppingList
 
     End Sub
 
-    Private Sub ucOrderList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucToppingList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
-    Private Sub ucMaterialListEdit_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+    Private Sub ucToppingList_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' Rows leave room for the scroll buttons plus a 4 pixel gap: 304 - (47 + 4) = 253. With
         ' delete buttons, rows are a further _DeleteButtonWidth narrower, so 253 - 30 = 223.
         Me._StartingSizeCildren.Width = Me.Width - (Me.btnDown.Width + 4)
