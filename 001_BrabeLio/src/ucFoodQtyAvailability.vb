@@ -200,9 +200,9 @@ Public Class ucFoodQtyAvailability
 		Dim iCount As Integer = 0
 		Dim iTop As Integer = _StartingPositionChildren.Y
 		Dim ucPrevious As ucItemFoodQtyAvailability = Nothing
-		Dim d1Left As Integer = 0
-		Dim d2Left As Integer = 0
-		Dim d3Left As Integer = 0
+		Dim iAddButtonLeft As Integer = 0
+		Dim iRemoveButtonLeft As Integer = 0
+		Dim iQtyLabelLeft As Integer = 0
 
 		Try
 			If bReload Then
@@ -233,9 +233,9 @@ Public Class ucFoodQtyAvailability
 
 					Next
 					If Not uciNew Is Nothing Then
-						d1Left = uciNew.Right + _ControlDistance
-						d2Left = uciNew.Right + (_ControlDistance * 2) + _AddButtonWidth
-						d3Left = uciNew.Right + (_ControlDistance * 3) + (_AddButtonWidth * 2)
+						iAddButtonLeft = uciNew.Right + _ControlDistance
+						iRemoveButtonLeft = uciNew.Right + (_ControlDistance * 2) + _AddButtonWidth
+						iQtyLabelLeft = uciNew.Right + (_ControlDistance * 3) + (_AddButtonWidth * 2)
 					End If
 					' Rows are chained, each top being the previous bottom plus one gap. For
 					' example, with Y -120, row height 40 and gap 5, the tops are -120, -75, -30
@@ -252,13 +252,13 @@ Public Class ucFoodQtyAvailability
 						_Children(i).Top = iTop
 						_Children(i).Refresh()
 
-						d1Left = _Children(i).Right + _ControlDistance
-						d2Left = _Children(i).Right + (_ControlDistance * 2) + _AddButtonWidth
-						d3Left = _Children(i).Right + (_ControlDistance * 3) + (_AddButtonWidth * 2)
+						iAddButtonLeft = _Children(i).Right + _ControlDistance
+						iRemoveButtonLeft = _Children(i).Right + (_ControlDistance * 2) + _AddButtonWidth
+						iQtyLabelLeft = _Children(i).Right + (_ControlDistance * 3) + (_AddButtonWidth * 2)
 
-						_Children(i)._AddButton.Left = d1Left
-						_Children(i)._RemoveButton.Left = d2Left
-						_Children(i)._QtyLabel.Left = d3Left
+						_Children(i)._AddButton.Left = iAddButtonLeft
+						_Children(i)._RemoveButton.Left = iRemoveButtonLeft
+						_Children(i)._QtyLabel.Left = iQtyLabelLeft
 
 						' The buttons and label are siblings in Me.Controls, not children of the
 						' row, so they must be moved with it on every layout.
