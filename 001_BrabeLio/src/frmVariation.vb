@@ -53,19 +53,19 @@ Public Class frmVariation
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             Dim mdc As New BrabeLioDataContext(g_strConnectionString)
-            Dim tstain As tVariation
+            Dim duplicate As tVariation
 
             ' Duplicate test: names are compared trimmed and upper-cased, soft-deleted rows are
             ' ignored, and the row with m_SelectedID is skipped so saving a row under its own name
             ' is not a duplicate.
-            tstain = (From t In mdc.tVariations
+            duplicate = (From t In mdc.tVariations
                     Where t.Descr.Trim.ToUpper = txtDescr.Text.Trim.ToUpper AndAlso
                             t.IsDeleted = 0 AndAlso
                             (m_bInsertMode OrElse t.ID <> m_SelectedID)
                     Select t
                     ).FirstOrDefault
 
-            If tstain IsNot Nothing Then
+            If duplicate IsNot Nothing Then
                 MsgBox(g_cLanguage._GetStringByControlID(m_LanguageFormID, 1,
                             "Variation Already Exists in Database"))
                 ' On a duplicate nothing is written and the text box is reset to the selected
