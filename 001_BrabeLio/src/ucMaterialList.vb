@@ -259,9 +259,9 @@ Public Class ucMaterialList
 
     End Sub
 
-    Private Function GetItemByID(ByVal OrderID As Decimal) As ucItemMaterial
+    Private Function GetItemByID(ByVal MaterialID As Decimal) As ucItemMaterial
         For Each Item As ucItemMaterial In _Children
-            If (Item._ID = OrderID) Then
+            If (Item._ID = MaterialID) Then
                 Return Item
             End If
         Next

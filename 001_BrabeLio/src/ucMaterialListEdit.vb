@@ -280,24 +280,24 @@ Public Class ucMaterialListEdit
     End Sub
 
     Private Sub RemoveAllItems()
-        Dim ucOrder As ucItemMaterial
+        Dim ucMaterial As ucItemMaterial
         Try
             If m_Data._DataSet IsNot Nothing Then
                 ' Children are torn down only while the first table still has rows. They are taken
                 ' off the panel before being disposed, and the rows are cleared last.
                 If (m_Data._DataSet.Tables.Count > 0) AndAlso (m_Data._DataSet.Tables(0).Rows.Count > 0) Then
-                    For Each ucOrder In _Children
-                        Me.Controls.Remove(ucOrder)
-                        If ucOrder._SwapButton IsNot Nothing Then
-                            Me.Controls.Remove(ucOrder._SwapButton)
+                    For Each ucMaterial In _Children
+                        Me.Controls.Remove(ucMaterial)
+                        If ucMaterial._SwapButton IsNot Nothing Then
+                            Me.Controls.Remove(ucMaterial._SwapButton)
                         End If
-                    Next ucOrder
-                    For Each ucOrder In _Children
-                        If ucOrder._SwapButton IsNot Nothing Then
-                            ucOrder._SwapButton.Dispose()
+                    Next ucMaterial
+                    For Each ucMaterial In _Children
+                        If ucMaterial._SwapButton IsNot Nothing Then
+                            ucMaterial._SwapButton.Dispose()
                         End If
-                        ucOrder.Dispose()
-                    Next ucOrder
+                        ucMaterial.Dispose()
+                    Next ucMaterial
                     _Children.Clear()
                     Me.Refresh()
                     m_Data._DataSet.Tables(0).Rows.Clear()
@@ -328,14 +328,14 @@ Public Class ucMaterialListEdit
         Return Button1
     End Function
 
-    Private Function GetItemByID(OrderID As Decimal) As ucItemMaterial
-        Dim ucOrder As ucItemMaterial
+    Private Function GetItemByID(MaterialID As Decimal) As ucItemMaterial
+        Dim ucMaterial As ucItemMaterial
 
-        For Each ucOrder In _Children
-            If ucOrder._ID = OrderID Then
-                Return ucOrder
+        For Each ucMaterial In _Children
+            If ucMaterial._ID = MaterialID Then
+                Return ucMaterial
             End If
-        Next ucOrder
+        Next ucMaterial
         Return Nothing
     End Function
 End Class

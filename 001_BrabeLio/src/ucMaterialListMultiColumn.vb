@@ -107,10 +107,10 @@ Public Class ucMaterialListMultiColumn
             ' Reset before adding, so the first item lands in column 1.
             _ColumnNo = 1
             If m_Data._DataSet.Tables.Count > 0 AndAlso m_Data._DataSet.Tables(0).Rows.Count > 0 Then
-                For Each rowCust As DataRow In m_Data._DataSet.Tables(0).Rows
-                    Call _AddItem(g_GetFieldDecimal(rowCust("ID")), g_GetFieldText(rowCust("Descr"), ""), _
-                                  g_GetFieldDecimal(rowCust("MetricID")), g_GetFieldDecimal(rowCust("dPrice")), g_GetFieldDecimal(rowCust("ExtraID")))
-                Next rowCust
+                For Each rowMaterial As DataRow In m_Data._DataSet.Tables(0).Rows
+                    Call _AddItem(g_GetFieldDecimal(rowMaterial("ID")), g_GetFieldText(rowMaterial("Descr"), ""), _
+                                  g_GetFieldDecimal(rowMaterial("MetricID")), g_GetFieldDecimal(rowMaterial("dPrice")), g_GetFieldDecimal(rowMaterial("ExtraID")))
+                Next rowMaterial
             End If
         Catch ex As Exception
             ' Errors are shown and swallowed. Items added before the failure stay on the panel.
@@ -149,15 +149,15 @@ Public Class ucMaterialListMultiColumn
                 _ListSize.Height = 0
                 _ListSize.Width = 0
 
-                For Each rowCust As DataRow In m_Data._DataSet.Tables(0).Rows
+                For Each rowMaterial As DataRow In m_Data._DataSet.Tables(0).Rows
                     If bReload Then
 
-                        Call _AddItem(g_GetFieldDecimal(rowCust("ID")), g_GetFieldText(rowCust("Descr"), ""), _
-                                      g_GetFieldDecimal(rowCust("MetricID")), g_GetFieldDecimal(rowCust("dPrice")), g_GetFieldDecimal(rowCust("ExtraID")))
+                        Call _AddItem(g_GetFieldDecimal(rowMaterial("ID")), g_GetFieldText(rowMaterial("Descr"), ""), _
+                                      g_GetFieldDecimal(rowMaterial("MetricID")), g_GetFieldDecimal(rowMaterial("dPrice")), g_GetFieldDecimal(rowMaterial("ExtraID")))
 
                     Else
 
-                        Dim ucItemMaterial As ucItemMaterial = GetItemByID(g_GetFieldDecimal(rowCust("ID")))
+                        Dim ucItemMaterial As ucItemMaterial = GetItemByID(g_GetFieldDecimal(rowMaterial("ID")))
                         If nItemNo > 0 Then
                             ucPrevItem = _Children.Item(nItemNo - 1)
                             nYStartPosition = ucPrevItem.Bottom + _ControlDistance
@@ -186,7 +186,7 @@ Public Class ucMaterialListMultiColumn
                     End If
                     nItemNo = nItemNo + 1
 
-                Next rowCust
+                Next rowMaterial
 
                 _ColumnNo = nColumnNo
                 Call _EnableControls()
@@ -294,9 +294,9 @@ Public Class ucMaterialListMultiColumn
     ''' <summary>
     ''' Returns the first item with this ID, or Nothing when none matches.
     ''' </summary>
-    Private Function GetItemByID(ByVal OrderID As Decimal) As ucItemMaterial
+    Private Function GetItemByID(ByVal MaterialID As Decimal) As ucItemMaterial
         For Each ucItem As ucItemMaterial In _Children
-            If ucItem._ID = OrderID Then
+            If ucItem._ID = MaterialID Then
                 Return ucItem
             End If
         Next ucItem

@@ -101,7 +101,7 @@ Public Class ucToppingList
         Me._RefreshList(False)
     End Sub
 
-    Private Sub ucMaterial_Click(sender As Object, e As EventArgs)
+    Private Sub ucTopping_Click(sender As Object, e As EventArgs)
         Dim ucItem As ucItemTopping = Nothing
 
         ucItem = CType(sender, ucItemTopping)
@@ -295,7 +295,7 @@ Public Class ucToppingList
 
             ucChild._Refresh()
 
-            AddHandler ucChild.Click, AddressOf ucMaterial_Click
+            AddHandler ucChild.Click, AddressOf ucTopping_Click
             Me._EnableControls()
         Catch ex As Exception
             g_ErrorMessage("adding order", ex.Message, "Attention", True)
@@ -392,12 +392,12 @@ Public Class ucToppingList
     End Sub
 
 
-    Private Function GetItemByID(OrderID As Decimal) As ucItemTopping
+    Private Function GetItemByID(MaterialID As Decimal) As ucItemTopping
 
         For Each ucChild In Me._Children
             ' The first child with a matching ID is returned. If none matches, the result is
             ' Nothing.
-            If (ucChild._ID = OrderID) Then Return ucChild
+            If (ucChild._ID = MaterialID) Then Return ucChild
         Next
 
         Return Nothing
