@@ -239,7 +239,7 @@ Public Class ucMaterialListEdit
             ' In display-only mode items get no swap button and no click handler, so no click or
             ' swap events are raised.
             If Not _DisplayOnly Then
-                ucMaterial._SwapButton = CreateGetDeleteButton(ucMaterial)
+                ucMaterial._SwapButton = CreateGetSwapButton(ucMaterial)
                 AddHandler ucMaterial.Click, AddressOf ucMaterial_Click
             End If
             ucMaterial._Refresh()
@@ -308,24 +308,24 @@ Public Class ucMaterialListEdit
         End Try
     End Sub
 
-    Private Function CreateGetDeleteButton(uciNew As ucItemMaterial) As System.Windows.Forms.Button
-        Dim Button1 As System.Windows.Forms.Button
+    Private Function CreateGetSwapButton(uciNew As ucItemMaterial) As System.Windows.Forms.Button
+        Dim btnSwap As System.Windows.Forms.Button
 
-        Button1 = New System.Windows.Forms.Button
-        Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Button1.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Button1.ImageIndex = 0
-        Button1.ImageList = ImageList1
-        Button1.Location = New System.Drawing.Point(uciNew.Right + _ControlDistance, uciNew.Top)
-        Button1.Name = "Button1"
-        Button1.Size = New System.Drawing.Size(_SwapButtonWidth, uciNew.Height)
-        Button1.TabIndex = uciNew.TabIndex
-        Button1.UseVisualStyleBackColor = True
+        btnSwap = New System.Windows.Forms.Button
+        btnSwap.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        btnSwap.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        btnSwap.ImageIndex = 0
+        btnSwap.ImageList = ImageList1
+        btnSwap.Location = New System.Drawing.Point(uciNew.Right + _ControlDistance, uciNew.Top)
+        btnSwap.Name = "Button1"
+        btnSwap.Size = New System.Drawing.Size(_SwapButtonWidth, uciNew.Height)
+        btnSwap.TabIndex = uciNew.TabIndex
+        btnSwap.UseVisualStyleBackColor = True
 
-        Me.Controls.Add(Button1)
-        AddHandler Button1.Click, AddressOf ucMaterialSwap_Click
+        Me.Controls.Add(btnSwap)
+        AddHandler btnSwap.Click, AddressOf ucMaterialSwap_Click
 
-        Return Button1
+        Return btnSwap
     End Function
 
     Private Function GetItemByID(MaterialID As Decimal) As ucItemMaterial

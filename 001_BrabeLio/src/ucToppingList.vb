@@ -307,23 +307,23 @@ Public Class ucToppingList
 
     Private Function CreateGetDeleteButton(uciNew As ucItemTopping) As Button
 
-        Dim CommandButton1 As New Button()
-        CommandButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        CommandButton1.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Dim btnDelete As New Button()
+        btnDelete.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        btnDelete.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 
         ' Index 0 is the only image in ImageList1, keyed "Close_32.ico" in the designer.
-        CommandButton1.ImageIndex = 0
-        CommandButton1.ImageList = Me.ImageList1
-        CommandButton1.Location = New System.Drawing.Point(uciNew.Right + Me._ControlDistance, uciNew.Top)
-        CommandButton1.Name = "Button1"
-        CommandButton1.Size = New System.Drawing.Size(Me._DeleteButtonWidth, uciNew.Height)
-        CommandButton1.TabIndex = uciNew.TabIndex
-        CommandButton1.UseVisualStyleBackColor = True
-        Me.Controls.Add(CommandButton1)
+        btnDelete.ImageIndex = 0
+        btnDelete.ImageList = Me.ImageList1
+        btnDelete.Location = New System.Drawing.Point(uciNew.Right + Me._ControlDistance, uciNew.Top)
+        btnDelete.Name = "Button1"
+        btnDelete.Size = New System.Drawing.Size(Me._DeleteButtonWidth, uciNew.Height)
+        btnDelete.TabIndex = uciNew.TabIndex
+        btnDelete.UseVisualStyleBackColor = True
+        Me.Controls.Add(btnDelete)
 
-        AddHandler CommandButton1.Click, AddressOf ucDelete_Click
+        AddHandler btnDelete.Click, AddressOf ucDelete_Click
 
-        Return CommandButton1
+        Return btnDelete
     End Function
 
     Private Sub GetAllItemMaterial()
