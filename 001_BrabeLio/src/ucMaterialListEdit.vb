@@ -312,7 +312,7 @@ Public Class ucMaterialListEdit
         Dim btnSwap As System.Windows.Forms.Button
 
         btnSwap = New System.Windows.Forms.Button
-        btnSwap.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        btnSwap.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right
         btnSwap.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         btnSwap.ImageIndex = 0
         btnSwap.ImageList = ImageList1

@@ -308,7 +308,7 @@ Public Class ucToppingList
     Private Function CreateGetDeleteButton(uciNew As ucItemTopping) As Button
 
         Dim btnDelete As New Button()
-        btnDelete.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        btnDelete.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right
         btnDelete.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 
         ' Index 0 is the only image in ImageList1, keyed "Close_32.ico" in the designer.
