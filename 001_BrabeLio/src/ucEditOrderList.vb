@@ -205,7 +205,7 @@ Public Class ucEditOrderList
                         [tO].dVAT = 0
                         [tO].dTotalExVAT = 0
                         [tO].dFinalTotal = 0
-                        [tO].iStatus = g_iEnumStatus.Cancelled
+                        [tO].iStatus = enumOrderStatus.Cancelled
                         db.SubmitChanges()
                     End If
                 Next
