@@ -98,11 +98,11 @@ Public Class frmUtil
     Friend Sub btnClearReceiptFolder_Click(sender As Object, e As EventArgs) Handles btnClearReceiptFolder.Click
         Me.Hide()
         Try
-            Dim receiptText As String
+            Dim binFolder As String
             Dim receiptDir As String
             Dim printingFolder As String
             Dim sourceFolder As String
-            receiptText = ""
+            binFolder = ""
             receiptDir = ""
             printingFolder = ""
             g_DBParameter.GetDBParameter("sRegisterMachinePrintingFolder", printingFolder, "", False, False)
@@ -113,16 +113,16 @@ Public Class frmUtil
                         ' This keeps exactly one separator before binfolder: "C:\Print\" and
                         ' "C:\Print" both give "C:\Print\binfolder".
                         If printingFolder.Last = "\" Then
-                            receiptText = printingFolder & "binfolder"
+                            binFolder = printingFolder & "binfolder"
                             receiptDir = printingFolder
                         Else
-                            receiptText = printingFolder & "\binfolder"
+                            binFolder = printingFolder & "\binfolder"
                             receiptDir = printingFolder & "\"
                         End If
-                        If Not Directory.Exists(receiptText) Then
-                            Directory.CreateDirectory(receiptText)
+                        If Not Directory.Exists(binFolder) Then
+                            Directory.CreateDirectory(binFolder)
                         End If
-                        If Directory.Exists(receiptText) = True Then
+                        If Directory.Exists(binFolder) = True Then
                             sourceFolder = printingFolder
                             ' Only the top level is searched, so files already in binfolder are
                             ' not picked up again. If a file with the same name is already
@@ -133,12 +133,12 @@ Public Class frmUtil
                             For Each foundFile As String In My.Computer.FileSystem.GetFiles(sourceFolder, FileIO.SearchOption.SearchTopLevelOnly, "*.txt", "*.TXT")
                                 Dim strippedFilename As String
                                 strippedFilename = System.IO.Path.GetFileName(foundFile)
-                                My.Computer.FileSystem.MoveFile(foundFile, receiptText & "\" & strippedFilename)
+                                My.Computer.FileSystem.MoveFile(foundFile, binFolder & "\" & strippedFilename)
                             Next
                             For Each foundFile As String In My.Computer.FileSystem.GetFiles(sourceFolder, FileIO.SearchOption.SearchTopLevelOnly, "*.log")
                                 Dim strippedFilename As String
                                 strippedFilename = System.IO.Path.GetFileName(foundFile)
-                                My.Computer.FileSystem.MoveFile(foundFile, receiptText & "\" & strippedFilename)
+                                My.Computer.FileSystem.MoveFile(foundFile, binFolder & "\" & strippedFilename)
                             Next
                         End If
                     End If
