@@ -37,8 +37,8 @@ Public Class ucCashConsole
     ''' <summary>
     ''' Only the button's amount is passed to handlers, not the button itself.
     ''' </summary>
-    Public Sub _RaiseClickEvent(ByVal CashRemoveItem As ucItemCashButton)
-        RaiseEvent _Cash_Click(CashRemoveItem._dAmount)
+    Public Sub _RaiseClickEvent(ByVal CashButton As ucItemCashButton)
+        RaiseEvent _Cash_Click(CashButton._dAmount)
     End Sub
 
     Private Sub ucCashList_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
