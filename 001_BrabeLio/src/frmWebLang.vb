@@ -166,7 +166,7 @@ Public Class frmWebLang
         Try
             Dim db As New BrabeLioDataContext(g_strConnectionString)
             ' Ordering compares names as text, so WebLanguage10 sorts before WebLanguage2.
-            Dim qry As System.Linq.IQueryable(Of tParameter) = From qryID In db.tParameters Where qryID.ParamName.StartsWith("WebLanguage") Select qryID Order By qryID.ParamName
+            Dim qry As System.Linq.IQueryable(Of tParameter) = From t In db.tParameters Where t.ParamName.StartsWith("WebLanguage") Select t Order By t.ParamName
 
             ' Both lists get a placeholder at index 0 so that combo indices and m_LangCodeArray
             ' indices stay aligned.
@@ -176,9 +176,9 @@ Public Class frmWebLang
 
             If qry Is Nothing Then Exit Sub
 
-            For Each tbl As tParameter In qry
+            For Each oParam As tParameter In qry
 
-                Dim strLanguageCode As String = g_GetFieldText(tbl.ParamValue, "").Trim
+                Dim strLanguageCode As String = g_GetFieldText(oParam.ParamValue, "").Trim
 
                 ' Blank values are skipped in both lists at once, which keeps them aligned.
                 If strLanguageCode.Length > 0 Then
