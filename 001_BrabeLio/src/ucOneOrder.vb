@@ -144,7 +144,7 @@ Partial Public Class ucOneOrder
 
     Public _ItemPurchasedList As clsItemPurchasedList = Nothing
     Public Event _Item_Click As _OrderClick  '2010-03-31
-    Public Event _AddFoodByNumber_Click As _AddFoodByNumberClick 'QX.NR003
+    Public Event _AddFoodByNumber_Click As _AddFoodByNumberClick
 
     Public _StartingSizeCildren As Size = New Size(0, 0)
     Public _OrderID As Decimal = 0
