@@ -98,7 +98,7 @@ Public Class ucGoogleMap
             ' Opens the URL in the system's default browser, not in WebBrowser1.
             Process.Start(sbCombined.ToString + sURL_2)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Unable to Retrieve Map")
+            MessageBox.Show(ex.Message, "Unable to Retrieve Map")
         End Try
     End Sub
 
