@@ -38,7 +38,7 @@ Public Class ucMaterialList
         _Children = New List(Of ucItemMaterial)
     End Sub
 
-    Private Sub ucOrderList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucMaterialList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
     Private Sub ucMaterial_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -259,9 +259,9 @@ Public Class ucMaterialList
 
     End Sub
 
-    Private Function GetItemByID(ByVal OrderID As Decimal) As ucItemMaterial
+    Private Function GetItemByID(ByVal MaterialID As Decimal) As ucItemMaterial
         For Each Item As ucItemMaterial In _Children
-            If (Item._ID = OrderID) Then
+            If (Item._ID = MaterialID) Then
                 Return Item
             End If
         Next

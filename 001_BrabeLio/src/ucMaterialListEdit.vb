@@ -40,7 +40,7 @@ Public Class ucMaterialListEdit
         _Children = New List(Of ucItemMaterial)
     End Sub
 
-    Private Sub ucOrderList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucMaterialListEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -239,7 +239,7 @@ Public Class ucMaterialListEdit
             ' In display-only mode items get no swap button and no click handler, so no click or
             ' swap events are raised.
             If Not _DisplayOnly Then
-                ucMaterial._SwapButton = CreateGetDeleteButton(ucMaterial)
+                ucMaterial._SwapButton = CreateGetSwapButton(ucMaterial)
                 AddHandler ucMaterial.Click, AddressOf ucMaterial_Click
             End If
             ucMaterial._Refresh()
@@ -280,24 +280,24 @@ Public Class ucMaterialListEdit
     End Sub
 
     Private Sub RemoveAllItems()
-        Dim ucOrder As ucItemMaterial
+        Dim ucMaterial As ucItemMaterial
         Try
             If m_Data._DataSet IsNot Nothing Then
                 ' Children are torn down only while the first table still has rows. They are taken
                 ' off the panel before being disposed, and the rows are cleared last.
                 If (m_Data._DataSet.Tables.Count > 0) AndAlso (m_Data._DataSet.Tables(0).Rows.Count > 0) Then
-                    For Each ucOrder In _Children
-                        Me.Controls.Remove(ucOrder)
-                        If ucOrder._SwapButton IsNot Nothing Then
-                            Me.Controls.Remove(ucOrder._SwapButton)
+                    For Each ucMaterial In _Children
+                        Me.Controls.Remove(ucMaterial)
+                        If ucMaterial._SwapButton IsNot Nothing Then
+                            Me.Controls.Remove(ucMaterial._SwapButton)
                         End If
-                    Next ucOrder
-                    For Each ucOrder In _Children
-                        If ucOrder._SwapButton IsNot Nothing Then
-                            ucOrder._SwapButton.Dispose()
+                    Next ucMaterial
+                    For Each ucMaterial In _Children
+                        If ucMaterial._SwapButton IsNot Nothing Then
+                            ucMaterial._SwapButton.Dispose()
                         End If
-                        ucOrder.Dispose()
-                    Next ucOrder
+                        ucMaterial.Dispose()
+                    Next ucMaterial
                     _Children.Clear()
                     Me.Refresh()
                     m_Data._DataSet.Tables(0).Rows.Clear()
@@ -308,34 +308,34 @@ Public Class ucMaterialListEdit
         End Try
     End Sub
 
-    Private Function CreateGetDeleteButton(uciNew As ucItemMaterial) As System.Windows.Forms.Button
-        Dim Button1 As System.Windows.Forms.Button
+    Private Function CreateGetSwapButton(uciNew As ucItemMaterial) As System.Windows.Forms.Button
+        Dim btnSwap As System.Windows.Forms.Button
 
-        Button1 = New System.Windows.Forms.Button
-        Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Button1.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Button1.ImageIndex = 0
-        Button1.ImageList = ImageList1
-        Button1.Location = New System.Drawing.Point(uciNew.Right + _ControlDistance, uciNew.Top)
-        Button1.Name = "Button1"
-        Button1.Size = New System.Drawing.Size(_SwapButtonWidth, uciNew.Height)
-        Button1.TabIndex = uciNew.TabIndex
-        Button1.UseVisualStyleBackColor = True
+        btnSwap = New System.Windows.Forms.Button
+        btnSwap.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right
+        btnSwap.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        btnSwap.ImageIndex = 0
+        btnSwap.ImageList = ImageList1
+        btnSwap.Location = New System.Drawing.Point(uciNew.Right + _ControlDistance, uciNew.Top)
+        btnSwap.Name = "Button1"
+        btnSwap.Size = New System.Drawing.Size(_SwapButtonWidth, uciNew.Height)
+        btnSwap.TabIndex = uciNew.TabIndex
+        btnSwap.UseVisualStyleBackColor = True
 
-        Me.Controls.Add(Button1)
-        AddHandler Button1.Click, AddressOf ucMaterialSwap_Click
+        Me.Controls.Add(btnSwap)
+        AddHandler btnSwap.Click, AddressOf ucMaterialSwap_Click
 
-        Return Button1
+        Return btnSwap
     End Function
 
-    Private Function GetItemByID(OrderID As Decimal) As ucItemMaterial
-        Dim ucOrder As ucItemMaterial
+    Private Function GetItemByID(MaterialID As Decimal) As ucItemMaterial
+        Dim ucMaterial As ucItemMaterial
 
-        For Each ucOrder In _Children
-            If ucOrder._ID = OrderID Then
-                Return ucOrder
+        For Each ucMaterial In _Children
+            If ucMaterial._ID = MaterialID Then
+                Return ucMaterial
             End If
-        Next ucOrder
+        Next ucMaterial
         Return Nothing
     End Function
 End Class

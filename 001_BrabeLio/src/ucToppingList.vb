@@ -47,10 +47,10 @@ Public Class ucToppingList
 
     End Sub
 
-    Private Sub ucOrderList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucToppingList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
-    Private Sub ucMaterialListEdit_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+    Private Sub ucToppingList_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' Rows leave room for the scroll buttons plus a 4 pixel gap: 304 - (47 + 4) = 253. With
         ' delete buttons, rows are a further _DeleteButtonWidth narrower, so 253 - 30 = 223.
         Me._StartingSizeCildren.Width = Me.Width - (Me.btnDown.Width + 4)
@@ -101,7 +101,7 @@ Public Class ucToppingList
         Me._RefreshList(False)
     End Sub
 
-    Private Sub ucMaterial_Click(sender As Object, e As EventArgs)
+    Private Sub ucTopping_Click(sender As Object, e As EventArgs)
         Dim ucItem As ucItemTopping = Nothing
 
         ucItem = CType(sender, ucItemTopping)
@@ -295,7 +295,7 @@ Public Class ucToppingList
 
             ucChild._Refresh()
 
-            AddHandler ucChild.Click, AddressOf ucMaterial_Click
+            AddHandler ucChild.Click, AddressOf ucTopping_Click
             Me._EnableControls()
         Catch ex As Exception
             g_ErrorMessage("adding order", ex.Message, "Attention", True)
@@ -307,23 +307,23 @@ Public Class ucToppingList
 
     Private Function CreateGetDeleteButton(uciNew As ucItemTopping) As Button
 
-        Dim CommandButton1 As New Button()
-        CommandButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        CommandButton1.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Dim btnDelete As New Button()
+        btnDelete.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right
+        btnDelete.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 
         ' Index 0 is the only image in ImageList1, keyed "Close_32.ico" in the designer.
-        CommandButton1.ImageIndex = 0
-        CommandButton1.ImageList = Me.ImageList1
-        CommandButton1.Location = New System.Drawing.Point(uciNew.Right + Me._ControlDistance, uciNew.Top)
-        CommandButton1.Name = "Button1"
-        CommandButton1.Size = New System.Drawing.Size(Me._DeleteButtonWidth, uciNew.Height)
-        CommandButton1.TabIndex = uciNew.TabIndex
-        CommandButton1.UseVisualStyleBackColor = True
-        Me.Controls.Add(CommandButton1)
+        btnDelete.ImageIndex = 0
+        btnDelete.ImageList = Me.ImageList1
+        btnDelete.Location = New System.Drawing.Point(uciNew.Right + Me._ControlDistance, uciNew.Top)
+        btnDelete.Name = "Button1"
+        btnDelete.Size = New System.Drawing.Size(Me._DeleteButtonWidth, uciNew.Height)
+        btnDelete.TabIndex = uciNew.TabIndex
+        btnDelete.UseVisualStyleBackColor = True
+        Me.Controls.Add(btnDelete)
 
-        AddHandler CommandButton1.Click, AddressOf ucDelete_Click
+        AddHandler btnDelete.Click, AddressOf ucDelete_Click
 
-        Return CommandButton1
+        Return btnDelete
     End Function
 
     Private Sub GetAllItemMaterial()
@@ -392,12 +392,12 @@ Public Class ucToppingList
     End Sub
 
 
-    Private Function GetItemByID(OrderID As Decimal) As ucItemTopping
+    Private Function GetItemByID(MaterialID As Decimal) As ucItemTopping
 
         For Each ucChild In Me._Children
             ' The first child with a matching ID is returned. If none matches, the result is
             ' Nothing.
-            If (ucChild._ID = OrderID) Then Return ucChild
+            If (ucChild._ID = MaterialID) Then Return ucChild
         Next
 
         Return Nothing
