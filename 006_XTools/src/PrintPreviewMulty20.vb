@@ -998,7 +998,7 @@ ExitlabelEX:
         Dim printint As Integer
 
         Dim szMessureString As SizeF
-        Dim str1, str2, sIns As String
+        Dim sCellText, sDrawnText, sIns As String
         Dim szTheDots As SizeF
         Dim left As Integer
         Dim prntAttr As PrintingAttributes
@@ -1016,10 +1016,10 @@ ExitlabelEX:
                 iLastPosition = 0
                 For j As Integer = 0 To m_HeaderLineAttributeArray.Count - 1
                     prntAttr = m_HeaderLineAttributeArray(j)
-                    str1 = strs(j)
-                    str2 = str1
-                    If prntAttr.IsNumber Then str2 = GetFormatedNumber(str1, prntAttr)
-                    szMessureString = MyMeasureString(grphs, str2, prntAttr.PrntFont)
+                    sCellText = strs(j)
+                    sDrawnText = sCellText
+                    If prntAttr.IsNumber Then sDrawnText = GetFormatedNumber(sCellText, prntAttr)
+                    szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
                     printint = 0
                     If m_bGraySquares Then FillExtraRect(grphs, m_LeftMargin + iLastPosition + 1, m_yCurr - 1, prntAttr.iStaticWidth, m_iDetailLineHeight + 1, False)
                     If prntAttr.iStaticWidth < szMessureString.Width Then
@@ -1027,7 +1027,7 @@ ExitlabelEX:
                             Dim rj As Integer = 0
                             Dim iNewX As Integer = m_yCurr
                             Dim sLine As String = ""
-                            Dim szNewSTR As String = str2
+                            Dim szNewSTR As String = sDrawnText
                             Dim MyXX As SizeF = szMessureString
                             Dim iStart As Integer
                             Do
@@ -1081,18 +1081,18 @@ ExitF:
                         Else
                             szTheDots = MyMeasureString(grphs, "..", prntAttr.PrntFont)
                             While prntAttr.iStaticWidth < szMessureString.Width + szTheDots.Width
-                                str2 = str2.Substring(0, str2.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * str2.Length) - 1)
-                                szMessureString = MyMeasureString(grphs, str2, prntAttr.PrntFont)
+                                sDrawnText = sDrawnText.Substring(0, sDrawnText.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * sDrawnText.Length) - 1)
+                                szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
                             End While
-                            str2 = str2 & ".."
+                            sDrawnText = sDrawnText & ".."
 
-                            szMessureString = MyMeasureString(grphs, str2, prntAttr.PrntFont)
+                            szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
                             printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                            MyDrawString(grphs, str2, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
+                            MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
                         End If
                     Else
                         printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                        MyDrawString(grphs, str2, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
+                        MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
                     End If
                     iLastPosition = iLastPosition + prntAttr.iStaticWidth
                     ' Parse failures in summed columns are swallowed, so a non-numeric cell simply
@@ -1101,7 +1101,7 @@ ExitF:
                         sIns = "," & j.ToString & ","
                         If Me.m_DetailListSum.IndexOf(sIns) >= 0 Then
                             Try
-                                Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                                Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                                 Dim iDetilSumIndex As Integer = Me.GetDetailSumIndex(j)
                                 m_DetailSumArray(iDetilSumIndex) = m_DetailSumArray(iDetilSumIndex) + dValueForSum
                             Catch ex As Exception
@@ -1114,7 +1114,7 @@ ExitF:
                     ' (reset when a subtotal row is printed).
                     If Me.m_ColumnSum = j Then
                         Try
-                            Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                            Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                             m_dPageSum = m_dPageSum + dValueForSum
                             m_dTotalSum = m_dTotalSum + dValueForSum
                             m_dDetailSubSum = m_dDetailSubSum + dValueForSum
@@ -1162,7 +1162,7 @@ ExitF:
         Dim dbl As Double
         Dim szMessureString, szTheDots As SizeF
         Dim szCutString, szDots As SizeF
-        Dim left As Integer : Dim str1 As String
+        Dim left As Integer : Dim sIns As String
         Dim iCurY As Integer = m_yCurr
         Dim iStringStartPosition As Integer
         sStr = ""
@@ -1189,8 +1189,8 @@ ExitF:
                 blnTrue = False
                 left = prntAttr.iStaticWidth
                 If Me.m_DetailListSum.Length > 0 Then
-                    str1 = "," & i.ToString & ","
-                    If Me.m_DetailListSum.IndexOf(str1) >= 0 Then
+                    sIns = "," & i.ToString & ","
+                    If Me.m_DetailListSum.IndexOf(sIns) >= 0 Then
                         blnTrue = True
                         Try
                             pFnt = prntAttr.SummaryPrntFont
@@ -1313,7 +1313,7 @@ ExitF:
         m_HeaderLineAttributeArray.Clear()
         m_HeaderLineStringArray.Clear()
         If Not m_HeaderArray Is Nothing Then
-            Dim str1 As String
+            Dim sColumnCommands As String
             Dim szMessureString As SizeF
 
             ' The header splits on commas into the tag, then title and command pairs:
@@ -1321,12 +1321,12 @@ ExitF:
             ' 1 and 3 and commands at 2 and 4. The field count must be odd (1 + 2 × columns), and
             ' titles cannot contain commas.
             For i = 0 To (m_HeaderArray.Length - 3) / 2
-                str1 = m_HeaderArray(i * 2 + 2)
+                sColumnCommands = m_HeaderArray(i * 2 + 2)
 
                 m_HeaderLineStringArray.Add(m_HeaderArray(i * 2 + 1))
                 If Not grphs Is Nothing Then
                     prntAttr = New PrintingAttributes
-                    GetPrintAttributesFromLine(printDetailFont, prntAttr, str1, sInsertValue)
+                    GetPrintAttributesFromLine(printDetailFont, prntAttr, sColumnCommands, sInsertValue)
                     m_HeaderLineAttributeArray.Add(prntAttr)
 
                     szMessureString = MyMeasureString(grphs, sTestHeight, prntAttr.PrntFont)
@@ -2050,7 +2050,7 @@ ExitExcepting:
 
     Private Sub PrintDetailLine_Excel(ByVal NewSheet As Microsoft.Office.Interop.Excel.Worksheet, ByRef iCurrentLine As Integer, ByVal line As String)
 
-        Dim sIns, str1 As String
+        Dim sIns, sCellText As String
         Dim idx As Integer
 
         If Not m_HeaderArray Is Nothing AndAlso line.Length > 0 Then
@@ -2059,13 +2059,13 @@ ExitExcepting:
             ' Each "|" field goes into its own cell, even when the field count differs from the
             ' header.
             For j As Integer = 0 To strs.Length - 1
-                str1 = strs(j)
-                NewSheet.Cells(iCurrentLine, j + 1) = str1
+                sCellText = strs(j)
+                NewSheet.Cells(iCurrentLine, j + 1) = sCellText
                 If Me.m_DetailListSum.Length > 0 Then
                     sIns = "," & j.ToString & ","
                     If Me.m_DetailListSum.IndexOf(sIns) >= 0 Then
                         Try
-                            Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                            Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                             idx = Me.GetDetailSumIndex(j)
                             m_DetailSumArray(idx) = m_DetailSumArray(idx) + dValueForSum
                         Catch ex As Exception
@@ -2075,7 +2075,7 @@ ExitExcepting:
 
                 If Me.m_ColumnSum = j Then
                     Try
-                        Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                        Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                         m_dPageSum = m_dPageSum + dValueForSum
                         m_dTotalSum = m_dTotalSum + dValueForSum
                         m_dDetailSubSum = m_dDetailSubSum + dValueForSum
