@@ -995,12 +995,12 @@ ExitlabelEX:
     End Sub
 
     Private Sub PrintDetailLine(ByVal grphs As Graphics, ByVal line As String)
-        Dim printint As Integer
+        Dim iAlignOffset As Integer
 
         Dim szMessureString As SizeF
         Dim sCellText, sDrawnText, sIns As String
         Dim szTheDots As SizeF
-        Dim left As Integer
+        Dim iSpaceIndex As Integer
         Dim prntAttr As PrintingAttributes
         Dim iLastPosition As Integer = 0
         Dim pnPen As New Pen(Brushes.Black)
@@ -1020,22 +1020,22 @@ ExitlabelEX:
                     sDrawnText = sCellText
                     If prntAttr.IsNumber Then sDrawnText = GetFormatedNumber(sCellText, prntAttr)
                     szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
-                    printint = 0
+                    iAlignOffset = 0
                     If m_bGraySquares Then FillExtraRect(grphs, m_LeftMargin + iLastPosition + 1, m_yCurr - 1, prntAttr.iStaticWidth, m_iDetailLineHeight + 1, False)
                     If prntAttr.iStaticWidth < szMessureString.Width Then
                         If prntAttr.iMultiLines > 1 Then
-                            Dim rj As Integer = 0
-                            Dim iNewX As Integer = m_yCurr
+                            Dim iCellLine As Integer = 0
+                            Dim iWrappedY As Integer = m_yCurr
                             Dim sLine As String = ""
                             Dim szNewSTR As String = sDrawnText
-                            Dim MyXX As SizeF = szMessureString
+                            Dim szWholeText As SizeF = szMessureString
                             Dim iStart As Integer
                             Do
                                 ' The last allowed line of a wrapped cell ends in ".." when it
                                 ' still does not fit; earlier lines break at the last space that
                                 ' fits.
-                                If rj + 1 = prntAttr.iMultiLines Then
-                                    iNewX = iNewX + m_iDetailLineHeight
+                                If iCellLine + 1 = prntAttr.iMultiLines Then
+                                    iWrappedY = iWrappedY + m_iDetailLineHeight
                                     szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
                                     szTheDots = MyMeasureString(grphs, "..", prntAttr.PrntFont)
                                     If prntAttr.iStaticWidth > szMessureString.Width Then
@@ -1053,31 +1053,31 @@ ExitlabelEX:
                                     szNewSTR = szNewSTR & ".."
 ExitF:
                                     szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
-                                    printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                                    iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
 
-                                    MyDrawString(grphs, szNewSTR, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, iNewX - m_iDetailLineHeight, New StringFormat())
+                                    MyDrawString(grphs, szNewSTR, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, iWrappedY - m_iDetailLineHeight, New StringFormat())
                                 Else
-                                    iNewX = iNewX + m_iDetailLineHeight
+                                    iWrappedY = iWrappedY + m_iDetailLineHeight
                                     szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
 
                                     sLine = szNewSTR
                                     iStart = sLine.Length - 1
                                     While prntAttr.iStaticWidth < szMessureString.Width
-                                        left = sLine.LastIndexOf(" ", iStart)
-                                        sLine = sLine.Substring(0, left)
+                                        iSpaceIndex = sLine.LastIndexOf(" ", iStart)
+                                        sLine = sLine.Substring(0, iSpaceIndex)
                                         szMessureString = MyMeasureString(grphs, sLine, prntAttr.PrntFont)
-                                        iStart = left
+                                        iStart = iSpaceIndex
                                     End While
-                                    printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                                    MyDrawString(grphs, sLine, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, iNewX - m_iDetailLineHeight, New StringFormat())
+                                    iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                                    MyDrawString(grphs, sLine, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, iWrappedY - m_iDetailLineHeight, New StringFormat())
                                     szNewSTR = szNewSTR.Substring(sLine.Length).Trim
                                 End If
-                                rj = rj + 1
-                            Loop While rj < prntAttr.iMultiLines AndAlso prntAttr.iStaticWidth < MyXX.Width AndAlso szNewSTR.Trim.Length <> 0
+                                iCellLine = iCellLine + 1
+                            Loop While iCellLine < prntAttr.iMultiLines AndAlso prntAttr.iStaticWidth < szWholeText.Width AndAlso szNewSTR.Trim.Length <> 0
 
                             ' The row grows by one detail line height per wrapped line. Example:
                             ' three lines of 14 make the row 42 high.
-                            iNewY = iNewX
+                            iNewY = iWrappedY
                         Else
                             szTheDots = MyMeasureString(grphs, "..", prntAttr.PrntFont)
                             While prntAttr.iStaticWidth < szMessureString.Width + szTheDots.Width
@@ -1087,12 +1087,12 @@ ExitF:
                             sDrawnText = sDrawnText & ".."
 
                             szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
-                            printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                            MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
+                            iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                            MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, m_yCurr, New StringFormat())
                         End If
                     Else
-                        printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                        MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
+                        iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                        MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, m_yCurr, New StringFormat())
                     End If
                     iLastPosition = iLastPosition + prntAttr.iStaticWidth
                     ' Parse failures in summed columns are swallowed, so a non-numeric cell simply
