@@ -1159,10 +1159,10 @@ ExitF:
         Dim prntAttr As PrintingAttributes
         Dim pFnt As Font
         Dim sNumber, sStr As String
-        Dim dbl As Double
-        Dim szMessureString, szTheDots As SizeF
+        Dim dblColumnSum As Double
+        Dim szMessureString, szSumText As SizeF
         Dim szCutString, szDots As SizeF
-        Dim left As Integer : Dim sIns As String
+        Dim iColumnWidth As Integer : Dim sIns As String
         Dim iCurY As Integer = m_yCurr
         Dim iStringStartPosition As Integer
         sStr = ""
@@ -1178,69 +1178,69 @@ ExitF:
                 sStr = GetFormatedNumber(m_dDetailSubSum.ToString(), arrListAttr(0))
                 sNumber = sStr
                 szMessureString = MyMeasureString(grphs, sStr, pFnt)
-                szTheDots = szMessureString
+                szSumText = szMessureString
             Else
                 pFnt = printDetailFont
             End If
-            Dim blnTrue As Boolean
+            Dim bSummedColumn As Boolean
 
             For i = 0 To m_HeaderLineAttributeArray.Count - 1
                 prntAttr = m_HeaderLineAttributeArray(i)
-                blnTrue = False
-                left = prntAttr.iStaticWidth
+                bSummedColumn = False
+                iColumnWidth = prntAttr.iStaticWidth
                 If Me.m_DetailListSum.Length > 0 Then
                     sIns = "," & i.ToString & ","
                     If Me.m_DetailListSum.IndexOf(sIns) >= 0 Then
-                        blnTrue = True
+                        bSummedColumn = True
                         Try
                             pFnt = prntAttr.SummaryPrntFont
                             Dim iDetilSumIndex As Integer = Me.GetDetailSumIndex(i)
-                            dbl = m_DetailSumArray(iDetilSumIndex)
-                            sStr = Me.GetFormatedNumber(dbl.ToString(), prntAttr)
+                            dblColumnSum = m_DetailSumArray(iDetilSumIndex)
+                            sStr = Me.GetFormatedNumber(dblColumnSum.ToString(), prntAttr)
                             sNumber = sStr
                             szMessureString = MyMeasureString(grphs, sStr, pFnt)
-                            szTheDots = szMessureString
+                            szSumText = szMessureString
                         Catch ex As Exception
                         End Try
                     End If
                 End If
-                If blnTrue Then
+                If bSummedColumn Then
                     iStringStartPosition = 0
 
-                    If left < szMessureString.Width Then
+                    If iColumnWidth < szMessureString.Width Then
                         szCutString = szMessureString
                         szDots = MyMeasureString(grphs, "..", pFnt)
-                        While left < szCutString.Width + szDots.Width
-                            sStr = sStr.Substring(0, sStr.Length - ((szCutString.Width - left + szDots.Width) / szCutString.Width * sStr.Length) - 1)
+                        While iColumnWidth < szCutString.Width + szDots.Width
+                            sStr = sStr.Substring(0, sStr.Length - ((szCutString.Width - iColumnWidth + szDots.Width) / szCutString.Width * sStr.Length) - 1)
                             szCutString = MyMeasureString(grphs, sStr, pFnt)
                         End While
                         sStr = sStr & ".."
                     End If
 
 
-                    If m_bGraySquares Then FillExtraRect(grphs, m_LeftMargin + iLastPosition + 1, iCurY, left, szTheDots.Height + 1, False)
-                    If blnTrue Then MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szTheDots.Height + 1)
+                    If m_bGraySquares Then FillExtraRect(grphs, m_LeftMargin + iLastPosition + 1, iCurY, iColumnWidth, szSumText.Height + 1, False)
+                    If bSummedColumn Then MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szSumText.Height + 1)
 
 
-                    iStringStartPosition = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szTheDots.Width)
+                    iStringStartPosition = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szSumText.Width)
                     MyDrawString(grphs, sStr, prntAttr.SummaryPrntFont, prntAttr.SummaryPrntBrush, m_LeftMargin + iLastPosition + iStringStartPosition, m_yCurr, New StringFormat())
 
-                    iLastPosition = iLastPosition + left
+                    iLastPosition = iLastPosition + iColumnWidth
                     If i = (m_HeaderArray.Length - 3) / 2 Then
 
-                        MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szTheDots.Height + 1)
+                        MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szSumText.Height + 1)
                     Else
-                        MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szTheDots.Height + 1)
+                        MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szSumText.Height + 1)
                     End If
                 Else
-                    iLastPosition = iLastPosition + left
+                    iLastPosition = iLastPosition + iColumnWidth
                 End If
             Next
 
 
-            MyDrawLine(grphs, pnPen, m_LeftMargin, iCurY - 1, m_LeftMargin, iCurY + szTheDots.Height + 1)
-            MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szTheDots.Height + 1)
-            m_yCurr = m_yCurr + szTheDots.Height       'This is the SubTotal Line... 
+            MyDrawLine(grphs, pnPen, m_LeftMargin, iCurY - 1, m_LeftMargin, iCurY + szSumText.Height + 1)
+            MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szSumText.Height + 1)
+            m_yCurr = m_yCurr + szSumText.Height       'This is the SubTotal Line... 
             Me.m_bDetailsAreOpen = True
         End If
         ' Sums are cleared even with no columns defined, so stale values never reach the next
