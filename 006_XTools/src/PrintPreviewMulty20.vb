@@ -58,7 +58,7 @@ Public Class PrintPreviewMulty20
     Public m_bPrintPageNumbering As Boolean = False
     Public m_bPrintSummaryPerSubHeader As Boolean = False
     Public m_bOnlyHeaderStringExist As Boolean = False
-    Dim PPSS As PaperSize = Nothing
+    Dim m_FirstPageSize As PaperSize = Nothing
     Private m_MargBounds As System.Drawing.Rectangle
     Private m_DetailListSum As String = ""
     Private m_strDetailSumListArray() As String
@@ -119,14 +119,14 @@ Public Class PrintPreviewMulty20
             Else
                 ' The paper name must match exactly; with no match the sizes set here stay
                 ' unchanged.
-                For Each uy As Drawing.Printing.PaperSize In PrnDocx.PrinterSettings.PaperSizes
-                    If uy.PaperName = sPageName Then
+                For Each pPaperSize As Drawing.Printing.PaperSize In PrnDocx.PrinterSettings.PaperSizes
+                    If pPaperSize.PaperName = sPageName Then
                         PrnDocx.m_sPageName = sPageName
                         PrnDocx.m_bLandScape = bLandScp
-                        PrnDocx.m_CustomPaperSize = uy
-                        PrnDocx.DefaultPageSettings.PaperSize = uy
+                        PrnDocx.m_CustomPaperSize = pPaperSize
+                        PrnDocx.DefaultPageSettings.PaperSize = pPaperSize
                         PrnDocx.DefaultPageSettings.Landscape = bLandScp
-                        PrnDocx.PrinterSettings.DefaultPageSettings.PaperSize = uy
+                        PrnDocx.PrinterSettings.DefaultPageSettings.PaperSize = pPaperSize
                         PrnDocx.PrinterSettings.DefaultPageSettings.Landscape = bLandScp
                         Exit For
                     End If
@@ -314,10 +314,10 @@ Public Class PrintPreviewMulty20
 
         Try
 
-            If PPSS Is Nothing Then
+            If m_FirstPageSize Is Nothing Then
                 ' Margin bounds are captured on the first page only, so every later page uses the
                 ' same box.
-                PPSS = New PaperSize("Curr", m_PageWidth, ev.MarginBounds.Height)
+                m_FirstPageSize = New PaperSize("Curr", m_PageWidth, ev.MarginBounds.Height)
                 m_MargBounds = ev.MarginBounds
             End If
             Dim PageSize As System.Drawing.Size = m_MargBounds.Size
@@ -549,7 +549,7 @@ Public Class PrintPreviewMulty20
 
 
                         If sPrintLine.Length > 2 AndAlso sPrintLine.Substring(0, 2) = "@X" Then
-                            Dim iLViche As Double = 0
+                            Dim iNeededHeight As Double = 0
                             If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then
                                 PrintBox(ev.Graphics)
                                 PrintLineSubTotal(ev.Graphics)
@@ -558,10 +558,10 @@ Public Class PrintPreviewMulty20
                             If m_bIsHeaderPrinted Then PrintBox(ev.Graphics)
                             If Not m_bIsPageHeaderPrinted Then PrintPageHeader(ev, m_HeaderTitleString)
                             m_CurrSubHeaderString = sPrintLine.Substring(2)
-                            iLViche += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
-                            iLViche += 2
-                            iLViche += GetLineHeaderHeight(ev, m_HeaderLine)
-                            iLViche += 2
+                            iNeededHeight += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
+                            iNeededHeight += 2
+                            iNeededHeight += GetLineHeaderHeight(ev, m_HeaderLine)
+                            iNeededHeight += 2
 
                             ' Pushing the y position to the bottom limit ends the detail loop,
                             ' which is what forces the page break before this sub-header.
@@ -573,7 +573,7 @@ Public Class PrintPreviewMulty20
                             ArrayIndex = ArrayIndex - 1
                             bAlreadyPrintedDetailLine = False
                         ElseIf sPrintLine.Length > 2 AndAlso (sPrintLine.Substring(0, 2) = "@Z" OrElse sPrintLine.Substring(0, 2) = "@V") Then
-                            Dim iLViche As Double = 0
+                            Dim iNeededHeight As Double = 0
                             If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then
                                 PrintBox(ev.Graphics)
                                 PrintLineSubTotal(ev.Graphics)
@@ -582,20 +582,20 @@ Public Class PrintPreviewMulty20
                             If m_bIsHeaderPrinted Then PrintBox(ev.Graphics)
                             If Not m_bIsPageHeaderPrinted Then PrintPageHeader(ev, m_HeaderTitleString)
                             m_CurrSubHeaderString = sPrintLine.Substring(2)
-                            iLViche += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
-                            iLViche += 2
-                            iLViche += GetLineHeaderHeight(ev, m_HeaderLine)
-                            iLViche += 2
+                            iNeededHeight += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
+                            iNeededHeight += 2
+                            iNeededHeight += GetLineHeaderHeight(ev, m_HeaderLine)
+                            iNeededHeight += 2
                             ' The sub-header is printed only if it and the column header both fit.
                             ' Example: a 22-point sub-header, 19-point column header and two
                             ' 2-point gaps need 45 free points; otherwise the index is stepped
                             ' back and y pushed past the limit, so the sub-header opens the next
                             ' page.
-                            If m_yCurr + iLViche < m_heightMargin + Me.m_TopMargin - Me.m_FooterHeight Then
+                            If m_yCurr + iNeededHeight < m_heightMargin + Me.m_TopMargin - Me.m_FooterHeight Then
                                 PrintSubHeaderX(ev, m_CurrSubHeaderString)
                             Else
                                 ArrayIndex = ArrayIndex - 1
-                                m_yCurr = m_yCurr + iLViche
+                                m_yCurr = m_yCurr + iNeededHeight
                             End If
                             m_bIsHeaderPrinted = False
                             If sPrintLine.Substring(0, 2) = "@V" Then
@@ -1668,7 +1668,7 @@ ExitF:
     ''' on 1234.5 gives "   1234.50"; with 0 decimals the value is rounded with no padding.
     ''' </summary>
     Private Function GetFormatedTotal(ByRef dblNumber As Double, ByVal iFormat As Integer) As String
-        Dim sptrn As String = ""
+        Dim sTotal As String = ""
         Dim iRight, iLeft As Integer
 
         iRight = iFormat Mod 10
@@ -1689,12 +1689,12 @@ ExitF:
             decimalPart = decimalPart.Substring(2)
         End If
         If iRight > 0 Then
-            sptrn = wholeNumberPartNbr.ToString("0").PadLeft(iLeft) & "." & decimalPart
+            sTotal = wholeNumberPartNbr.ToString("0").PadLeft(iLeft) & "." & decimalPart
         Else
-            sptrn = intalNbr.ToString("0")
+            sTotal = intalNbr.ToString("0")
         End If
 
-        Return sptrn
+        Return sTotal
 
     End Function
     ''' <summary>
@@ -1864,10 +1864,10 @@ ExitF:
 #Region "Custom Print Procedures With String Width = 0"
 
     Private Function MyMeasureString(ByVal grphs As Graphics, ByVal Str As String, ByVal pFnt As Font) As SizeF
-        Dim X As SizeF = grphs.MeasureString(Str, pFnt)
+        Dim szMeasured As SizeF = grphs.MeasureString(Str, pFnt)
         ' Heights are rounded up so integer y positions never creep into the next line.
-        X.Height = Math.Ceiling(X.Height)
-        Return X
+        szMeasured.Height = Math.Ceiling(szMeasured.Height)
+        Return szMeasured
     End Function
 
     Private Sub MyDrawString(ByVal grphs As Graphics, ByVal strData As String, ByVal pFnt As Font, ByVal pBrsh As Brush, ByVal x As Single, ByVal y As Single, ByVal strF As StringFormat)
@@ -1903,7 +1903,7 @@ ExitF:
         oExcel = New Microsoft.Office.Interop.Excel.Application
 
         Dim saveLocation As System.Windows.Forms.SaveFileDialog
-        Dim fInd As Integer = 1
+        Dim iExcelLine As Integer = 1
 
         Try
 
@@ -1920,37 +1920,37 @@ ExitF:
                 Dim NewSheet As Microsoft.Office.Interop.Excel.Worksheet = CType(oBook.Worksheets.Add(), Microsoft.Office.Interop.Excel.Worksheet)
 
 
-                Dim strAllReportToExport As String
+                Dim sLineToExport As String
                 For i = 0 To Me.m_StreamToPrint.Length - 1
-                    strAllReportToExport = m_StreamToPrint(i)
+                    sLineToExport = m_StreamToPrint(i)
                     ' Export stops at the first empty entry, as the page layout does for a page.
-                    If strAllReportToExport Is Nothing OrElse strAllReportToExport.Length = 0 Then GoTo ExitExcepting
-                    If strAllReportToExport.Length > 2 AndAlso (strAllReportToExport.Substring(0, 2) = "@Z" OrElse strAllReportToExport.Substring(0, 2) = "@X" OrElse strAllReportToExport.Substring(0, 2) = "@V") Then
-                        If Me.m_bPrintSummaryPerSubHeader AndAlso Not Me.m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, fInd)
-                        m_CurrSubHeaderString = strAllReportToExport.Substring(2)
-                        Me.PrintSubHeaderX_Excel(NewSheet, fInd, m_CurrSubHeaderString)
+                    If sLineToExport Is Nothing OrElse sLineToExport.Length = 0 Then GoTo ExitExcepting
+                    If sLineToExport.Length > 2 AndAlso (sLineToExport.Substring(0, 2) = "@Z" OrElse sLineToExport.Substring(0, 2) = "@X" OrElse sLineToExport.Substring(0, 2) = "@V") Then
+                        If Me.m_bPrintSummaryPerSubHeader AndAlso Not Me.m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, iExcelLine)
+                        m_CurrSubHeaderString = sLineToExport.Substring(2)
+                        Me.PrintSubHeaderX_Excel(NewSheet, iExcelLine, m_CurrSubHeaderString)
                         Me.m_bIsHeaderPrinted = False
-                    ElseIf strAllReportToExport.Length > 7 AndAlso strAllReportToExport.Substring(0, 7) = "!HEADER" Then
-                        m_HeaderLine = strAllReportToExport.Substring(7)
+                    ElseIf sLineToExport.Length > 7 AndAlso sLineToExport.Substring(0, 7) = "!HEADER" Then
+                        m_HeaderLine = sLineToExport.Substring(7)
                         If m_HeaderArray Is Nothing OrElse m_HeaderArray.Length = 0 Then
-                            Me.m_HeaderArray = (strAllReportToExport).Split(","c)
+                            Me.m_HeaderArray = (sLineToExport).Split(","c)
                         Else
-                            Me.m_HeaderArray = (strAllReportToExport).Split(","c)
+                            Me.m_HeaderArray = (sLineToExport).Split(","c)
                         End If
                         GetHeaderLineAttributes(Nothing)
                     Else
                         If Not m_bIsHeaderPrinted Then
-                            PrintTheHeaderOfTheDetails_Excel(NewSheet, fInd, m_HeaderLine)
+                            PrintTheHeaderOfTheDetails_Excel(NewSheet, iExcelLine, m_HeaderLine)
                             m_bIsHeaderPrinted = True
                         End If
-                        PrintDetailLine_Excel(NewSheet, fInd, strAllReportToExport)
+                        PrintDetailLine_Excel(NewSheet, iExcelLine, sLineToExport)
                         m_IsDetailSubSumPrinted = False
 
                     End If
 
                 Next
 ExitExcepting:
-                If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, fInd)
+                If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, iExcelLine)
 
                 ' The existing file is deleted first so SaveAs does not stop on a replace prompt.
                 If System.IO.File.Exists(saveLocation.FileName) Then
