@@ -103,8 +103,7 @@ Public Class PrintPreviewMulty20
             ' An empty printer name keeps the default printer.
             If prntName.Length > 0 Then PrnDocx.PrinterSettings.PrinterName = prntName
             If Not PrnDocx.DefaultPageSettings.PrinterSettings.IsValid Then
-                Dim ex As Exception = New Exception("Printer Error.")
-                Throw ex
+                Throw New Exception("Printer Error.")
             End If
 
             If sPageName = "Custom" Then
@@ -1911,8 +1910,7 @@ ExitF:
             saveLocation.Filter = "Excel files (*.xls)|*.xls|All files (*.*)|*.*"
             saveLocation.FilterIndex = 1
             saveLocation.RestoreDirectory = False
-            Dim result As DialogResult = saveLocation.ShowDialog
-            If result = DialogResult.OK Then
+            If saveLocation.ShowDialog = DialogResult.OK Then
                 Dim oBook As Microsoft.Office.Interop.Excel.Workbook
                 Dim i As Integer
                 oBook = oExcel.Workbooks.Add()
