@@ -28,10 +28,10 @@ Public Class clsSerialPortItem
                 _bModemIsProcessing = True
                 ' The command leaves the queue before the write, so a command whose write throws
                 ' is not retried.
-                Dim ss As String = _ModemCommandStack.Dequeue
-                g_LogErrorToFile(" ***_ProcessNextCommandFromStack [" & _sComPortName & "]  -- ss=" & ss)
+                Dim sCommand As String = _ModemCommandStack.Dequeue
+                g_LogErrorToFile(" ***_ProcessNextCommandFromStack [" & _sComPortName & "]  -- ss=" & sCommand)
                 g_LogErrorToFile(" ***_ProcessNextCommandFromStack [" & _sComPortName & "]  -- _ModemCommandStack.Count=" & _ModemCommandStack.Count.ToString)
-                _objSerialPort.WriteLine(ss)
+                _objSerialPort.WriteLine(sCommand)
                 g_LogErrorToFile(" ***_ProcessNextCommandFromStack [" & _sComPortName & "]  ***POST WriteLine")
 
             End If

@@ -5,7 +5,7 @@ Public Class frmMain
     Private Declare Auto Function FindWindow Lib "user32" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
     Private Const WM_COPYDATA As Integer = &H4A
     Private Shared s_SerialPortItemArray As New List(Of clsSerialPortItem)
-    Private Shared s_testBuff As New Queue(Of String)
+    Private Shared s_ReadBuffer As New Queue(Of String)
 
     Private Shared s_PhoneBuffer As New Queue(Of String)
     Public g_sModemInitCommand1 As String = "AT+GCI=B4"
@@ -117,18 +117,18 @@ Public Class frmMain
     End Sub
 
     Public Sub ProccessPort(objPortItem As clsSerialPortItem)
-        Dim sTmp As String
+        Dim sReadText As String
         Try
-            sTmp = objPortItem._objSerialPort.ReadExisting()
+            sReadText = objPortItem._objSerialPort.ReadExisting()
             ' Raw reads are queued here on the worker thread and shown later by tmrPortCleaner on
             ' the UI thread.
-            s_testBuff.Enqueue(sTmp)
-            If sTmp.Trim.Length > 0 Then
+            s_ReadBuffer.Enqueue(sReadText)
+            If sReadText.Trim.Length > 0 Then
                 ' Only a read that holds "NMBR" and the digits together yields a number; the text
                 ' from "NMBR" on is passed to StripPhoneNumber.
-                If sTmp.ToUpper.IndexOf("NMBR") >= 0 Then
-                    Dim iPos As Integer = sTmp.ToUpper.IndexOf("NMBR")
-                    Dim sNumber As String = StripPhoneNumber(sTmp.Substring(iPos))
+                If sReadText.ToUpper.IndexOf("NMBR") >= 0 Then
+                    Dim iPos As Integer = sReadText.ToUpper.IndexOf("NMBR")
+                    Dim sNumber As String = StripPhoneNumber(sReadText.Substring(iPos))
                     ' The same number seen on any port within the last 20 seconds is not queued
                     ' again, so several modems on one line report a call once.
                     If Not WasPhoneSentRecently(sNumber) Then
@@ -224,8 +224,8 @@ Public Class frmMain
     Private Sub tmrPortCleaner_Tick(sender As Object, e As EventArgs) Handles tmrPortCleaner.Tick
         Dim sResult As String
         ' Shows at most one raw read per tick, newest at the top of the log.
-        If s_testBuff.Count > 0 Then
-            sResult = s_testBuff.Dequeue
+        If s_ReadBuffer.Count > 0 Then
+            sResult = s_ReadBuffer.Dequeue
             TextBox1.Text = sResult & vbCrLf & TextBox1.Text
         End If
         For Each objPortItem In s_SerialPortItemArray
@@ -309,12 +309,12 @@ Public Class frmMain
         Try
             ' Strips "COM", so "COM3" gives "3". A name that does not parse throws and is logged,
             ' and the port stays closed.
-            Dim sTmp As String = objPortItem._sComPortName.Substring(3)
-            If Integer.Parse(sTmp) > 0 Then
+            Dim sPortNumber As String = objPortItem._sComPortName.Substring(3)
+            If Integer.Parse(sPortNumber) > 0 Then
                 CloseModemPort(objPortItem)
                 g_LogErrorToFile("  If Integer.Parse(sTmp) > 0 Then")
 
-                objPortItem._objSerialPort.PortName = "COM" & sTmp
+                objPortItem._objSerialPort.PortName = "COM" & sPortNumber
                 objPortItem._objSerialPort.ParityReplace = &H3B
                 objPortItem._objSerialPort.BaudRate = 9600
                 objPortItem._objSerialPort.Parity = IO.Ports.Parity.None
