@@ -29,7 +29,6 @@ namespace regset
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exception = ex;
                 ProjectData.ClearProjectError();
             }
             IEbrowserFix();
@@ -104,8 +103,7 @@ namespace regset
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                Console.WriteLine(ex2.ToString());
+                Console.WriteLine(ex.ToString());
                 ProjectData.ClearProjectError();
             }
         }
