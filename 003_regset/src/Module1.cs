@@ -64,36 +64,36 @@ namespace regset
                         objRegSubKey = Registry.LocalMachine.OpenSubKey(strKey, true);
                         object objCreatedSubKey = Registry.LocalMachine.CreateSubKey(strKey, RegistryKeyPermissionCheck.ReadWriteSubTree);
                         Version OSVer = Environment.OSVersion.Version;
-                        object[] args2;
+                        object[] setValueArgs;
                         bool[] copyBack;
                         if (OSVer.Major == 6 && OSVer.Minor == 1)
                         {
-                            args2 = new object[] { strAppName, 9000, RegistryValueKind.DWord };
+                            setValueArgs = new object[] { strAppName, 9000, RegistryValueKind.DWord };
                             copyBack = new bool[] { true, false, false };
-                            NewLateBinding.LateCall(objCreatedSubKey, null, "SetValue", args2, null, null, copyBack, true);
+                            NewLateBinding.LateCall(objCreatedSubKey, null, "SetValue", setValueArgs, null, null, copyBack, true);
                             if (copyBack[0])
                             {
-                                strAppName = (string)Conversions.ChangeType(args2[0], typeof(string));
+                                strAppName = (string)Conversions.ChangeType(setValueArgs[0], typeof(string));
                             }
                         }
                         else if (OSVer.Major == 6 && OSVer.Minor == 2)
                         {
-                            args2 = new object[] { strAppName, 10000, RegistryValueKind.DWord };
+                            setValueArgs = new object[] { strAppName, 10000, RegistryValueKind.DWord };
                             copyBack = new bool[] { true, false, false };
-                            NewLateBinding.LateCall(objCreatedSubKey, null, "SetValue", args2, null, null, copyBack, true);
+                            NewLateBinding.LateCall(objCreatedSubKey, null, "SetValue", setValueArgs, null, null, copyBack, true);
                             if (copyBack[0])
                             {
-                                strAppName = (string)Conversions.ChangeType(args2[0], typeof(string));
+                                strAppName = (string)Conversions.ChangeType(setValueArgs[0], typeof(string));
                             }
                         }
                         else if (OSVer.Major == 5 && OSVer.Minor == 1)
                         {
-                            args2 = new object[] { strAppName, 8000, RegistryValueKind.DWord };
+                            setValueArgs = new object[] { strAppName, 8000, RegistryValueKind.DWord };
                             copyBack = new bool[] { true, false, false };
-                            NewLateBinding.LateCall(objCreatedSubKey, null, "SetValue", args2, null, null, copyBack, true);
+                            NewLateBinding.LateCall(objCreatedSubKey, null, "SetValue", setValueArgs, null, null, copyBack, true);
                             if (copyBack[0])
                             {
-                                strAppName = (string)Conversions.ChangeType(args2[0], typeof(string));
+                                strAppName = (string)Conversions.ChangeType(setValueArgs[0], typeof(string));
                             }
                         }
                         NewLateBinding.LateCall(objCreatedSubKey, null, "Close", new object[0], null, null, null, true);
