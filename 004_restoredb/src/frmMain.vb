@@ -27,8 +27,7 @@ Public Class frmMain
             Me.GroupBox1.Enabled = chkSQLAuth.Checked
             m_bInit = False
             m_AppSettings = New clsAppSettings(Application.StartupPath & "\app.config", True)
-            Dim stringConnection As String = GetKeyValueFromConfig(m_AppSettings, "connection String", "Data Source=MY\SQLEXPRESS;Initial Catalog=BrabeLio;Integrated Security=True")
-            txtConnectionString.Text = stringConnection
+            txtConnectionString.Text = GetKeyValueFromConfig(m_AppSettings, "connection String", "Data Source=MY\SQLEXPRESS;Initial Catalog=BrabeLio;Integrated Security=True")
             Me.Cursor = Cursors.Default
         End If
     End Sub
@@ -61,8 +60,7 @@ Public Class frmMain
     Private Sub btnSetDataFolder_Click(sender As System.Object, e As System.EventArgs) Handles btnSetDataFolder.Click
         Dim folderBrowserDialog1 As FolderBrowserDialog = New FolderBrowserDialog
         folderBrowserDialog1.SelectedPath = lblDataFolder.Text
-        Dim rlt As DialogResult = folderBrowserDialog1.ShowDialog()
-        If (rlt = System.Windows.Forms.DialogResult.OK) Then
+        If (folderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
             lblDataFolder.Text = folderBrowserDialog1.SelectedPath
         End If
     End Sub
