@@ -10,13 +10,13 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim s As String
-            Dim [aS]() As String
+            Dim sStartupPath As String
+            Dim aFiles() As String
 
-            s = Application.StartupPath
-            [aS] = System.IO.Directory.GetFiles(s)
+            sStartupPath = Application.StartupPath
+            aFiles = System.IO.Directory.GetFiles(sStartupPath)
 
-            Dim sBackFolder As String = s
+            Dim sBackFolder As String = sStartupPath
             If sBackFolder.EndsWith("\") = False Then
                 sBackFolder = sBackFolder & "\"
             End If
@@ -55,11 +55,11 @@ Public Class Form1
             Try
                 regKey = Nothing
                 If regKey IsNot Nothing Then
-                    Dim o As Object = regKey.GetValue("Path")
-                    If o Is Nothing Then
+                    Dim oPath As Object = regKey.GetValue("Path")
+                    If oPath Is Nothing Then
                         regKey.SetValue("Path", Application.StartupPath)
                     Else
-                        sPath = o
+                        sPath = oPath
                     End If
 
                 End If
@@ -92,14 +92,14 @@ Public Class Form1
             If sPath.Length > 0 AndAlso IO.Directory.Exists(sPath) Then
                 m_sFoundPath = sPath
 
-                Dim oFvi1 As FileVersionInfo = FileVersionInfo.GetVersionInfo(FormatFullPath(sPath, "BrabeLio.exe"))
-                Dim oFvi2 As FileVersionInfo = FileVersionInfo.GetVersionInfo(FormatFullPath(Application.StartupPath, "BrabeLio.exe"))
-                Dim vers1 As Decimal = oFvi1.FileMajorPart * (1000000) + oFvi1.FileMinorPart * 10000 + oFvi1.FileBuildPart * 100 + oFvi1.FilePrivatePart
-                Dim vers2 As Decimal = oFvi2.FileMajorPart * (1000000) + oFvi2.FileMinorPart * 10000 + oFvi2.FileBuildPart * 100 + oFvi2.FilePrivatePart
+                Dim oFviInstalled As FileVersionInfo = FileVersionInfo.GetVersionInfo(FormatFullPath(sPath, "BrabeLio.exe"))
+                Dim oFviBundled As FileVersionInfo = FileVersionInfo.GetVersionInfo(FormatFullPath(Application.StartupPath, "BrabeLio.exe"))
+                Dim versInstalled As Decimal = oFviInstalled.FileMajorPart * (1000000) + oFviInstalled.FileMinorPart * 10000 + oFviInstalled.FileBuildPart * 100 + oFviInstalled.FilePrivatePart
+                Dim versBundled As Decimal = oFviBundled.FileMajorPart * (1000000) + oFviBundled.FileMinorPart * 10000 + oFviBundled.FileBuildPart * 100 + oFviBundled.FilePrivatePart
 
                 ' Files and scripts are applied only when the installed exe is older than the
                 ' bundled one; an equal or newer install is left alone.
-                If vers1 < vers2 Then
+                If versInstalled < versBundled Then
                     ' UpgradeDB reads the connection string again from the same app.config under
                     ' another key, so this value is only used for the data context below.
                     GetConnectionString(sPath)
@@ -137,9 +137,9 @@ Public Class Form1
     End Sub
 
     Private Sub btnRevert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRevert.Click
-        Dim s As String = Application.StartupPath
+        Dim sStartupPath As String = Application.StartupPath
         Try
-            Dim sBackFolder As String = s
+            Dim sBackFolder As String = sStartupPath
             If sBackFolder.EndsWith("\") = False Then
                 sBackFolder = sBackFolder & "\"
             End If
@@ -156,18 +156,18 @@ Public Class Form1
                 End If
 
                 If m_sFoundPath.Length > 0 AndAlso IO.Directory.Exists(m_sFoundPath) Then
-                    Dim [aS]() As String
-                    Dim vFile, vN
-                    Dim vF1, vF2
+                    Dim aFiles() As String
+                    Dim vFile, vFileName
+                    Dim vSourceFile, vTargetFile
                     ' Every backed-up file is copied back over the target, replacing whatever the
                     ' upgrade wrote.
-                    [aS] = System.IO.Directory.GetFiles(sBackFolder & "back")
-                    For Each vFile In [aS]
-                        vF1 = vFile
-                        vN = System.IO.Path.GetFileName(vFile)
-                        vF2 = FormatFullPath(m_sFoundPath, vN)
-                        If System.IO.File.Exists(vF1) Then
-                            System.IO.File.Copy(vF1, vF2, True)
+                    aFiles = System.IO.Directory.GetFiles(sBackFolder & "back")
+                    For Each vFile In aFiles
+                        vSourceFile = vFile
+                        vFileName = System.IO.Path.GetFileName(vFile)
+                        vTargetFile = FormatFullPath(m_sFoundPath, vFileName)
+                        If System.IO.File.Exists(vSourceFile) Then
+                            System.IO.File.Copy(vSourceFile, vTargetFile, True)
                         End If
                     Next vFile
                     Return
@@ -184,14 +184,14 @@ Public Class Form1
 
     Private Function CopyAllFiles(ByVal sTargetFolder As String) As Boolean
         Dim bResult As Boolean = False
-        Dim s As String = Application.StartupPath
-        Dim [aS]() As String
+        Dim sStartupPath As String = Application.StartupPath
+        Dim aFiles() As String
         Dim bCreateBackup As Boolean
-        Dim vFile, vF1, vF2, sBackFolder As String
+        Dim vFile, vSourceFile, vTargetFile, sBackFolder As String
         Try
-            [aS] = System.IO.Directory.GetFiles(s)
+            aFiles = System.IO.Directory.GetFiles(sStartupPath)
 
-            sBackFolder = s
+            sBackFolder = sStartupPath
             bCreateBackup = False
             If sBackFolder.EndsWith("\") = False Then
                 sBackFolder = sBackFolder & "\"
@@ -205,19 +205,19 @@ Public Class Form1
 
 
             Application.DoEvents()
-            For Each vFile In [aS]
+            For Each vFile In aFiles
                 ' The upgrader itself and the .sql scripts are not copied into the target; only
                 ' top-level files of the startup folder are considered.
                 If IO.Path.GetFileName(vFile).ToUpper <> "UPGRADEKITCHEN.EXE" AndAlso IO.Path.GetFileName(vFile).ToUpper <> "UPGRADEBRABELIO.EXE" AndAlso IO.Path.GetExtension(vFile).ToUpper <> ".SQL" Then
-                    vF1 = vFile
-                    vF2 = FormatFullPath(sTargetFolder, IO.Path.GetFileName(vFile))
+                    vSourceFile = vFile
+                    vTargetFile = FormatFullPath(sTargetFolder, IO.Path.GetFileName(vFile))
                     ' The existing target file is backed up before it is overwritten, so this
                     ' order must stay.
-                    If bCreateBackup AndAlso System.IO.File.Exists(vF2) Then
-                        System.IO.File.Copy(vF2, sBackFolder & "back\" & IO.Path.GetFileName(vFile), True)
+                    If bCreateBackup AndAlso System.IO.File.Exists(vTargetFile) Then
+                        System.IO.File.Copy(vTargetFile, sBackFolder & "back\" & IO.Path.GetFileName(vFile), True)
                     End If
-                    If System.IO.File.Exists(vF1) Then
-                        System.IO.File.Copy(vF1, vF2, True)
+                    If System.IO.File.Exists(vSourceFile) Then
+                        System.IO.File.Copy(vSourceFile, vTargetFile, True)
                     End If
 
                 End If
@@ -240,15 +240,15 @@ Public Class Form1
         Dim bSucceed As Boolean = True
         Dim iDBVersion As Integer = 0
         Dim sConfigFile, sSQL As String
-        Dim obj As clsParameter
+        Dim objParameter As clsParameter
         Try
             sConfigFile = FormatFullPath(sTargetFolder, "app.config")
             clsAppSettings._Filename = sConfigFile
             m_sConnectionString = clsAppSettings.GetKeyValueFromConfig("connection String", "")
             If m_sConnectionString.Length > 0 Then
 
-                obj = New clsParameter(m_sConnectionString, 0D)
-                Dim bRes As Boolean = obj.GetDBParameter("DBVersionNumber", iDBVersion, iDBVersion, False, False)
+                objParameter = New clsParameter(m_sConnectionString, 0D)
+                Dim bRes As Boolean = objParameter.GetDBParameter("DBVersionNumber", iDBVersion, iDBVersion, False, False)
                 ' If the stored version cannot be read, no script runs and the result is False.
                 If bRes Then
                     Dim sFile As String
@@ -267,7 +267,7 @@ Public Class Form1
                                 ' The version is saved after each script, so a failure leaves it
                                 ' at the last script that succeeded and a rerun starts from the
                                 ' failed one.
-                                bSucceed = obj.SetDBParameter("DBVersionNumber", iDBVersion, False, False)
+                                bSucceed = objParameter.SetDBParameter("DBVersionNumber", iDBVersion, False, False)
                             End If
                         Else
                             Exit Do
