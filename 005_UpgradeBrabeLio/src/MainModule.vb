@@ -15,7 +15,7 @@ Module MainModule
             ' DBNull and Nothing both come back as an empty string.
             If (TypeOf sObj Is System.DBNull) = False Then
                 If sObj Is Nothing = False Then
-                    GetFieldText = CStr(sObj.ToString)
+                    GetFieldText = sObj.ToString
                 End If
             End If
         Catch ex As Exception
