@@ -4,7 +4,7 @@ Imports Xunit
 Imports BrabeLio
 
 ''' <summary>
-''' Caller ID in BrabeLio (issue 9): numbers arriving as WM_COPYDATA at the main window, and New Phone
+''' Caller ID in BrabeLio: numbers arriving as WM_COPYDATA at the main window, and New Phone
 ''' Order turning one into an order or discarding it.
 ''' </summary>
 <Collection("Forms")>

@@ -3,7 +3,7 @@ Imports BrabeLio
 Imports Xunit
 
 ''' <summary>
-''' The customer panel of the current order (issue 5): finding a known customer as you type, a new
+''' The customer panel of the current order: finding a known customer as you type, a new
 ''' customer with a new street and post code, other addresses, the general customer, the order type
 ''' and the delivery fee, the standing discount, the order history with its reorder, and the
 ''' customer's details with reward points and gift cards.
@@ -96,7 +96,7 @@ Public Class CustomerTests
 
     ''' <summary>
     ''' Keys typed as fast as the list's timer ticks: a box erased and typed again with the same
-    ''' first letter lists the rows of what it holds (issue 23): the phone box, and the area box
+    ''' first letter lists the rows of what it holds: the phone box, and the area box
     ''' with its own search.
     ''' </summary>
     <Fact>

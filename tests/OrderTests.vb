@@ -2,7 +2,7 @@ Imports BrabeLio
 Imports Xunit
 
 ''' <summary>
-''' Taking and running orders on the main screen (issue 5): new counter orders, the catalogue, the
+''' Taking and running orders on the main screen: new counter orders, the catalogue, the
 ''' order line editor, totals and discounts, the status flow with its kitchen ticket, the order list,
 ''' the kitchen queue, info and stock status, Exit.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports BrabeLio
 Imports Xunit
 
 ''' <summary>
-''' The screens as a user meets them under Mono (issue 18): list rows with their text, the Util bar's
+''' The screens as a user meets them under Mono: list rows with their text, the Util bar's
 ''' buttons, numbers typed into spin boxes, the floating keypad, dialogs left to the garbage collector,
 ''' SQL Select's close and the Util bar's rights. Clicks and keys go through the X server (xdotool) where
 ''' the fault lies in how they arrive.

@@ -4,7 +4,7 @@ Imports Xunit
 Imports BrabeLio
 
 ''' <summary>
-''' 001_BrabeLio's Setup and administration (issue 7): the option pages, the language, backup, the
+''' 001_BrabeLio's Setup and administration: the option pages, the language, backup, the
 ''' ad-hoc select, the receipt folder, and the admin forms Setup opens.
 ''' </summary>
 <Collection("Forms")>
@@ -315,7 +315,7 @@ Public Class SetupTests
 
     ''' <summary>
     ''' Clear Receipt Folder also moves the receipts the program writes there (g_FileToASCII names
-    ''' them .TXT), which on Linux "*.txt" alone does not find (issue 25).
+    ''' them .TXT), which on Linux "*.txt" alone does not find.
     ''' </summary>
     <Fact>
     Public Sub ClearReceiptFolder_MovesTheProgramsOwnReceipts()
@@ -584,7 +584,7 @@ Public Class SetupTests
 
     ''' <summary>
     ''' Money Types, Delivery Fees, Tax Types, Users, Variations, Metrics and Suppliers: after Add New
-    ''' and Cancel, a row changed and saved is updated, no row added (issue 35).
+    ''' and Cancel, a row changed and saved is updated, no row added.
     ''' </summary>
     <Fact>
     Public Sub SetupLists_AddNewThenCancel_TheNextSaveUpdatesTheRow()
@@ -627,7 +627,7 @@ Public Class SetupTests
     ''' <summary>
     ''' Tax Types: a typed value dropped by Cancel, by Add New and Cancel, or by a refused duplicate is
     ''' not stored by the next change of the name alone, which keeps the value the box shows; a typed
-    ''' value is stored (issue 39).
+    ''' value is stored.
     ''' </summary>
     <Fact>
     Public Sub TaxTypes_ARenameAfterADroppedValue_StoresTheShownValue()
@@ -747,7 +747,7 @@ Public Class SetupTests
 
     ''' <summary>
     ''' A user added in Setup, given the setup right there, works at once: picked with Util, Select
-    ''' User, the Util bar opens for him with Setup open to him, without a restart (issue 25).
+    ''' User, the Util bar opens for him with Setup open to him, without a restart.
     ''' </summary>
     <Fact>
     Public Sub Users_ANewUserWorksAtOnceWithTheRightsGiven()
@@ -849,7 +849,7 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
-    ''' Web options (issue 14): a latitude, the pickup switch, the default language and the opening
+    ''' Web options: a latitude, the pickup switch, the default language and the opening
     ''' time are stored, shown when Setup opens again, and sent by Synch to the web shop.
     ''' </summary>
     <Fact>

@@ -4,7 +4,7 @@ Imports Xunit
 Imports BrabeLio
 
 ''' <summary>
-''' 001_BrabeLio's start (issue 4): licence dialog, registry, app.config, log-on, catalogue, and the
+''' 001_BrabeLio's start: licence dialog, registry, app.config, log-on, catalogue, and the
 ''' change of working user.
 ''' </summary>
 <Collection("Forms")>

@@ -3,7 +3,7 @@ Imports BrabeLio
 Imports Xunit
 
 ''' <summary>
-''' The web shop (issue 8): web orders fetched and accepted, their status sent back, synchronisation
+''' The web shop: web orders fetched and accepted, their status sent back, synchronisation
 ''' and the other web setup screens, against the web shop stand-in (stubs/webshop) the install's
 ''' settings name.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports BrabeLio
 Imports Xunit
 
 ''' <summary>
-''' Windows that open over the main window (issue 21), under the README's window manager as .ci/run starts it.
+''' Windows that open over the main window, under the README's window manager as .ci/run starts it.
 ''' </summary>
 <Collection("Forms")>
 Public Class WindowTests
