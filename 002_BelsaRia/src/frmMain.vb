@@ -287,8 +287,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub SendNumberToMotherApp(sNumber As String)
         Dim hWnd As IntPtr
-        Dim allProcs As Process() = Process.GetProcesses()
-        For Each p As Process In allProcs
+        For Each p As Process In Process.GetProcesses()
             If UCase(p.ProcessName) = "BRABELIO" Then
                 hWnd = p.MainWindowHandle
                 Exit For
@@ -424,9 +423,8 @@ Public Class frmMain
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim sNumber As String = TextBox2.Text
         ' Sends TextBox2 as typed, without stripping, so manual edits pass through unchanged.
-        SendNumberToMotherApp(sNumber)
+        SendNumberToMotherApp(TextBox2.Text)
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
