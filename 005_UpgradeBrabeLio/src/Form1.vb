@@ -239,11 +239,10 @@ Public Class Form1
         Dim bResult As Boolean = False
         Dim bSucceed As Boolean = True
         Dim iDBVersion As Integer = 0
-        Dim sConfigFile, sSQL As String
+        Dim sSQL As String
         Dim objParameter As clsParameter
         Try
-            sConfigFile = FormatFullPath(sTargetFolder, "app.config")
-            clsAppSettings._Filename = sConfigFile
+            clsAppSettings._Filename = FormatFullPath(sTargetFolder, "app.config")
             m_sConnectionString = clsAppSettings.GetKeyValueFromConfig("connection String", "")
             If m_sConnectionString.Length > 0 Then
 
@@ -438,11 +437,9 @@ Public Class Form1
     End Function
 
     Private Sub GetConnectionString(ByVal sTargetFolder As String)
-        Dim sConfigFile As String = ""
         Dim iDBVersion As Integer = 0
         Try
-            sConfigFile = FormatFullPath(sTargetFolder, "app.config")
-            clsAppSettings._Filename = sConfigFile
+            clsAppSettings._Filename = FormatFullPath(sTargetFolder, "app.config")
             m_sConnectionString = clsAppSettings.GetKeyValueFromConfig("ConnectionStr", "")
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Attention", MessageBoxButtons.OK, MessageBoxIcon.Stop)
