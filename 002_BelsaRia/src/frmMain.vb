@@ -14,25 +14,25 @@ Public Class frmMain
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         g_MainWindow = Me
         Try
-            Dim Tmp As String = ""
+            Dim sValue As String = ""
             g_AppSettings = New clsAppSettings(Application.StartupPath & "\app.config", True)  ' APPLICATION CONFIG FILE DEFINITION
             g_strConnectionString = g_GetKeyValueFromConfig(g_AppSettings, "connection String", "Data Source=MY\SQL105040;Initial Catalog=BrabeLio;Integrated Security=True")
             g_DBParameter = New clsParameter(g_strConnectionString)
 
             'INIT PRINTERS COMMPORT
-            Tmp = g_GetKeyValueFromConfig(g_AppSettings, "Modem Log Mode", "0")
+            sValue = g_GetKeyValueFromConfig(g_AppSettings, "Modem Log Mode", "0")
             ' Any value other than "1" turns log mode off.
-            g_bModemLogMode = Tmp = "1"
+            g_bModemLogMode = sValue = "1"
 
             ' "0" means the slot is unused. Up to four ports come from these parameters.
-            g_DBParameter.GetDBParameter("Printer1CommPortNo", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
-            g_DBParameter.GetDBParameter("Printer1CommPortNo2", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
-            g_DBParameter.GetDBParameter("Printer1CommPortNo3", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
-            g_DBParameter.GetDBParameter("Printer1CommPortNo4", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo2", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo3", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo4", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
 
             ' The current default is passed as the fallback, so a missing parameter keeps the
             ' built-in command.
@@ -189,7 +189,7 @@ Public Class frmMain
     Public Function StripPhoneNumber(sLine As String) As String
         Dim sResultPhone As String = ""
         Dim sChars As String = "0123456789"
-        Dim sTmp As Char
+        Dim cThisChar As Char
         Dim iPlusIndex As Integer = -2
         Dim bAddPlusPresent As Boolean = False
         Dim iCounterEnd As Integer = sLine.Length - 1
@@ -199,12 +199,12 @@ Public Class frmMain
             iCounterEnd = sLine.ToUpper.IndexOf("NAME") + 1
         End If
         For i As Integer = 0 To iCounterEnd
-            sTmp = sLine.Chars(i)
-            If sTmp = "+" Then
+            cThisChar = sLine.Chars(i)
+            If cThisChar = "+" Then
                 iPlusIndex = i
             Else
-                If sChars.IndexOf(sTmp) >= 0 Then
-                    sResultPhone &= sTmp
+                If sChars.IndexOf(cThisChar) >= 0 Then
+                    sResultPhone &= cThisChar
                     If Not bAddPlusPresent Then
                         If iPlusIndex = i - 1 Then
                             bAddPlusPresent = True
@@ -438,12 +438,12 @@ Public Class frmMain
     ''' </summary>
     Private Function GetStripNumbers(sText As String) As String
         Dim sChars As String = "0123456789"
-        Dim sTmp As Char
+        Dim cThisChar As Char
         Dim Result As String = ""
         For i As Integer = 0 To sText.Length - 1
-            sTmp = sText.Chars(i)
-            If sChars.IndexOf(sTmp) >= 0 Then
-                Result &= sTmp
+            cThisChar = sText.Chars(i)
+            If sChars.IndexOf(cThisChar) >= 0 Then
+                Result &= cThisChar
             End If
         Next
         Return Result
