@@ -16,7 +16,7 @@ Public Class PrintPreviewMulty20
     Private m_PageWidth As Integer
     Private m_TruePageWidth As Integer
     Private m_bIsPageHeaderPrinted As Boolean
-    Private m_MargRect As PaperSize
+    Private m_PaperSize As PaperSize
     Private m_MargSize As System.Drawing.Size
     Private m_RepeatLines As New ArrayList
     Private m_dPageSum As Decimal = 0, m_dTotalSum As Decimal = 0, m_dDetailSubSum As Decimal = 0
@@ -364,11 +364,11 @@ Public Class PrintPreviewMulty20
                         widthMargin = m_MargBounds.Width
                     End If
                     rightMargin = m_MargBounds.Right
-                    m_MargRect = ev.PageSettings.PaperSize
+                    m_PaperSize = ev.PageSettings.PaperSize
                     m_MargSize = m_MargBounds.Size
 
                 Else
-                    ev.PageSettings.PaperSize = m_MargRect
+                    ev.PageSettings.PaperSize = m_PaperSize
                 End If
                 m_yCurr = Me.m_TopMargin
                 If m_bNextPageIsFreeText = False AndAlso _
@@ -1026,7 +1026,7 @@ ExitlabelEX:
                             Dim iCellLine As Integer = 0
                             Dim iWrappedY As Integer = m_yCurr
                             Dim sLine As String = ""
-                            Dim szNewSTR As String = sDrawnText
+                            Dim sRemainingText As String = sDrawnText
                             Dim szWholeText As SizeF = szMessureString
                             Dim iStart As Integer
                             Do
@@ -1035,7 +1035,7 @@ ExitlabelEX:
                                 ' fits.
                                 If iCellLine + 1 = prntAttr.iMultiLines Then
                                     iWrappedY = iWrappedY + m_iDetailLineHeight
-                                    szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
+                                    szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
                                     szTheDots = MyMeasureString(grphs, "..", prntAttr.PrntFont)
                                     If prntAttr.iStaticWidth > szMessureString.Width Then
                                         GoTo ExitF
@@ -1046,20 +1046,20 @@ ExitlabelEX:
                                         ' too wide, then measures again. Example: width 100, text
                                         ' 150 and dots 10 on 30 characters keep 30 − 12 − 1 = 17
                                         ' characters.
-                                        szNewSTR = szNewSTR.Substring(0, szNewSTR.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * szNewSTR.Length) - 1)
-                                        szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
+                                        sRemainingText = sRemainingText.Substring(0, sRemainingText.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * sRemainingText.Length) - 1)
+                                        szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
                                     End While
-                                    szNewSTR = szNewSTR & ".."
+                                    sRemainingText = sRemainingText & ".."
 ExitF:
-                                    szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
+                                    szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
                                     iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
 
-                                    MyDrawString(grphs, szNewSTR, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, iWrappedY - m_iDetailLineHeight, New StringFormat())
+                                    MyDrawString(grphs, sRemainingText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, iWrappedY - m_iDetailLineHeight, New StringFormat())
                                 Else
                                     iWrappedY = iWrappedY + m_iDetailLineHeight
-                                    szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
+                                    szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
 
-                                    sLine = szNewSTR
+                                    sLine = sRemainingText
                                     iStart = sLine.Length - 1
                                     While prntAttr.iStaticWidth < szMessureString.Width
                                         iSpaceIndex = sLine.LastIndexOf(" ", iStart)
@@ -1069,10 +1069,10 @@ ExitF:
                                     End While
                                     iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
                                     MyDrawString(grphs, sLine, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, iWrappedY - m_iDetailLineHeight, New StringFormat())
-                                    szNewSTR = szNewSTR.Substring(sLine.Length).Trim
+                                    sRemainingText = sRemainingText.Substring(sLine.Length).Trim
                                 End If
                                 iCellLine = iCellLine + 1
-                            Loop While iCellLine < prntAttr.iMultiLines AndAlso prntAttr.iStaticWidth < szWholeText.Width AndAlso szNewSTR.Trim.Length <> 0
+                            Loop While iCellLine < prntAttr.iMultiLines AndAlso prntAttr.iStaticWidth < szWholeText.Width AndAlso sRemainingText.Trim.Length <> 0
 
                             ' The row grows by one detail line height per wrapped line. Example:
                             ' three lines of 14 make the row 42 high.
