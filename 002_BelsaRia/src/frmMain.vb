@@ -5,7 +5,7 @@ Public Class frmMain
     Private Declare Auto Function FindWindow Lib "user32" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
     Private Const WM_COPYDATA As Integer = &H4A
     Private Shared s_SerialPortItemArray As New List(Of clsSerialPortItem)
-    Private Shared s_testBuff As New Queue(Of String)
+    Private Shared s_ReadBuffer As New Queue(Of String)
 
     Private Shared s_PhoneBuffer As New Queue(Of String)
     Public g_sModemInitCommand1 As String = "AT+GCI=B4"
@@ -14,25 +14,25 @@ Public Class frmMain
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         g_MainWindow = Me
         Try
-            Dim Tmp As String = ""
+            Dim sValue As String = ""
             g_AppSettings = New clsAppSettings(Application.StartupPath & "\app.config", True)  ' APPLICATION CONFIG FILE DEFINITION
             g_strConnectionString = g_GetKeyValueFromConfig(g_AppSettings, "connection String", "Data Source=MY\SQL105040;Initial Catalog=BrabeLio;Integrated Security=True")
             g_DBParameter = New clsParameter(g_strConnectionString)
 
             'INIT PRINTERS COMMPORT
-            Tmp = g_GetKeyValueFromConfig(g_AppSettings, "Modem Log Mode", "0")
+            sValue = g_GetKeyValueFromConfig(g_AppSettings, "Modem Log Mode", "0")
             ' Any value other than "1" turns log mode off.
-            g_bModemLogMode = Tmp = "1"
+            g_bModemLogMode = sValue = "1"
 
             ' "0" means the slot is unused. Up to four ports come from these parameters.
-            g_DBParameter.GetDBParameter("Printer1CommPortNo", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
-            g_DBParameter.GetDBParameter("Printer1CommPortNo2", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
-            g_DBParameter.GetDBParameter("Printer1CommPortNo3", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
-            g_DBParameter.GetDBParameter("Printer1CommPortNo4", Tmp, "0")
-            If Tmp <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & Tmp))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo2", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo3", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
+            g_DBParameter.GetDBParameter("Printer1CommPortNo4", sValue, "0")
+            If sValue <> "0" Then s_SerialPortItemArray.Add(New clsSerialPortItem("COM" & sValue))
 
             ' The current default is passed as the fallback, so a missing parameter keeps the
             ' built-in command.
@@ -117,18 +117,18 @@ Public Class frmMain
     End Sub
 
     Public Sub ProccessPort(objPortItem As clsSerialPortItem)
-        Dim sTmp As String
+        Dim sReadText As String
         Try
-            sTmp = objPortItem._objSerialPort.ReadExisting()
+            sReadText = objPortItem._objSerialPort.ReadExisting()
             ' Raw reads are queued here on the worker thread and shown later by tmrPortCleaner on
             ' the UI thread.
-            s_testBuff.Enqueue(sTmp)
-            If sTmp.Trim.Length > 0 Then
+            s_ReadBuffer.Enqueue(sReadText)
+            If sReadText.Trim.Length > 0 Then
                 ' Only a read that holds "NMBR" and the digits together yields a number; the text
                 ' from "NMBR" on is passed to StripPhoneNumber.
-                If sTmp.ToUpper.IndexOf("NMBR") >= 0 Then
-                    Dim iPos As Integer = sTmp.ToUpper.IndexOf("NMBR")
-                    Dim sNumber As String = StripPhoneNumber(sTmp.Substring(iPos))
+                If sReadText.ToUpper.IndexOf("NMBR") >= 0 Then
+                    Dim iPos As Integer = sReadText.ToUpper.IndexOf("NMBR")
+                    Dim sNumber As String = StripPhoneNumber(sReadText.Substring(iPos))
                     ' The same number seen on any port within the last 20 seconds is not queued
                     ' again, so several modems on one line report a call once.
                     If Not WasPhoneSentRecently(sNumber) Then
@@ -189,7 +189,7 @@ Public Class frmMain
     Public Function StripPhoneNumber(sLine As String) As String
         Dim sResultPhone As String = ""
         Dim sChars As String = "0123456789"
-        Dim sTmp As Char
+        Dim cThisChar As Char
         Dim iPlusIndex As Integer = -2
         Dim bAddPlusPresent As Boolean = False
         Dim iCounterEnd As Integer = sLine.Length - 1
@@ -199,12 +199,12 @@ Public Class frmMain
             iCounterEnd = sLine.ToUpper.IndexOf("NAME") + 1
         End If
         For i As Integer = 0 To iCounterEnd
-            sTmp = sLine.Chars(i)
-            If sTmp = "+" Then
+            cThisChar = sLine.Chars(i)
+            If cThisChar = "+" Then
                 iPlusIndex = i
             Else
-                If sChars.IndexOf(sTmp) >= 0 Then
-                    sResultPhone &= sTmp
+                If sChars.IndexOf(cThisChar) >= 0 Then
+                    sResultPhone &= cThisChar
                     If Not bAddPlusPresent Then
                         If iPlusIndex = i - 1 Then
                             bAddPlusPresent = True
@@ -224,8 +224,8 @@ Public Class frmMain
     Private Sub tmrPortCleaner_Tick(sender As Object, e As EventArgs) Handles tmrPortCleaner.Tick
         Dim sResult As String
         ' Shows at most one raw read per tick, newest at the top of the log.
-        If s_testBuff.Count > 0 Then
-            sResult = s_testBuff.Dequeue
+        If s_ReadBuffer.Count > 0 Then
+            sResult = s_ReadBuffer.Dequeue
             TextBox1.Text = sResult & vbCrLf & TextBox1.Text
         End If
         For Each objPortItem In s_SerialPortItemArray
@@ -287,8 +287,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub SendNumberToMotherApp(sNumber As String)
         Dim hWnd As IntPtr
-        Dim allProcs As Process() = Process.GetProcesses()
-        For Each p As Process In allProcs
+        For Each p As Process In Process.GetProcesses()
             If UCase(p.ProcessName) = "BRABELIO" Then
                 hWnd = p.MainWindowHandle
                 Exit For
@@ -309,12 +308,12 @@ Public Class frmMain
         Try
             ' Strips "COM", so "COM3" gives "3". A name that does not parse throws and is logged,
             ' and the port stays closed.
-            Dim sTmp As String = objPortItem._sComPortName.Substring(3)
-            If Integer.Parse(sTmp) > 0 Then
+            Dim sPortNumber As String = objPortItem._sComPortName.Substring(3)
+            If Integer.Parse(sPortNumber) > 0 Then
                 CloseModemPort(objPortItem)
                 g_LogErrorToFile("  If Integer.Parse(sTmp) > 0 Then")
 
-                objPortItem._objSerialPort.PortName = "COM" & sTmp
+                objPortItem._objSerialPort.PortName = "COM" & sPortNumber
                 objPortItem._objSerialPort.ParityReplace = &H3B
                 objPortItem._objSerialPort.BaudRate = 9600
                 objPortItem._objSerialPort.Parity = IO.Ports.Parity.None
@@ -424,9 +423,8 @@ Public Class frmMain
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim sNumber As String = TextBox2.Text
         ' Sends TextBox2 as typed, without stripping, so manual edits pass through unchanged.
-        SendNumberToMotherApp(sNumber)
+        SendNumberToMotherApp(TextBox2.Text)
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -440,12 +438,12 @@ Public Class frmMain
     ''' </summary>
     Private Function GetStripNumbers(sText As String) As String
         Dim sChars As String = "0123456789"
-        Dim sTmp As Char
+        Dim cThisChar As Char
         Dim Result As String = ""
         For i As Integer = 0 To sText.Length - 1
-            sTmp = sText.Chars(i)
-            If sChars.IndexOf(sTmp) >= 0 Then
-                Result &= sTmp
+            cThisChar = sText.Chars(i)
+            If sChars.IndexOf(cThisChar) >= 0 Then
+                Result &= cThisChar
             End If
         Next
         Return Result

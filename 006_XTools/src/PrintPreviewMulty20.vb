@@ -16,7 +16,7 @@ Public Class PrintPreviewMulty20
     Private m_PageWidth As Integer
     Private m_TruePageWidth As Integer
     Private m_bIsPageHeaderPrinted As Boolean
-    Private m_MargRect As PaperSize
+    Private m_PaperSize As PaperSize
     Private m_MargSize As System.Drawing.Size
     Private m_RepeatLines As New ArrayList
     Private m_dPageSum As Decimal = 0, m_dTotalSum As Decimal = 0, m_dDetailSubSum As Decimal = 0
@@ -58,7 +58,7 @@ Public Class PrintPreviewMulty20
     Public m_bPrintPageNumbering As Boolean = False
     Public m_bPrintSummaryPerSubHeader As Boolean = False
     Public m_bOnlyHeaderStringExist As Boolean = False
-    Dim PPSS As PaperSize = Nothing
+    Dim m_FirstPageSize As PaperSize = Nothing
     Private m_MargBounds As System.Drawing.Rectangle
     Private m_DetailListSum As String = ""
     Private m_strDetailSumListArray() As String
@@ -103,8 +103,7 @@ Public Class PrintPreviewMulty20
             ' An empty printer name keeps the default printer.
             If prntName.Length > 0 Then PrnDocx.PrinterSettings.PrinterName = prntName
             If Not PrnDocx.DefaultPageSettings.PrinterSettings.IsValid Then
-                Dim ex As Exception = New Exception("Printer Error.")
-                Throw ex
+                Throw New Exception("Printer Error.")
             End If
 
             If sPageName = "Custom" Then
@@ -119,14 +118,14 @@ Public Class PrintPreviewMulty20
             Else
                 ' The paper name must match exactly; with no match the sizes set here stay
                 ' unchanged.
-                For Each uy As Drawing.Printing.PaperSize In PrnDocx.PrinterSettings.PaperSizes
-                    If uy.PaperName = sPageName Then
+                For Each pPaperSize As Drawing.Printing.PaperSize In PrnDocx.PrinterSettings.PaperSizes
+                    If pPaperSize.PaperName = sPageName Then
                         PrnDocx.m_sPageName = sPageName
                         PrnDocx.m_bLandScape = bLandScp
-                        PrnDocx.m_CustomPaperSize = uy
-                        PrnDocx.DefaultPageSettings.PaperSize = uy
+                        PrnDocx.m_CustomPaperSize = pPaperSize
+                        PrnDocx.DefaultPageSettings.PaperSize = pPaperSize
                         PrnDocx.DefaultPageSettings.Landscape = bLandScp
-                        PrnDocx.PrinterSettings.DefaultPageSettings.PaperSize = uy
+                        PrnDocx.PrinterSettings.DefaultPageSettings.PaperSize = pPaperSize
                         PrnDocx.PrinterSettings.DefaultPageSettings.Landscape = bLandScp
                         Exit For
                     End If
@@ -314,10 +313,10 @@ Public Class PrintPreviewMulty20
 
         Try
 
-            If PPSS Is Nothing Then
+            If m_FirstPageSize Is Nothing Then
                 ' Margin bounds are captured on the first page only, so every later page uses the
                 ' same box.
-                PPSS = New PaperSize("Curr", m_PageWidth, ev.MarginBounds.Height)
+                m_FirstPageSize = New PaperSize("Curr", m_PageWidth, ev.MarginBounds.Height)
                 m_MargBounds = ev.MarginBounds
             End If
             Dim PageSize As System.Drawing.Size = m_MargBounds.Size
@@ -365,11 +364,11 @@ Public Class PrintPreviewMulty20
                         widthMargin = m_MargBounds.Width
                     End If
                     rightMargin = m_MargBounds.Right
-                    m_MargRect = ev.PageSettings.PaperSize
+                    m_PaperSize = ev.PageSettings.PaperSize
                     m_MargSize = m_MargBounds.Size
 
                 Else
-                    ev.PageSettings.PaperSize = m_MargRect
+                    ev.PageSettings.PaperSize = m_PaperSize
                 End If
                 m_yCurr = Me.m_TopMargin
                 If m_bNextPageIsFreeText = False AndAlso _
@@ -549,7 +548,7 @@ Public Class PrintPreviewMulty20
 
 
                         If sPrintLine.Length > 2 AndAlso sPrintLine.Substring(0, 2) = "@X" Then
-                            Dim iLViche As Double = 0
+                            Dim iNeededHeight As Double = 0
                             If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then
                                 PrintBox(ev.Graphics)
                                 PrintLineSubTotal(ev.Graphics)
@@ -558,10 +557,10 @@ Public Class PrintPreviewMulty20
                             If m_bIsHeaderPrinted Then PrintBox(ev.Graphics)
                             If Not m_bIsPageHeaderPrinted Then PrintPageHeader(ev, m_HeaderTitleString)
                             m_CurrSubHeaderString = sPrintLine.Substring(2)
-                            iLViche += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
-                            iLViche += 2
-                            iLViche += GetLineHeaderHeight(ev, m_HeaderLine)
-                            iLViche += 2
+                            iNeededHeight += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
+                            iNeededHeight += 2
+                            iNeededHeight += GetLineHeaderHeight(ev, m_HeaderLine)
+                            iNeededHeight += 2
 
                             ' Pushing the y position to the bottom limit ends the detail loop,
                             ' which is what forces the page break before this sub-header.
@@ -573,7 +572,7 @@ Public Class PrintPreviewMulty20
                             ArrayIndex = ArrayIndex - 1
                             bAlreadyPrintedDetailLine = False
                         ElseIf sPrintLine.Length > 2 AndAlso (sPrintLine.Substring(0, 2) = "@Z" OrElse sPrintLine.Substring(0, 2) = "@V") Then
-                            Dim iLViche As Double = 0
+                            Dim iNeededHeight As Double = 0
                             If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then
                                 PrintBox(ev.Graphics)
                                 PrintLineSubTotal(ev.Graphics)
@@ -582,20 +581,20 @@ Public Class PrintPreviewMulty20
                             If m_bIsHeaderPrinted Then PrintBox(ev.Graphics)
                             If Not m_bIsPageHeaderPrinted Then PrintPageHeader(ev, m_HeaderTitleString)
                             m_CurrSubHeaderString = sPrintLine.Substring(2)
-                            iLViche += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
-                            iLViche += 2
-                            iLViche += GetLineHeaderHeight(ev, m_HeaderLine)
-                            iLViche += 2
+                            iNeededHeight += GetSubHeaderHeight(ev, m_CurrSubHeaderString)
+                            iNeededHeight += 2
+                            iNeededHeight += GetLineHeaderHeight(ev, m_HeaderLine)
+                            iNeededHeight += 2
                             ' The sub-header is printed only if it and the column header both fit.
                             ' Example: a 22-point sub-header, 19-point column header and two
                             ' 2-point gaps need 45 free points; otherwise the index is stepped
                             ' back and y pushed past the limit, so the sub-header opens the next
                             ' page.
-                            If m_yCurr + iLViche < m_heightMargin + Me.m_TopMargin - Me.m_FooterHeight Then
+                            If m_yCurr + iNeededHeight < m_heightMargin + Me.m_TopMargin - Me.m_FooterHeight Then
                                 PrintSubHeaderX(ev, m_CurrSubHeaderString)
                             Else
                                 ArrayIndex = ArrayIndex - 1
-                                m_yCurr = m_yCurr + iLViche
+                                m_yCurr = m_yCurr + iNeededHeight
                             End If
                             m_bIsHeaderPrinted = False
                             If sPrintLine.Substring(0, 2) = "@V" Then
@@ -995,12 +994,12 @@ ExitlabelEX:
     End Sub
 
     Private Sub PrintDetailLine(ByVal grphs As Graphics, ByVal line As String)
-        Dim printint As Integer
+        Dim iAlignOffset As Integer
 
         Dim szMessureString As SizeF
-        Dim str1, str2, sIns As String
+        Dim sCellText, sDrawnText, sIns As String
         Dim szTheDots As SizeF
-        Dim left As Integer
+        Dim iSpaceIndex As Integer
         Dim prntAttr As PrintingAttributes
         Dim iLastPosition As Integer = 0
         Dim pnPen As New Pen(Brushes.Black)
@@ -1016,27 +1015,27 @@ ExitlabelEX:
                 iLastPosition = 0
                 For j As Integer = 0 To m_HeaderLineAttributeArray.Count - 1
                     prntAttr = m_HeaderLineAttributeArray(j)
-                    str1 = strs(j)
-                    str2 = str1
-                    If prntAttr.IsNumber Then str2 = GetFormatedNumber(str1, prntAttr)
-                    szMessureString = MyMeasureString(grphs, str2, prntAttr.PrntFont)
-                    printint = 0
+                    sCellText = strs(j)
+                    sDrawnText = sCellText
+                    If prntAttr.IsNumber Then sDrawnText = GetFormatedNumber(sCellText, prntAttr)
+                    szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
+                    iAlignOffset = 0
                     If m_bGraySquares Then FillExtraRect(grphs, m_LeftMargin + iLastPosition + 1, m_yCurr - 1, prntAttr.iStaticWidth, m_iDetailLineHeight + 1, False)
                     If prntAttr.iStaticWidth < szMessureString.Width Then
                         If prntAttr.iMultiLines > 1 Then
-                            Dim rj As Integer = 0
-                            Dim iNewX As Integer = m_yCurr
+                            Dim iCellLine As Integer = 0
+                            Dim iWrappedY As Integer = m_yCurr
                             Dim sLine As String = ""
-                            Dim szNewSTR As String = str2
-                            Dim MyXX As SizeF = szMessureString
+                            Dim sRemainingText As String = sDrawnText
+                            Dim szWholeText As SizeF = szMessureString
                             Dim iStart As Integer
                             Do
                                 ' The last allowed line of a wrapped cell ends in ".." when it
                                 ' still does not fit; earlier lines break at the last space that
                                 ' fits.
-                                If rj + 1 = prntAttr.iMultiLines Then
-                                    iNewX = iNewX + m_iDetailLineHeight
-                                    szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
+                                If iCellLine + 1 = prntAttr.iMultiLines Then
+                                    iWrappedY = iWrappedY + m_iDetailLineHeight
+                                    szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
                                     szTheDots = MyMeasureString(grphs, "..", prntAttr.PrntFont)
                                     If prntAttr.iStaticWidth > szMessureString.Width Then
                                         GoTo ExitF
@@ -1047,52 +1046,52 @@ ExitlabelEX:
                                         ' too wide, then measures again. Example: width 100, text
                                         ' 150 and dots 10 on 30 characters keep 30 − 12 − 1 = 17
                                         ' characters.
-                                        szNewSTR = szNewSTR.Substring(0, szNewSTR.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * szNewSTR.Length) - 1)
-                                        szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
+                                        sRemainingText = sRemainingText.Substring(0, sRemainingText.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * sRemainingText.Length) - 1)
+                                        szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
                                     End While
-                                    szNewSTR = szNewSTR & ".."
+                                    sRemainingText = sRemainingText & ".."
 ExitF:
-                                    szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
-                                    printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                                    szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
+                                    iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
 
-                                    MyDrawString(grphs, szNewSTR, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, iNewX - m_iDetailLineHeight, New StringFormat())
+                                    MyDrawString(grphs, sRemainingText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, iWrappedY - m_iDetailLineHeight, New StringFormat())
                                 Else
-                                    iNewX = iNewX + m_iDetailLineHeight
-                                    szMessureString = MyMeasureString(grphs, szNewSTR, prntAttr.PrntFont)
+                                    iWrappedY = iWrappedY + m_iDetailLineHeight
+                                    szMessureString = MyMeasureString(grphs, sRemainingText, prntAttr.PrntFont)
 
-                                    sLine = szNewSTR
+                                    sLine = sRemainingText
                                     iStart = sLine.Length - 1
                                     While prntAttr.iStaticWidth < szMessureString.Width
-                                        left = sLine.LastIndexOf(" ", iStart)
-                                        sLine = sLine.Substring(0, left)
+                                        iSpaceIndex = sLine.LastIndexOf(" ", iStart)
+                                        sLine = sLine.Substring(0, iSpaceIndex)
                                         szMessureString = MyMeasureString(grphs, sLine, prntAttr.PrntFont)
-                                        iStart = left
+                                        iStart = iSpaceIndex
                                     End While
-                                    printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                                    MyDrawString(grphs, sLine, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, iNewX - m_iDetailLineHeight, New StringFormat())
-                                    szNewSTR = szNewSTR.Substring(sLine.Length).Trim
+                                    iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                                    MyDrawString(grphs, sLine, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, iWrappedY - m_iDetailLineHeight, New StringFormat())
+                                    sRemainingText = sRemainingText.Substring(sLine.Length).Trim
                                 End If
-                                rj = rj + 1
-                            Loop While rj < prntAttr.iMultiLines AndAlso prntAttr.iStaticWidth < MyXX.Width AndAlso szNewSTR.Trim.Length <> 0
+                                iCellLine = iCellLine + 1
+                            Loop While iCellLine < prntAttr.iMultiLines AndAlso prntAttr.iStaticWidth < szWholeText.Width AndAlso sRemainingText.Trim.Length <> 0
 
                             ' The row grows by one detail line height per wrapped line. Example:
                             ' three lines of 14 make the row 42 high.
-                            iNewY = iNewX
+                            iNewY = iWrappedY
                         Else
                             szTheDots = MyMeasureString(grphs, "..", prntAttr.PrntFont)
                             While prntAttr.iStaticWidth < szMessureString.Width + szTheDots.Width
-                                str2 = str2.Substring(0, str2.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * str2.Length) - 1)
-                                szMessureString = MyMeasureString(grphs, str2, prntAttr.PrntFont)
+                                sDrawnText = sDrawnText.Substring(0, sDrawnText.Length - ((szMessureString.Width - prntAttr.iStaticWidth + szTheDots.Width) / szMessureString.Width * sDrawnText.Length) - 1)
+                                szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
                             End While
-                            str2 = str2 & ".."
+                            sDrawnText = sDrawnText & ".."
 
-                            szMessureString = MyMeasureString(grphs, str2, prntAttr.PrntFont)
-                            printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                            MyDrawString(grphs, str2, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
+                            szMessureString = MyMeasureString(grphs, sDrawnText, prntAttr.PrntFont)
+                            iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                            MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, m_yCurr, New StringFormat())
                         End If
                     Else
-                        printint = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
-                        MyDrawString(grphs, str2, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + printint, m_yCurr, New StringFormat())
+                        iAlignOffset = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szMessureString.Width)
+                        MyDrawString(grphs, sDrawnText, prntAttr.PrntFont, prntAttr.PrntBrush, m_LeftMargin + iLastPosition + iAlignOffset, m_yCurr, New StringFormat())
                     End If
                     iLastPosition = iLastPosition + prntAttr.iStaticWidth
                     ' Parse failures in summed columns are swallowed, so a non-numeric cell simply
@@ -1101,7 +1100,7 @@ ExitF:
                         sIns = "," & j.ToString & ","
                         If Me.m_DetailListSum.IndexOf(sIns) >= 0 Then
                             Try
-                                Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                                Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                                 Dim iDetilSumIndex As Integer = Me.GetDetailSumIndex(j)
                                 m_DetailSumArray(iDetilSumIndex) = m_DetailSumArray(iDetilSumIndex) + dValueForSum
                             Catch ex As Exception
@@ -1114,7 +1113,7 @@ ExitF:
                     ' (reset when a subtotal row is printed).
                     If Me.m_ColumnSum = j Then
                         Try
-                            Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                            Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                             m_dPageSum = m_dPageSum + dValueForSum
                             m_dTotalSum = m_dTotalSum + dValueForSum
                             m_dDetailSubSum = m_dDetailSubSum + dValueForSum
@@ -1159,10 +1158,10 @@ ExitF:
         Dim prntAttr As PrintingAttributes
         Dim pFnt As Font
         Dim sNumber, sStr As String
-        Dim dbl As Double
-        Dim szMessureString, szTheDots As SizeF
+        Dim dblColumnSum As Double
+        Dim szMessureString, szSumText As SizeF
         Dim szCutString, szDots As SizeF
-        Dim left As Integer : Dim str1 As String
+        Dim iColumnWidth As Integer : Dim sIns As String
         Dim iCurY As Integer = m_yCurr
         Dim iStringStartPosition As Integer
         sStr = ""
@@ -1178,69 +1177,69 @@ ExitF:
                 sStr = GetFormatedNumber(m_dDetailSubSum.ToString(), arrListAttr(0))
                 sNumber = sStr
                 szMessureString = MyMeasureString(grphs, sStr, pFnt)
-                szTheDots = szMessureString
+                szSumText = szMessureString
             Else
                 pFnt = printDetailFont
             End If
-            Dim blnTrue As Boolean
+            Dim bSummedColumn As Boolean
 
             For i = 0 To m_HeaderLineAttributeArray.Count - 1
                 prntAttr = m_HeaderLineAttributeArray(i)
-                blnTrue = False
-                left = prntAttr.iStaticWidth
+                bSummedColumn = False
+                iColumnWidth = prntAttr.iStaticWidth
                 If Me.m_DetailListSum.Length > 0 Then
-                    str1 = "," & i.ToString & ","
-                    If Me.m_DetailListSum.IndexOf(str1) >= 0 Then
-                        blnTrue = True
+                    sIns = "," & i.ToString & ","
+                    If Me.m_DetailListSum.IndexOf(sIns) >= 0 Then
+                        bSummedColumn = True
                         Try
                             pFnt = prntAttr.SummaryPrntFont
                             Dim iDetilSumIndex As Integer = Me.GetDetailSumIndex(i)
-                            dbl = m_DetailSumArray(iDetilSumIndex)
-                            sStr = Me.GetFormatedNumber(dbl.ToString(), prntAttr)
+                            dblColumnSum = m_DetailSumArray(iDetilSumIndex)
+                            sStr = Me.GetFormatedNumber(dblColumnSum.ToString(), prntAttr)
                             sNumber = sStr
                             szMessureString = MyMeasureString(grphs, sStr, pFnt)
-                            szTheDots = szMessureString
+                            szSumText = szMessureString
                         Catch ex As Exception
                         End Try
                     End If
                 End If
-                If blnTrue Then
+                If bSummedColumn Then
                     iStringStartPosition = 0
 
-                    If left < szMessureString.Width Then
+                    If iColumnWidth < szMessureString.Width Then
                         szCutString = szMessureString
                         szDots = MyMeasureString(grphs, "..", pFnt)
-                        While left < szCutString.Width + szDots.Width
-                            sStr = sStr.Substring(0, sStr.Length - ((szCutString.Width - left + szDots.Width) / szCutString.Width * sStr.Length) - 1)
+                        While iColumnWidth < szCutString.Width + szDots.Width
+                            sStr = sStr.Substring(0, sStr.Length - ((szCutString.Width - iColumnWidth + szDots.Width) / szCutString.Width * sStr.Length) - 1)
                             szCutString = MyMeasureString(grphs, sStr, pFnt)
                         End While
                         sStr = sStr & ".."
                     End If
 
 
-                    If m_bGraySquares Then FillExtraRect(grphs, m_LeftMargin + iLastPosition + 1, iCurY, left, szTheDots.Height + 1, False)
-                    If blnTrue Then MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szTheDots.Height + 1)
+                    If m_bGraySquares Then FillExtraRect(grphs, m_LeftMargin + iLastPosition + 1, iCurY, iColumnWidth, szSumText.Height + 1, False)
+                    If bSummedColumn Then MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szSumText.Height + 1)
 
 
-                    iStringStartPosition = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szTheDots.Width)
+                    iStringStartPosition = GetLeftWidth_FromAlignment(prntAttr.iJustify, prntAttr.iStaticWidth, szSumText.Width)
                     MyDrawString(grphs, sStr, prntAttr.SummaryPrntFont, prntAttr.SummaryPrntBrush, m_LeftMargin + iLastPosition + iStringStartPosition, m_yCurr, New StringFormat())
 
-                    iLastPosition = iLastPosition + left
+                    iLastPosition = iLastPosition + iColumnWidth
                     If i = (m_HeaderArray.Length - 3) / 2 Then
 
-                        MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szTheDots.Height + 1)
+                        MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szSumText.Height + 1)
                     Else
-                        MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szTheDots.Height + 1)
+                        MyDrawLine(grphs, pnPen, m_LeftMargin + iLastPosition, iCurY - 1, m_LeftMargin + iLastPosition, iCurY + szSumText.Height + 1)
                     End If
                 Else
-                    iLastPosition = iLastPosition + left
+                    iLastPosition = iLastPosition + iColumnWidth
                 End If
             Next
 
 
-            MyDrawLine(grphs, pnPen, m_LeftMargin, iCurY - 1, m_LeftMargin, iCurY + szTheDots.Height + 1)
-            MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szTheDots.Height + 1)
-            m_yCurr = m_yCurr + szTheDots.Height       'This is the SubTotal Line... 
+            MyDrawLine(grphs, pnPen, m_LeftMargin, iCurY - 1, m_LeftMargin, iCurY + szSumText.Height + 1)
+            MyDrawLine(grphs, pnPen, rightMargin, iCurY - 1, rightMargin, iCurY + szSumText.Height + 1)
+            m_yCurr = m_yCurr + szSumText.Height       'This is the SubTotal Line... 
             Me.m_bDetailsAreOpen = True
         End If
         ' Sums are cleared even with no columns defined, so stale values never reach the next
@@ -1313,7 +1312,7 @@ ExitF:
         m_HeaderLineAttributeArray.Clear()
         m_HeaderLineStringArray.Clear()
         If Not m_HeaderArray Is Nothing Then
-            Dim str1 As String
+            Dim sColumnCommands As String
             Dim szMessureString As SizeF
 
             ' The header splits on commas into the tag, then title and command pairs:
@@ -1321,12 +1320,12 @@ ExitF:
             ' 1 and 3 and commands at 2 and 4. The field count must be odd (1 + 2 × columns), and
             ' titles cannot contain commas.
             For i = 0 To (m_HeaderArray.Length - 3) / 2
-                str1 = m_HeaderArray(i * 2 + 2)
+                sColumnCommands = m_HeaderArray(i * 2 + 2)
 
                 m_HeaderLineStringArray.Add(m_HeaderArray(i * 2 + 1))
                 If Not grphs Is Nothing Then
                     prntAttr = New PrintingAttributes
-                    GetPrintAttributesFromLine(printDetailFont, prntAttr, str1, sInsertValue)
+                    GetPrintAttributesFromLine(printDetailFont, prntAttr, sColumnCommands, sInsertValue)
                     m_HeaderLineAttributeArray.Add(prntAttr)
 
                     szMessureString = MyMeasureString(grphs, sTestHeight, prntAttr.PrntFont)
@@ -1668,7 +1667,7 @@ ExitF:
     ''' on 1234.5 gives "   1234.50"; with 0 decimals the value is rounded with no padding.
     ''' </summary>
     Private Function GetFormatedTotal(ByRef dblNumber As Double, ByVal iFormat As Integer) As String
-        Dim sptrn As String = ""
+        Dim sTotal As String = ""
         Dim iRight, iLeft As Integer
 
         iRight = iFormat Mod 10
@@ -1689,12 +1688,12 @@ ExitF:
             decimalPart = decimalPart.Substring(2)
         End If
         If iRight > 0 Then
-            sptrn = wholeNumberPartNbr.ToString("0").PadLeft(iLeft) & "." & decimalPart
+            sTotal = wholeNumberPartNbr.ToString("0").PadLeft(iLeft) & "." & decimalPart
         Else
-            sptrn = intalNbr.ToString("0")
+            sTotal = intalNbr.ToString("0")
         End If
 
-        Return sptrn
+        Return sTotal
 
     End Function
     ''' <summary>
@@ -1864,10 +1863,10 @@ ExitF:
 #Region "Custom Print Procedures With String Width = 0"
 
     Private Function MyMeasureString(ByVal grphs As Graphics, ByVal Str As String, ByVal pFnt As Font) As SizeF
-        Dim X As SizeF = grphs.MeasureString(Str, pFnt)
+        Dim szMeasured As SizeF = grphs.MeasureString(Str, pFnt)
         ' Heights are rounded up so integer y positions never creep into the next line.
-        X.Height = Math.Ceiling(X.Height)
-        Return X
+        szMeasured.Height = Math.Ceiling(szMeasured.Height)
+        Return szMeasured
     End Function
 
     Private Sub MyDrawString(ByVal grphs As Graphics, ByVal strData As String, ByVal pFnt As Font, ByVal pBrsh As Brush, ByVal x As Single, ByVal y As Single, ByVal strF As StringFormat)
@@ -1903,7 +1902,7 @@ ExitF:
         oExcel = New Microsoft.Office.Interop.Excel.Application
 
         Dim saveLocation As System.Windows.Forms.SaveFileDialog
-        Dim fInd As Integer = 1
+        Dim iExcelLine As Integer = 1
 
         Try
 
@@ -1911,8 +1910,7 @@ ExitF:
             saveLocation.Filter = "Excel files (*.xls)|*.xls|All files (*.*)|*.*"
             saveLocation.FilterIndex = 1
             saveLocation.RestoreDirectory = False
-            Dim result As DialogResult = saveLocation.ShowDialog
-            If result = DialogResult.OK Then
+            If saveLocation.ShowDialog = DialogResult.OK Then
                 Dim oBook As Microsoft.Office.Interop.Excel.Workbook
                 Dim i As Integer
                 oBook = oExcel.Workbooks.Add()
@@ -1920,37 +1918,37 @@ ExitF:
                 Dim NewSheet As Microsoft.Office.Interop.Excel.Worksheet = CType(oBook.Worksheets.Add(), Microsoft.Office.Interop.Excel.Worksheet)
 
 
-                Dim strAllReportToExport As String
+                Dim sLineToExport As String
                 For i = 0 To Me.m_StreamToPrint.Length - 1
-                    strAllReportToExport = m_StreamToPrint(i)
+                    sLineToExport = m_StreamToPrint(i)
                     ' Export stops at the first empty entry, as the page layout does for a page.
-                    If strAllReportToExport Is Nothing OrElse strAllReportToExport.Length = 0 Then GoTo ExitExcepting
-                    If strAllReportToExport.Length > 2 AndAlso (strAllReportToExport.Substring(0, 2) = "@Z" OrElse strAllReportToExport.Substring(0, 2) = "@X" OrElse strAllReportToExport.Substring(0, 2) = "@V") Then
-                        If Me.m_bPrintSummaryPerSubHeader AndAlso Not Me.m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, fInd)
-                        m_CurrSubHeaderString = strAllReportToExport.Substring(2)
-                        Me.PrintSubHeaderX_Excel(NewSheet, fInd, m_CurrSubHeaderString)
+                    If sLineToExport Is Nothing OrElse sLineToExport.Length = 0 Then GoTo ExitExcepting
+                    If sLineToExport.Length > 2 AndAlso (sLineToExport.Substring(0, 2) = "@Z" OrElse sLineToExport.Substring(0, 2) = "@X" OrElse sLineToExport.Substring(0, 2) = "@V") Then
+                        If Me.m_bPrintSummaryPerSubHeader AndAlso Not Me.m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, iExcelLine)
+                        m_CurrSubHeaderString = sLineToExport.Substring(2)
+                        Me.PrintSubHeaderX_Excel(NewSheet, iExcelLine, m_CurrSubHeaderString)
                         Me.m_bIsHeaderPrinted = False
-                    ElseIf strAllReportToExport.Length > 7 AndAlso strAllReportToExport.Substring(0, 7) = "!HEADER" Then
-                        m_HeaderLine = strAllReportToExport.Substring(7)
+                    ElseIf sLineToExport.Length > 7 AndAlso sLineToExport.Substring(0, 7) = "!HEADER" Then
+                        m_HeaderLine = sLineToExport.Substring(7)
                         If m_HeaderArray Is Nothing OrElse m_HeaderArray.Length = 0 Then
-                            Me.m_HeaderArray = (strAllReportToExport).Split(","c)
+                            Me.m_HeaderArray = (sLineToExport).Split(","c)
                         Else
-                            Me.m_HeaderArray = (strAllReportToExport).Split(","c)
+                            Me.m_HeaderArray = (sLineToExport).Split(","c)
                         End If
                         GetHeaderLineAttributes(Nothing)
                     Else
                         If Not m_bIsHeaderPrinted Then
-                            PrintTheHeaderOfTheDetails_Excel(NewSheet, fInd, m_HeaderLine)
+                            PrintTheHeaderOfTheDetails_Excel(NewSheet, iExcelLine, m_HeaderLine)
                             m_bIsHeaderPrinted = True
                         End If
-                        PrintDetailLine_Excel(NewSheet, fInd, strAllReportToExport)
+                        PrintDetailLine_Excel(NewSheet, iExcelLine, sLineToExport)
                         m_IsDetailSubSumPrinted = False
 
                     End If
 
                 Next
 ExitExcepting:
-                If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, fInd)
+                If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, iExcelLine)
 
                 ' The existing file is deleted first so SaveAs does not stop on a replace prompt.
                 If System.IO.File.Exists(saveLocation.FileName) Then
@@ -2050,7 +2048,7 @@ ExitExcepting:
 
     Private Sub PrintDetailLine_Excel(ByVal NewSheet As Microsoft.Office.Interop.Excel.Worksheet, ByRef iCurrentLine As Integer, ByVal line As String)
 
-        Dim sIns, str1 As String
+        Dim sIns, sCellText As String
         Dim idx As Integer
 
         If Not m_HeaderArray Is Nothing AndAlso line.Length > 0 Then
@@ -2059,13 +2057,13 @@ ExitExcepting:
             ' Each "|" field goes into its own cell, even when the field count differs from the
             ' header.
             For j As Integer = 0 To strs.Length - 1
-                str1 = strs(j)
-                NewSheet.Cells(iCurrentLine, j + 1) = str1
+                sCellText = strs(j)
+                NewSheet.Cells(iCurrentLine, j + 1) = sCellText
                 If Me.m_DetailListSum.Length > 0 Then
                     sIns = "," & j.ToString & ","
                     If Me.m_DetailListSum.IndexOf(sIns) >= 0 Then
                         Try
-                            Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                            Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                             idx = Me.GetDetailSumIndex(j)
                             m_DetailSumArray(idx) = m_DetailSumArray(idx) + dValueForSum
                         Catch ex As Exception
@@ -2075,7 +2073,7 @@ ExitExcepting:
 
                 If Me.m_ColumnSum = j Then
                     Try
-                        Dim dValueForSum As Decimal = Me.ToDecimal(str1)
+                        Dim dValueForSum As Decimal = Me.ToDecimal(sCellText)
                         m_dPageSum = m_dPageSum + dValueForSum
                         m_dTotalSum = m_dTotalSum + dValueForSum
                         m_dDetailSubSum = m_dDetailSubSum + dValueForSum
