@@ -176,14 +176,14 @@ Public Class frmFoodVariation
     ''' The handler is bound to TextChanged, so each keystroke enters edit mode before the value is
     ''' committed.
     ''' </summary>
-    Private Sub txtdPrice_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdPrice.TextChanged
+    Private Sub txtdPrice_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdPrice.TextChanged
         If m_bInitControls Then
             Exit Sub
         End If
         EnableControlsForEditMode(True)
     End Sub
 
-    Private Sub txtiPiece_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtiPiece.TextChanged
+    Private Sub txtiPiece_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtiPiece.TextChanged
         If m_bInitControls Then
             Exit Sub
         End If
@@ -191,7 +191,7 @@ Public Class frmFoodVariation
 
     End Sub
 
-    Private Sub txtdQty_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdQty.TextChanged
+    Private Sub txtdQty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdQty.TextChanged
         If m_bInitControls Then
             Exit Sub
         End If
