@@ -78,7 +78,7 @@ Public Class clsCashList
             If _Col1No > _Col2No Then
                 Me._StartingSizeCildren.Height = (Me._Parent.Height() - 20 - _ControlDistance * _Col1No) / _Col1No - _ControlDistance
             Else
-                Me._StartingSizeCildren.Height = (Me._Parent.Height() - 20 - _ControlDistance * _Col1No) / _Col2No - _ControlDistance
+                Me._StartingSizeCildren.Height = (Me._Parent.Height() - 20 - _ControlDistance * _Col2No) / _Col2No - _ControlDistance
             End If
 
             If Me._MoneyList IsNot Nothing Then
@@ -137,7 +137,7 @@ Public Class clsCashList
             NewItem._dAmount = dAmount
 
 
-            NewItem._Size = New Size(_Parent.Width() - (_iRemoveBtnWidth * 4 + 16) / 2, Me._StartingSizeCildren.Height)
+            NewItem._Size = New Size((_Parent.Width() - (_iRemoveBtnWidth * 4 + 16)) / 2, Me._StartingSizeCildren.Height)
             NewItem._ParentGroupList = Me
 
             If dAmount <= 1 Then
@@ -236,6 +236,8 @@ Public Class clsCashList
                 m.Dispose()
             Next
             _Children.Clear()
+            _Col1No = 0
+            _Col2No = 0
         Catch ex As Exception
             g_ErrorMessage("RemoveAll Cash", ex.Message, "Attention", True)
         End Try
