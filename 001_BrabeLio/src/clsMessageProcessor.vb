@@ -264,7 +264,7 @@ Public Class clsMessageProcessor
                     If oPriceData._DataSet IsNot Nothing AndAlso oPriceData._DataSet.Tables.Count > 0 Then
 
                         For Each row In oPriceData._DataSet.Tables(0).Rows
-                            If g_GetFieldDecimal(row.Item("ID")) = ucOLFoodLineItem._ID Then
+                            If g_GetFieldDecimal(row.Item("ID")) = itemOLFoodLine.OriginalMaterialID Then
                                 PriceDiffCurrentMaterial = g_GetFieldDecimal(row.Item("dPrice"))
                             Else
                                 PriceDiffNewMaterial = g_GetFieldDecimal(row.Item("dPrice"))
