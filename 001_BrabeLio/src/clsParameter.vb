@@ -15,8 +15,10 @@ Public Class clsParameter
         DateType = 5
     End Enum
     Public _dblUserID As Decimal = 0
+    Private _strConnectionString As String = ""
     Sub New(ByVal sConnectionString As String, ByVal dblUserID As Decimal)
         Me._dblUserID = dblUserID
+        Me._strConnectionString = sConnectionString
     End Sub
 
     ''' <summary>
@@ -120,7 +122,7 @@ Public Class clsParameter
             ADOSQLClComm.Parameters.AddWithValue("@ParamName", If(strParamName, ""))
 
 
-            ADOSQLClConn.ConnectionString = g_strConnectionString
+            ADOSQLClConn.ConnectionString = _strConnectionString
             ADOSQLClConn.Open()
 
             'Create & set parameters for the command
@@ -208,7 +210,7 @@ Public Class clsParameter
 
         Try
 
-            ADOSQLClConn.ConnectionString = g_strConnectionString
+            ADOSQLClConn.ConnectionString = _strConnectionString
             ADOSQLClConn.Open()
 
             'Create & set parameters for the command
