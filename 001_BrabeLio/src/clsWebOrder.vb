@@ -357,7 +357,7 @@ Public Class clsWebOrderOLFoodLine
         sRemainder = clsWebOrder.ExtractString(sRemainder, 10, sValue)
         _MaterialID = Decimal.Parse(sValue.Trim)
         sRemainder = clsWebOrder.ExtractString(sRemainder, 25, sValue)
-        _iTimes = Decimal.Parse(sValue.Trim())
+        _iTimes = Decimal.Parse(sValue.Trim(), nfi)
         sRemainder = clsWebOrder.ExtractString(sRemainder, 1, sValue)
         _bInclude = g_GetFieldBoolean(Integer.Parse(sValue.Trim))
         sRemainder = clsWebOrder.ExtractString(sRemainder, 25, sValue)
