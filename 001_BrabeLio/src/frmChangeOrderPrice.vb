@@ -22,7 +22,7 @@ Public Class frmChangeOrderPrice
             txtDiscount.Value = value
             ' Rebuilds the pre-discount price from m_Price, so 15 at 25% gives 20. Set _Price
             ' before this, because this setter overwrites txtOriginalPrice.
-            txtOriginalPrice.Value = CDec(m_Price / (1 - CDbl(value / 100)))
+            txtOriginalPrice.Value = CDec(m_Price * _MultiplyValueBy / (1 - CDbl(value / 100)))
         End Set
     End Property
     Public WriteOnly Property _PriceDescr() As String
@@ -77,11 +77,10 @@ Public Class frmChangeOrderPrice
         If g_OnTextBoxesPopKeyboard = True Then
             Try
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
-                m_Keyboard.WaitForExit()
                 Dim bFind As Boolean = False
-                ' Waits in 100 ms steps until a TABTIP process is listed. Any failure is swallowed
-                ' so the dialog still opens.
-                Do While bFind = False
+                ' Waits in 100 ms steps until a TABTIP process is listed or the launched one exits.
+                ' Any failure is swallowed so the dialog still opens.
+                Do While bFind = False AndAlso Not m_Keyboard.HasExited
                     Dim Processes As Process() = Diagnostics.Process.GetProcesses
                     For Each oProcess As Process In Processes
                         If UCase(oProcess.ProcessName).IndexOf("TABTIP") >= 0 Then
@@ -128,6 +127,7 @@ Public Class frmChangeOrderPrice
                 ' of 0 throws, and the catch resets the discount to 0. The flag stops the two
                 ' Validated handlers from recomputing each other while one is writing.
                 txtDiscount.Value = (1 - CDbl(txtdPrice.Value / txtOriginalPrice.Value)) * 100
+                EnableControls()
             Catch ex As Exception
                 txtDiscount.Value = 0
                 EnableControls()
@@ -142,6 +142,7 @@ Public Class frmChangeOrderPrice
                 m_bInitControls = True
                 ' New price is original less the discount share of it, so 20 at 25% gives 15.
                 txtdPrice.Value = txtOriginalPrice.Value - (txtDiscount.Value / 100 * txtOriginalPrice.Value)
+                EnableControls()
             Catch ex As Exception
                 txtdPrice.Value = txtOriginalPrice.Value
                 EnableControls()
