@@ -70,6 +70,7 @@ Public Class frmCustomerDetails
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        LoadData()
         EnableControlsForEditMode(False)
     End Sub
     Private Sub btnTopUp_Click(sender As Object, e As EventArgs) Handles btnTopUp.Click
@@ -98,7 +99,7 @@ Public Class frmCustomerDetails
                 End If
             End If
         Catch ex As Exception
-
+            g_ErrorMessage("topping up gift card", ex.Message, "Attention", False)
         End Try
     End Sub
 
@@ -256,6 +257,8 @@ Public Class frmCustomerDetails
                 Me.Close()
             End If
         Catch ex As Exception
+            g_ErrorMessage("loading data", ex.Message, "Attention", False)
+            Me.Close()
         End Try
     End Sub
 
