@@ -13,8 +13,9 @@ Public Class frmDB
         ' A failure while building or showing the editor is reported with only its message, and
         ' this screen stays open.
         Try
-            Dim frmM As New frmMetric
-            frmM.ShowDialog()
+            Using frmM As New frmMetric
+                frmM.ShowDialog()
+            End Using
         Catch ex As Exception
             g_ErrorMessage("editing metrics", ex.Message, "Attention", False)
         End Try
@@ -22,8 +23,9 @@ Public Class frmDB
 
     Private Sub btnMaterial_Click(sender As Object, e As EventArgs) Handles btnMaterial.Click
         Try
-            Dim frmM As New frmMaterial
-            frmM.ShowDialog()
+            Using frmM As New frmMaterial
+                frmM.ShowDialog()
+            End Using
         Catch ex As Exception
             g_ErrorMessage("editing materials", ex.Message, "Attention", False)
         End Try
@@ -31,8 +33,9 @@ Public Class frmDB
 
     Private Sub btnVariation_Click(sender As Object, e As EventArgs) Handles btnVariation.Click
         Try
-            Dim frmM As New frmVariation
-            frmM.ShowDialog()
+            Using frmM As New frmVariation
+                frmM.ShowDialog()
+            End Using
         Catch ex As Exception
             g_ErrorMessage("editing variations", ex.Message, "Attention", False)
         End Try
@@ -44,8 +47,9 @@ Public Class frmDB
 
     Private Sub btnDeliveryFee_Click(sender As Object, e As EventArgs) Handles btnDeliveryFee.Click
         Try
-            Dim frmM As New frmDeliveryFee
-            frmM.ShowDialog()
+            Using frmM As New frmDeliveryFee
+                frmM.ShowDialog()
+            End Using
         Catch ex As Exception
             g_ErrorMessage("editing delivery fees", ex.Message, "Attention", False)
         End Try
@@ -53,8 +57,9 @@ Public Class frmDB
 
     Private Sub btnStreet_Click(sender As Object, e As EventArgs) Handles btnStreet.Click
         Try
-            Dim frmM As New frmStreet
-            frmM.ShowDialog()
+            Using frmM As New frmStreet
+                frmM.ShowDialog()
+            End Using
         Catch ex As Exception
             g_ErrorMessage("editing streets", ex.Message, "Attention", False)
         End Try
@@ -62,8 +67,9 @@ Public Class frmDB
 
     Private Sub btnArea_Click(sender As Object, e As EventArgs) Handles btnArea.Click
         Try
-            Dim frmM As New frmArea
-            frmM.ShowDialog()
+            Using frmM As New frmArea
+                frmM.ShowDialog()
+            End Using
         Catch ex As Exception
             g_ErrorMessage("editing areas", ex.Message, "Attention", False)
         End Try
