@@ -6,6 +6,8 @@ Imports System.Globalization
 Partial Public Class frmDayClose
     Inherits System.Windows.Forms.Form
 
+    Private m_sUploadError As String = ""
+
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Fires only after a mouse button has been held longer than m_iLeftMouseDownTime seconds.
         ' Both flags are cleared first, so one long press opens the password dialog only once.
@@ -48,7 +50,7 @@ Partial Public Class frmDayClose
                             Dim m As Integer = CType(((dTemp - d) / 100) Mod 100, Integer)
                             Dim y As Integer = CType((dTemp - d - (m * 100)) / 10000, Integer)
 
-                            frmChangeOrderDay._TheDay = DateTime.ParseExact(d.ToString("D2") & "/" & m.ToString("D2") & "/" & y.ToString("D4"), "dd/MM/yyyy", CultureInfo.CurrentCulture)
+                            frmChangeOrderDay._TheDay = DateTime.ParseExact(d.ToString("D2") & "/" & m.ToString("D2") & "/" & y.ToString("D4"), "dd/MM/yyyy", CultureInfo.InvariantCulture)
                         Else
                             frmChangeOrderDay._TheDay = Now
                         End If
@@ -72,7 +74,7 @@ Partial Public Class frmDayClose
                 End If
 
             Catch ex As Exception
-
+                g_ErrorMessage("change day", ex.Message, "Attention", False)
             End Try
 
         End If
@@ -313,9 +315,9 @@ Partial Public Class frmDayClose
                         ' ListDirectory returns bare names, one per line. The prefix checks below
                         ' depend on that.
                         request.Method = System.Net.WebRequestMethods.Ftp.ListDirectory
-                        Dim response As System.Net.FtpWebResponse = CType(request.GetResponse(), System.Net.FtpWebResponse)
-                        Dim responseStream As System.IO.Stream = response.GetResponseStream()
-                        Dim reader As System.IO.StreamReader = New System.IO.StreamReader(responseStream)
+                        Using response As System.Net.FtpWebResponse = CType(request.GetResponse(), System.Net.FtpWebResponse)
+                        Using responseStream As System.IO.Stream = response.GetResponseStream()
+                        Using reader As System.IO.StreamReader = New System.IO.StreamReader(responseStream)
                         While Not reader.EndOfStream
                             Dim actualLine As String = reader.ReadLine()
 
@@ -374,6 +376,9 @@ Partial Public Class frmDayClose
 
                             End If
                         End While
+                        End Using
+                        End Using
+                        End Using
 
 
                         ' With three or more monthly copies, the oldest is removed when a new
@@ -481,7 +486,7 @@ Partial Public Class frmDayClose
             End If
 
         Catch ex As Exception
-
+            g_ErrorMessage("backup", ex.Message, "Attention", False)
         End Try
 
     End Sub
@@ -498,7 +503,11 @@ Partial Public Class frmDayClose
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
             lblStat.Text = ""
-            MessageBox.Show("Finished", "Info")
+            If m_sUploadError.Length > 0 Then
+                g_ErrorMessage("backup", m_sUploadError, "Attention", False)
+            Else
+                MessageBox.Show("Finished", "Info")
+            End If
 
 
             EnableControls(True)
@@ -563,13 +572,14 @@ Partial Public Class frmDayClose
         Try
             ' Set before anything else, so Timer2 can see the upload has started.
             sh_bUploading = True
+            m_sUploadError = ""
 
             Dim ftpRequest As System.Net.WebRequest = System.Net.WebRequest.Create(sh_FTP_FileName)
             ftpRequest.Credentials = New System.Net.NetworkCredential(sh_sWebStore_FTPUserName, sh_sWebStore_FTPPassword)
             ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile
 
-            Dim fileStream As IO.Stream = IO.File.OpenRead(sh_FileName)
-            Dim ftpstream As IO.Stream = ftpRequest.GetRequestStream()
+            Using fileStream As IO.Stream = IO.File.OpenRead(sh_FileName)
+            Using ftpstream As IO.Stream = ftpRequest.GetRequestStream()
             sh_LabelIndicatorString = "0 / " & fileStream.Length.ToString()
 
             ' The buffer is 100000 bytes, because a VB array bound of 99999 gives indexes 0 to
@@ -596,6 +606,8 @@ Partial Public Class frmDayClose
             fileStream.Flush()
             fileStream.Close()
             ftpstream.Close()
+            End Using
+            End Using
 
             If File.Exists(sh_FileName) Then
                 Try
@@ -606,7 +618,7 @@ Partial Public Class frmDayClose
             End If
 
         Catch ex As Exception
-
+            m_sUploadError = ex.Message
         Finally
             ' Reset on success, failure or cancel, so Timer2 always sees the upload end.
             sh_bUploading = False
