@@ -221,6 +221,7 @@ Partial Public Class frmDayClose
 							lstPrintLines.Add(New clsPrintLine("---------", 2, False, False, 11, 2, 0))
 							lstPrintLines.Add(New clsPrintLine(" TOTAL = " & dTotalCancelByType.ToString("#,###,##0.00"), 2, True, False, 11, 2, 0))
 
+							dTotalCancelGrand += dTotalCancelByType
 							If LOrderCount > 0 Then
 								' The average uses the orders' dFinalTotal, not the payment sums,
 								' and excludes cancelled orders. For example, totals of 10, 20 and
@@ -348,6 +349,7 @@ Partial Public Class frmDayClose
 					lstPrintLines.Add(New clsPrintLine("---------", 2, False, False, 11, 2, 0))
 					lstPrintLines.Add(New clsPrintLine(" TOTAL = " & dTotalCancelByType.ToString("#,###,##0.00"), 2, True, False, 11, 2, 0))
 
+					dTotalCancelGrand += dTotalCancelByType
 					If LOrderCount > 0 Then
 						lstPrintLines.Add(New clsPrintLine("((" & g_cLanguage._GetStringByControlID(m_LanguageFormID, 17, "Total") & "  AVG>" & (dTotalRec / LOrderCount).ToString("#,###,##0.00") & "  CNT>" & LOrderCount.ToString("#####0") & "))", 0, False, False, 9, 2, 0))
 					End If
