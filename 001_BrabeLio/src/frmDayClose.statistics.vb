@@ -182,7 +182,7 @@ tFood.dVAT, Q2.dPriceSum
                                                                             ) Q2 on Q2.OrderLineID = tOrderLine.ID
                                                                 WHERE     tOrder.iStatus <>8 and  tOrder.iStatus <> 18 and tOrderLine.iType = 0  and   Q2.dPriceSum > 0 and 
                           tOrderLine.BundleNo > 0                                                                    
-                                                      ) Q5 on Q5.OrderID = tOrderLine.OrderID and Q5.BundleNo =  tOrderLine.BundleNo 
+                                                      ) Q5 on Q5.ID = tOrderLine.ID and Q5.OrderID = tOrderLine.OrderID and Q5.BundleNo =  tOrderLine.BundleNo 
                          left join 
                                                                                               (
                                        select Q3.OrderID,  Q3.BundleNo, sum(dPrice) dPriceSum from  
