@@ -241,8 +241,9 @@ Partial Public Class frmDayClose
 
             g_DBParameter.GetDBParameter("FirstID_OfLastClose", sFirstID_OfLastClose_Defualt, "0", False, False)
 
-            ' MIN returns a single row even when no order matches.
-            sSQLSt = "    SELECT min(tOrder.ID) ID " &
+            ' MIN returns a single row even when no order matches. In that case the next ID after
+            ' the largest existing one is used.
+            sSQLSt = "    SELECT ISNULL(min(tOrder.ID), (SELECT ISNULL(max(tAll.ID) + 1, 0) FROM tOrder tAll)) ID " &
                      "  FROM   tOrder " &
                      "  WHERE iStatus != 10   "
 
