@@ -215,10 +215,12 @@ Partial Public Class frmDayClose
 
     'Backup BrabeLio database
     Try
-      Dim sqlCmd As New SqlClient.SqlCommand
-      ' Runs from master rather than from the database being backed up, by swapping the database
-      ' name inside the connection string text.
-      sqlConn.ConnectionString = g_strConnectionString.Replace(sqlConn.Database, "master")
+      Using sqlCmd As New SqlClient.SqlCommand
+      ' Runs from master rather than from the database being backed up, by setting the initial
+      ' catalog of the connection string to master.
+      Dim sqlMasterConnString As New SqlClient.SqlConnectionStringBuilder(g_strConnectionString)
+      sqlMasterConnString.InitialCatalog = "master"
+      sqlConn.ConnectionString = sqlMasterConnString.ConnectionString
       sqlCmd.Connection = sqlConn
       sqlCmd.CommandType = CommandType.Text
       sqlCmd.CommandText = " BACKUP DATABASE @DatabaseName TO DISK = @DiskPath "
@@ -228,11 +230,14 @@ Partial Public Class frmDayClose
       sqlCmd.Parameters.AddWithValue("@DiskPath", sPath & "\" & sFinalFileName)
       sqlConn.Open()
       sqlCmd.ExecuteNonQuery()
+      End Using
     Catch ex As System.Exception
       ' This command text is for display only; the executed command passes the name and path as
       ' parameters.
       g_ErrorMessage("backing up --> BACKUP DATABASE " & sqlBulConnString.InitialCatalog & " TO DISK = '" & sPath & "\" & sFinalFileName & "' <--", ex.Message, "Attention", False)
       Return False
+    Finally
+      sqlConn.Dispose()
     End Try
 
     Return True
