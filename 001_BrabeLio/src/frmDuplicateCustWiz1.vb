@@ -20,6 +20,7 @@ Public Class frmDuplicateCustWiz1
     ''' reads them through FillDuplicateGrid.
     ''' </summary>
     Private Shared m_LoadSuccess As Boolean = False
+    Private Shared m_SearchDone As Boolean = False
     Private Shared m_Data As New clsData
 
     Private Shared m_clsDataManager As clsManageData = Nothing    ' Class object used to control the grid.
@@ -105,6 +106,16 @@ Public Class frmDuplicateCustWiz1
             btnCancel.Enabled = True
             Me.btnStop.Visible = False
 
+        ElseIf m_SearchDone Then
+            Me.lblMessage.Text = m_LabelMessage
+            Me.lblMessage.Refresh()
+
+            Me.InnerTimer.Stop()
+            btnNewDuplicate.Enabled = True
+            btnNext.Enabled = True
+            btnCancel.Enabled = True
+            Me.btnStop.Visible = False
+
         Else
             btnStop.Visible = True
             Me.lblMessage.Refresh()
@@ -157,6 +168,7 @@ Public Class frmDuplicateCustWiz1
         If clsDuplicateCustomers.GetAllDuplicates(m_CustomersDataSet, m_Data._DataSet, m_arrCustomerList, DuplicateList) Then
             m_LoadSuccess = True
         End If
+        m_SearchDone = True
     End Sub
     Private Sub btnStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.Click
 
@@ -179,9 +191,13 @@ Public Class frmDuplicateCustWiz1
             ' worker reads this shared dataset.
             m_CustomersDataSet = New DataSet
             If Not m_DuplicateClass.GetCustomers(m_CustomersDataSet) Then
+                Me.InnerTimer.Stop()
                 Me.Close()
+                Return
             End If
 
+            m_LoadSuccess = False
+            m_SearchDone = False
             Me.btnCancel.Enabled = Not clsDuplicateCustomers.m_ProcessRunning
 
             t.Start()
