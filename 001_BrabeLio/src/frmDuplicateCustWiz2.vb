@@ -18,6 +18,8 @@ Public Class frmDuplicateCustWiz2
     Private m_bBack As Boolean = False
     Private Shared m_clsDataManagerCust As clsManageData = Nothing
     Private Shared m_clsDataManagerDupl As clsManageData = Nothing
+    Private m_clsDataManagerDupContact As clsManageData = Nothing
+    Private m_clsDataManagerCustContact As clsManageData = Nothing
 
 
     ''' <summary>
@@ -274,7 +276,7 @@ Public Class frmDuplicateCustWiz2
             If dgrSelectedRow IsNot Nothing Then
                 Try
                     Dim _clsDataDupContact As New clsData
-                    Dim clsDataManagerDupContact As clsManageData = Nothing
+                    Dim clsDataManagerDupContact As clsManageData = m_clsDataManagerDupContact
                     Dim drNewRowContact As DataRow
                     Dim drCustomerDetRow As DataRow
                     _clsDataDupContact._DataSet.Tables.Add(m_Duplicate._DataSet.Tables(1).Clone)
@@ -295,10 +297,11 @@ Public Class frmDuplicateCustWiz2
                         Next
 
                     End If
-                    ' The manager variable is local and starts as Nothing, so no earlier manager
-                    ' is disposed here. If no manager is created, the next line throws and the
-                    ' empty Catch leaves the grid as it was.
+                    ' The manager variable starts as the previous manager, so that one is disposed
+                    ' here. If no manager is created, binding throws and the empty Catch leaves
+                    ' the grid as it was.
                     PrepareDatasetDuplContact(_clsDataDupContact._DataSet, clsDataManagerDupContact)
+                    m_clsDataManagerDupContact = clsDataManagerDupContact
                     Me.gridDuplicatesContact.DataSource = clsDataManagerDupContact.p_DataSet.Tables(0)
                     clsDataManagerDupContact.SetGridVisuals(Me.gridDuplicatesContact)
                 Catch ex As Exception
@@ -317,7 +320,7 @@ Public Class frmDuplicateCustWiz2
             If dgrSelectedRow IsNot Nothing Then
                 Try
                     Dim _clsDataDupContact As New clsData
-                    Dim clsDataManagerDupContact As clsManageData = Nothing
+                    Dim clsDataManagerDupContact As clsManageData = m_clsDataManagerCustContact
                     Dim drNewRowContact As DataRow
                     Dim drCustomerDetRow As DataRow
                     ' The contact schema comes from m_Duplicate.Tables(1) even for the customers
@@ -341,6 +344,7 @@ Public Class frmDuplicateCustWiz2
                     ' PrepareDatasetDuplContact also sets the row colour of gridDuplicatesContact,
                     ' whichever grid is bound afterwards.
                     PrepareDatasetDuplContact(_clsDataDupContact._DataSet, clsDataManagerDupContact)
+                    m_clsDataManagerCustContact = clsDataManagerDupContact
                     Me.gridCisomerContact.DataSource = clsDataManagerDupContact.p_DataSet.Tables(0)
                     clsDataManagerDupContact.SetGridVisuals(Me.gridCisomerContact)
                 Catch ex As Exception
@@ -379,9 +383,8 @@ Public Class frmDuplicateCustWiz2
     End Sub
 
     ''' <summary>
-    ''' Copies every customer row in the duplicates list back into the customers table. Only table 0
-    ''' is copied, so details stay in the duplicates set until the next Load clears it. The
-    ''' duplicates rows are not removed here.
+    ''' Copies every customer row in the duplicates list, and every detail row, back into the
+    ''' customers tables. The duplicates rows are not removed here.
     ''' </summary>
     Private Sub btnBack_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBack.Click
         Dim drNewRow As DataRow
@@ -389,6 +392,11 @@ Public Class frmDuplicateCustWiz2
             drNewRow = m_DuplicateClass.DuplicateRow(drRow, m_Customers._DataSet.Tables(0).NewRow)
             m_Customers._DataSet.Tables(0).Rows.Add(drNewRow)
             m_Customers._DataSet.Tables(0).AcceptChanges()
+        Next
+        For Each drRow As DataRow In m_Duplicate._DataSet.Tables(1).Rows
+            drNewRow = m_DuplicateClass.DuplicateRow(drRow, m_Customers._DataSet.Tables(1).NewRow)
+            m_Customers._DataSet.Tables(1).Rows.Add(drNewRow)
+            m_Customers._DataSet.Tables(1).AcceptChanges()
         Next
         m_bBack = True
         Me.Close()
