@@ -102,7 +102,7 @@ Public Class frmDuplicateCustWiz3
                     Dim DS As New clsData
                     ' Passed ByRef below, so PrepareDatasetDuplContact can replace this with a new
                     ' manager bound to the copied addresses.
-                    Dim clsDMdummy As clsManageData = Nothing
+                    Dim clsDMdummy As clsManageData = m_clsDataManagerDuplContact
 
                     ' Copy schema from Addresses table
                     DS._DataSet.Tables.Add(m_Duplicate._DataSet.Tables(1).Clone)
@@ -136,6 +136,7 @@ Public Class frmDuplicateCustWiz3
                     ' If this returns False, clsDMdummy stays Nothing. The next line then throws
                     ' into the Catch, and the grid is left unchanged.
                     PrepareDatasetDuplContact(DS._DataSet, clsDMdummy)
+                    m_clsDataManagerDuplContact = clsDMdummy
 
                     ' Binds the copy, not table 1, so the grid shows only this customer's
                     ' addresses.
