@@ -173,7 +173,9 @@ Public Class frmDuplicateCustWiz4
             txtsPhone.Text = g_GetFieldText(grdSaveContacts.SelectedRows(0).Cells("sPhone").Value, "")
             cmbAreaID.SelectedValue = g_GetFieldDecimal(grdSaveContacts.SelectedRows(0).Cells("AreaID").Value)
             cmbPostCodeID.SelectedValue = g_GetFieldDecimal(grdSaveContacts.SelectedRows(0).Cells("PostCodeID").Value)
-            cmbsFloor.SelectedValue = g_GetFieldText(grdSaveContacts.SelectedRows(0).Cells("sFloor").Value, "")
+            ' The list holds no blank floor, so a contact without one clears the box instead of
+            ' keeping the last contact's floor.
+            cmbsFloor.SelectedIndex = cmbsFloor.FindStringExact(g_GetFieldText(grdSaveContacts.SelectedRows(0).Cells("sFloor").Value, ""))
             cmbStreetID.SelectedValue = g_GetFieldDecimal(grdSaveContacts.SelectedRows(0).Cells("StreetID").Value)
 
             ' This is assigned only after the editors are refilled. Until then m_SelectedContact
