@@ -63,6 +63,7 @@ Public Class frmFloatKeyboard
     Private Sub btn_BackSpace_Click(sender As Object, e As EventArgs) Handles btn_BackSpace.Click
         ' Captured before Text is replaced, since the caret is restored from it at the end.
         Dim iSelStart As Integer = txtdPrice._SelectionStart
+        Dim iSelLength As Integer = txtdPrice._SelectionLength
 
         If txtdPrice._SelectionLength > 0 Then
             If txtdPrice.Text.Length = txtdPrice._SelectionLength Then
@@ -90,7 +91,9 @@ Public Class frmFloatKeyboard
             End If
         End If
 
-        If iSelStart > 0 Then
+        If iSelLength > 0 Then
+            txtdPrice._SelectionStart = iSelStart
+        ElseIf iSelStart > 0 Then
             txtdPrice._SelectionStart = iSelStart - 1
         Else
             txtdPrice._SelectionStart = 0
