@@ -52,6 +52,9 @@ Public Class frmFood
     ''' Deletes the last temporary picture file written by ShowPic.
     ''' </summary>
     Private Sub frmFood_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If pbFoodPicture.Image IsNot Nothing Then
+            pbFoodPicture.Image.Dispose()
+        End If
         If m_FoodPictureFileName.Length > 0 Then
             Dim f As New System.IO.FileInfo(m_FoodPictureFileName)
             If f.Exists Then
@@ -403,6 +406,8 @@ Public Class frmFood
                 SaveFileInDB(sFileName, _FoodID)
                 g_DoUpdateRow(" ID = " & _FoodID, " IsDirty = 1 ", "tFood")
                 InitTableFoodPicture()
+            Else
+                c.Dispose()
             End If
         Catch ex As Exception
             g_ErrorMessage("saving image", ex.Message, "Attention", False)
@@ -428,7 +433,7 @@ Public Class frmFood
                     End If
                 End With
             Catch ex As Exception
-
+                g_ErrorMessage("deleting image", ex.Message, "Attention", False)
             End Try
         End If
 
@@ -570,7 +575,7 @@ Public Class frmFood
             End With
 
         Catch ex As Exception
-
+            g_ErrorMessage("loading lists", ex.Message, "Attention", False)
         End Try
 
     End Sub
@@ -637,7 +642,12 @@ Public Class frmFood
             End With
 
         Catch ex As Exception
-
+            If pbFoodPicture.Image IsNot Nothing Then
+                pbFoodPicture.Image.Dispose()
+                pbFoodPicture.Image = Nothing
+            End If
+            m_FoodPictureID = 0
+            g_ErrorMessage("loading image", ex.Message, "Attention", False)
         End Try
 
     End Sub
@@ -1002,20 +1012,21 @@ Public Class frmFood
                 dc.FoodID = decFoodID
                 dc.sName = System.IO.Path.GetFileName(sFileName)
 
-                Dim strmReader As New System.IO.StreamReader(sFileName)
-                Dim bteData(CInt(strmReader.BaseStream.Length)) As Byte
-                strmReader.BaseStream.Seek(0, IO.SeekOrigin.Begin)
-                Dim bteReadLen As Integer = strmReader.BaseStream.Read(bteData, 0, CInt(strmReader.BaseStream.Length))
-                dc.sData = bteData
-                .tFoodPictures.InsertOnSubmit(dc)
-                Dim qData As tFood = (From t In .tFoods Where t.ID = _FoodID).FirstOrDefault
-                If qData IsNot Nothing Then
-                    qData.IsDirty = True
-                End If
-                .SubmitChanges()
+                Using strmReader As New System.IO.StreamReader(sFileName)
+                    Dim bteData(CInt(strmReader.BaseStream.Length) - 1) As Byte
+                    strmReader.BaseStream.Seek(0, IO.SeekOrigin.Begin)
+                    Dim bteReadLen As Integer = strmReader.BaseStream.Read(bteData, 0, CInt(strmReader.BaseStream.Length))
+                    dc.sData = bteData
+                    .tFoodPictures.InsertOnSubmit(dc)
+                    Dim qData As tFood = (From t In .tFoods Where t.ID = _FoodID).FirstOrDefault
+                    If qData IsNot Nothing Then
+                        qData.IsDirty = True
+                    End If
+                    .SubmitChanges()
 
-                strmReader.Close()
-                strmReader.Dispose()
+                    strmReader.Close()
+                    strmReader.Dispose()
+                End Using
                 GC.Collect()
                 System.IO.File.Delete(sFileName)
 
