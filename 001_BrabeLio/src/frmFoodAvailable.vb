@@ -17,7 +17,7 @@ Public Class frmFoodAvailable
         FillCombo()
         ' Must follow FillCombo because the index needs items. Setting it raises
         ' SelectedIndexChanged, which loads the availability list.
-        If s_LastFoodGroup >= 0 Then
+        If s_LastFoodGroup >= 0 AndAlso s_LastFoodGroup < cmbFoodGroup.Items.Count Then
             cmbFoodGroup.SelectedIndex = s_LastFoodGroup
         End If
         ' With no quantity items, the form opens on the Availability tab.
@@ -42,7 +42,7 @@ Public Class frmFoodAvailable
             End If
             UcFoodAvailability1._LoadFood("")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Attention")
         End Try
 
     End Sub
@@ -128,7 +128,7 @@ Public Class frmFoodAvailable
             End If
             Me.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Attention")
         End Try
 
 
@@ -180,7 +180,7 @@ Public Class frmFoodAvailable
             UcFoodAvailability1._InitList("")
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Attention")
         End Try
 
 
@@ -208,7 +208,7 @@ Public Class frmFoodAvailable
                 Next
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Attention")
         End Try
 
     End Sub
