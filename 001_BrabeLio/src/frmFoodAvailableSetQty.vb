@@ -42,7 +42,10 @@ Public Class frmFoodAvailableSetQty
                 Next
             End If
         Catch ex As Exception
-
+            For Each _b As Button In {Button2, Button3, Button4}
+                If _b.Tag Is Nothing Then _b.Visible = False
+            Next
+            MessageBox.Show(ex.Message)
         End Try
 
         g_SetIcon(Me)
