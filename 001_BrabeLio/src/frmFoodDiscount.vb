@@ -67,7 +67,8 @@ Public Class frmFoodDiscount
                 End With
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error")
+                Exit Sub
             End Try
 
             Me._OK = True
