@@ -26,35 +26,34 @@ Public Class frmFoodStatus
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim db As New BrabeLioDataContext(g_strConnectionString)
-
-
         Try
-            Dim db1 As New BrabeLioDataContext(g_strConnectionString)
-            Dim foodEntity = (From t In db1.tFoods
-              Where t.ID = _FoodID
-              Select t).FirstOrDefault()
+            ' One context, disposed when done; an unused second one was made here and neither was disposed.
+            Using db1 As New BrabeLioDataContext(g_strConnectionString)
+                Dim foodEntity = (From t In db1.tFoods
+                  Where t.ID = _FoodID
+                  Select t).FirstOrDefault()
 
-            ' If the row no longer exists, nothing is written and the form still closes.
-            If (foodEntity IsNot Nothing) Then
-                ' IsDirty is set on every save, even when neither box changed.
-                foodEntity.IsDirty = True
-                foodEntity.IsForWeb = chkIsForWeb.Checked
-                foodEntity.IsAvailable = chkIsAvailable.Checked
-                db1.SubmitChanges()
+                ' If the row no longer exists, nothing is written and the form still closes.
+                If (foodEntity IsNot Nothing) Then
+                    ' IsDirty is set on every save, even when neither box changed.
+                    foodEntity.IsDirty = True
+                    foodEntity.IsForWeb = chkIsForWeb.Checked
+                    foodEntity.IsAvailable = chkIsAvailable.Checked
+                    db1.SubmitChanges()
 
-                g_MessageProcessor._MainWindow._InitFoodNumberString()
+                    g_MessageProcessor._MainWindow._InitFoodNumberString()
 
-                ' Only an availability change is passed to the synchronisation service. A change
-                ' to IsForWeb alone is saved but not synchronised. The comparison is against the
-                ' value captured when the form loaded.
-                If Not m_original_IsAvailable = chkIsAvailable.Checked Then
+                    ' Only an availability change is passed to the synchronisation service. A change
+                    ' to IsForWeb alone is saved but not synchronised. The comparison is against the
+                    ' value captured when the form loaded.
+                    If Not m_original_IsAvailable = chkIsAvailable.Checked Then
 
-                    Dim oSynch As New clsSynch
-                    oSynch._SynchFoodStatus(Me._FoodID, chkIsAvailable.Checked)
+                        Dim oSynch As New clsSynch
+                        oSynch._SynchFoodStatus(Me._FoodID, chkIsAvailable.Checked)
+                    End If
+
                 End If
-
-            End If
+            End Using
 
             Me.Close()
 
