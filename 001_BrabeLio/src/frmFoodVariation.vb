@@ -126,6 +126,8 @@ Public Class frmFoodVariation
                     SelectVariationRowByID(m_SelectedVariationID)
                     m_bInitControls = False
                 Catch ex As Exception
+                    m_bInitControls = False
+                    g_ErrorMessage("loading FoodVariation", ex.Message, "Attention", False)
 
                 End Try
             End If
@@ -323,6 +325,10 @@ Public Class frmFoodVariation
             Exit Sub
         End If
 
+        If grdFoodVariation.SelectedRows.Count = 0 Then
+            Exit Sub
+        End If
+
         Dim row As DataGridViewRow
         row = grdFoodVariation.SelectedRows(0)
 
@@ -418,7 +424,8 @@ Public Class frmFoodVariation
             End If
 
         Catch ex As Exception
-
+            m_bInitControls = False
+            g_ErrorMessage("saving FoodVariation", ex.Message, "Attention", False)
         End Try
 
 
