@@ -106,6 +106,14 @@ Public Class frmFoodWebLang
                 GroupBox1.Enabled = False
             End If
         Catch ex As Exception
+            m_tFoodWebLangRow = Nothing
+            m_bInitControls = True
+            txtDescr.Text = ""
+            txtLongDetail.Text = ""
+            txtShortDetail.Text = ""
+            m_bInitControls = False
+            GroupBox1.Enabled = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -164,6 +172,7 @@ Public Class frmFoodWebLang
                 Next
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 #End Region
