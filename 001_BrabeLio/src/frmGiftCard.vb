@@ -12,9 +12,13 @@ Public Class frmGiftCard
         Dim strGiftCardOnePointEveryX As String = ""
         g_DBParameter.GetDBParameter("GiftCardOnePointEveryX", strGiftCardOnePointEveryX, "0", False, False)
         Try
-            ' A stored value that does not parse, or that falls outside the control's range (0 to
-            ' 100 by default), is shown as 0.
-            txtGiftCardOnePointEveryX.Value = Decimal.Parse(strGiftCardOnePointEveryX)
+            ' A stored value that does not parse, or that falls below the control's minimum, is
+            ' shown as 0. A stored value above the control's maximum raises the maximum to fit.
+            Dim decGiftCardOnePointEveryX As Decimal = Decimal.Parse(strGiftCardOnePointEveryX)
+            If decGiftCardOnePointEveryX > txtGiftCardOnePointEveryX.Maximum Then
+                txtGiftCardOnePointEveryX.Maximum = decGiftCardOnePointEveryX
+            End If
+            txtGiftCardOnePointEveryX.Value = decGiftCardOnePointEveryX
         Catch ex As Exception
             txtGiftCardOnePointEveryX.Value = 0.0
         End Try
