@@ -173,13 +173,15 @@ Partial Public Class frmKitchenDelivery
             Catch ex As Exception
 
 
+            Finally
+                If Software IsNot Nothing Then Software.Close()
             End Try
 
 
         Catch ex As Exception
             g_ErrorMessage("init", ex.Message, "Attention", False)
             Me.Dispose()
-
+            Return
         End Try
         ' A missing or unreadable setting falls back per flag: the new modem algorithm defaults to
         ' on ("1"), while logging defaults to off.
