@@ -509,6 +509,7 @@ Partial Public Class frmKitchenDelivery
                 frmPay._CustomerID = CustomerID
                 frmPay.ShowDialog(Me)
                 If frmPay._OK Then
+                    bOK = True
                     If g_bAcceptPayment_FinalizeOrder Then
                         ' Only takeaway and sitting-in orders are finalized on payment. The list
                         ' is refreshed before _CurrentOrderItem is fetched again by ID, so the
@@ -565,11 +566,13 @@ Partial Public Class frmKitchenDelivery
                         End If
                     End If
                     ' Returns True whenever the payment dialog returns OK, whether or not a
-                    ' receipt was printed. Any exception returns False with no message.
+                    ' receipt was printed. An exception is reported, and True is still returned
+                    ' if the payment was accepted.
                     bOK = True
                 End If
+                frmPay.Dispose()
             Catch ex As Exception
-                bOK = False
+                g_ErrorMessage("processing payment", ex.Message, "Attention", False)
             End Try
         End If
         Return bOK
