@@ -148,6 +148,7 @@ Public Class ucItemFoodAvailability
             retButton._Descr = _Descr
             retButton._IsAvailable = _IsAvailable
             retButton._IsDishOfDay = _IsDishOfDay
+            retButton._ID = _ID
 
             retButton._btnIsDishOfDay = New ucItemFoodDishOfDay
             retButton._btnIsDishOfDay.Size = New Size(_btnIsDishOfDay.Size.Width, _btnIsDishOfDay.Size.Height)
