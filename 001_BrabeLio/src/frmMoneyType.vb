@@ -163,6 +163,7 @@ Public Class frmMoneyType
                             End If
                         End If
                     Catch ex As Exception
+                        g_ErrorMessage("deleting Money Type", ex.Message(), "Attention", False)
                     End Try
                 End If
             End If
