@@ -140,6 +140,7 @@ Public Class frmMultiToppingAdd
                         r.Cells("dPrice").Value = sf._Price
                         Me.grdToppingVariation.Refresh()
                     End If
+                    sf.Dispose()
                     ' Deselecting raises SelectionChanged again. The flag makes that event only
                     ' clear the selection instead of reopening the dialog.
                     Me.m_bInitControls = True
