@@ -106,8 +106,8 @@ Public Class frmOrderHistory
                     Dim dOrderID As Decimal = g_MessageProcessor._MainWindow.ucCustomerOrderControl._OrderID
 
                     ' Note, ingredient and topping nodes carry no Tag. Selecting one leaves
-                    ' orderHistoryItem as Nothing, the code ends in the Catch, and nothing is
-                    ' copied.
+                    ' orderHistoryItem as Nothing, the code ends in the Catch, which reports it,
+                    ' and nothing is copied.
                     Dim orderHistoryItem As clsOrderHistoryItem = CType(tvOrders.SelectedNode.Tag, clsOrderHistoryItem)
 
                     Select Case orderHistoryItem._iType
@@ -117,9 +117,12 @@ Public Class frmOrderHistory
                             ' Rows of one order come bundle by bundle, because FillDataClass sorts
                             ' them by BundleNo. Each time BundleNo changes, the target order is
                             ' asked for a fresh number, and the first copied line of that group
-                            ' gets the bundle price.
+                            ' gets the bundle price. A line joined to several variation or
+                            ' bundle-link rows is copied once, from its first row.
+                            Dim lstCopiedIDs As New List(Of Decimal)
                             For Each dr As DataRow In m_Data._DataSet.Tables("tOrderLine").Rows
-                                If dr("OrderID") = orderHistoryItem._ID Then
+                                If dr("OrderID") = orderHistoryItem._ID AndAlso Not lstCopiedIDs.Contains(CDec(dr("ID"))) Then
+                                    lstCopiedIDs.Add(CDec(dr("ID")))
 
                                     If g_GetFieldInteger(dr("BundleNo")) > 0 Then
                                         If bundleNo <> g_GetFieldInteger(dr("BundleNo")) Then
@@ -127,7 +130,7 @@ Public Class frmOrderHistory
                                             ' already submitted, so each copied bundle gets a new
                                             ' number. For example, a target holding bundles 1 and
                                             ' 2 receives bundle 3.
-                                            Dim sSQL As String = "SELECT MAX(BundleNo)+1 cnt FROM tOrderLine WHERE OrderID = " & dOrderID
+                                            Dim sSQL As String = "SELECT ISNULL(MAX(BundleNo),0)+1 cnt FROM tOrderLine WHERE OrderID = " & dOrderID
 
                                             Dim cData As New clsData
 
@@ -173,7 +176,7 @@ Public Class frmOrderHistory
                         Case enumOrderHistoryItemType.Bundle
                             If orderHistoryItem._ID > 0 Then
 
-                                Dim sSQL As String = "SELECT MAX(BundleNo)+1 cnt FROM tOrderLine WHERE OrderID = " & dOrderID
+                                Dim sSQL As String = "SELECT ISNULL(MAX(BundleNo),0)+1 cnt FROM tOrderLine WHERE OrderID = " & dOrderID
 
                                 Dim cData As New clsData
 
@@ -225,7 +228,7 @@ Public Class frmOrderHistory
                 End If
 
             Catch ex As Exception
-
+                g_ErrorMessage("copying order", ex.Message, "Attention", False)
             End Try
         End If
 
@@ -488,6 +491,7 @@ Public Class frmOrderHistory
                     If cData._DataSet.Tables.Count > 0 AndAlso cData._DataSet.Tables(0).Rows.Count > 0 Then
                         newIOrder = g_GetFieldInteger(cData._DataSet.Tables(0).Rows(0)("imax"))
                     End If
+                    cData.Dispose()
 
                     OrderLine = New tOrderLine
 
@@ -637,7 +641,7 @@ Public Class frmOrderHistory
             End If
 
         Catch ex As Exception
-
+            OrderLine = Nothing
         End Try
 
         Return OrderLine
