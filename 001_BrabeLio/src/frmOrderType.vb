@@ -315,7 +315,7 @@ Public Class frmOrderType
                             End If
                         End If
                     Catch ex2 As Exception
-
+                        g_ErrorMessage("deleting order type", ex2.Message, "Attention", False)
                     End Try
                 End If
             End If
