@@ -113,9 +113,9 @@ Public Class frmPayment
                     pnlCreditCard.Top = UcPaymentConsole1.Bottom + 4
                     pnlCreditCard.Visible = True
                     txtRemainAmountCreditCard.Value = _RemainingAmount
-                    txtAmountToCharge.Value = _RemainingAmount
                     ' The card charge cannot exceed what is still owed.
                     txtAmountToCharge.Maximum = _RemainingAmount
+                    txtAmountToCharge.Value = _RemainingAmount
                     Label5.Visible = g_bPaymentCreditCardAskNumber
                     txtsCreditCardNo.Visible = g_bPaymentCreditCardAskNumber
                     txtsCreditCardNo.Text = ""
@@ -128,8 +128,8 @@ Public Class frmPayment
                     pnlCreditCard.Top = UcPaymentConsole1.Bottom + 4
                     pnlCreditCard.Visible = True
                     txtRemainAmountCreditCard.Value = _RemainingAmount
-                    txtAmountToCharge.Value = _RemainingAmount
                     txtAmountToCharge.Maximum = _RemainingAmount
+                    txtAmountToCharge.Value = _RemainingAmount
                     Label5.Visible = g_bPaymentDebitCardAskNumber
                     txtsCreditCardNo.Visible = g_bPaymentDebitCardAskNumber
                     txtsCreditCardNo.Text = ""
@@ -356,6 +356,17 @@ Public Class frmPayment
                 Exit For
             End If
         Next
+        ' Gift-card amounts taken in this sale are added back to the in-memory balances.
+        For Each tmp As clsPaymentItem In m_ArrayMove
+            If tmp._iType = mainModule.enumPaymentType.GiftCard AndAlso tmp._GiftCardID.HasValue Then
+                Dim dRow As DataRow = g_GetRow(m_DataGiftCardAll._DataSet, tmp._GiftCardID.Value, "ID")
+                If dRow IsNot Nothing Then dRow("Money") += tmp._dAmount
+                Dim dRow2 As DataRow = g_GetRow(m_DataGiftCard._DataSet, tmp._GiftCardID.Value, "ID")
+                If dRow2 IsNot Nothing Then dRow2("Money") += tmp._dAmount
+            End If
+        Next
+        m_DataGiftCardAll._DataSet.AcceptChanges()
+        m_DataGiftCard._DataSet.AcceptChanges()
         ' All recorded payments are dropped and the full total is owed again.
         m_ArrayMove.Clear()
         lblMessage.Text = g_cLanguage._GetStringByControlID(m_LanguageFormID, 1, "Total") & " = " & _Total.ToString("###,###,##0.00")
@@ -483,6 +494,7 @@ Public Class frmPayment
     Private Function CreateAllMoneyMove() As Boolean
         Dim dbData As New BrabeLioDataContext(g_strConnectionString), dbMoneyMove As tMoneyMove = Nothing, dbMoneyMoveDetail As tMoneyMoveDetail
         Dim dTotal As Decimal = _Total, dbOrder As tOrder, dAmount As Decimal
+        Dim bCommitted As Boolean = False
         Try
             dbMoneyMove = New tMoneyMove
             dbMoneyMove.OrderID = _OrderID
@@ -532,6 +544,7 @@ Public Class frmPayment
                 ' The details, the gift-card draw-downs and the paid flag are all written by this
                 ' one submit.
                 dbData.SubmitChanges()
+                bCommitted = True
                 If g_GiftCardOnePointEveryX > 0 Then 'adding points if gift card
                     ' Points are whole units per g_GiftCardOnePointEveryX of non-gift-card
                     ' payment. Example: a total of 57.80 with 20.00 on a gift card and a rate of
@@ -546,12 +559,16 @@ Public Class frmPayment
         Catch ex As Exception
             g_ErrorMessage("creating payment", ex.Message, "Attention", False)
         End Try
-        ' Reached on an exception or when no order matches _OrderID. The header inserted above is
-        ' deleted and False is returned, so _OK stays False.
+        ' Reached on an exception or when no order matches _OrderID. If the sale was already
+        ' written, True is returned; otherwise the header inserted above is deleted and False is
+        ' returned, so _OK stays False.
+        If bCommitted Then Return True
         If dbMoneyMove IsNot Nothing AndAlso g_GetFieldDecimal(dbMoneyMove.ID) > 0 Then
             Try
-                dbData.tMoneyMoves.DeleteOnSubmit(dbMoneyMove)
-                dbData.SubmitChanges()
+                Dim dbClean As New BrabeLioDataContext(g_strConnectionString)
+                Dim dbHeader As tMoneyMove = (From t In dbClean.tMoneyMoves Where t.ID = dbMoneyMove.ID Select t).FirstOrDefault
+                dbClean.tMoneyMoves.DeleteOnSubmit(dbHeader)
+                dbClean.SubmitChanges()
             Catch ex As Exception
             End Try
         End If
