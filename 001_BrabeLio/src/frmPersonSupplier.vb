@@ -95,16 +95,26 @@ Public Class frmPersonSupplier
                     ' The person is submitted on its own first so that its generated ID is
                     ' available for the supplier's PersonID.
                     NewPerson = New tPerson()
-                    kdb.tPersons.InsertOnSubmit(NewPerson)
-                    kdb.SubmitChanges()
+                    kdb.Connection.Open()
+                    kdb.Transaction = kdb.Connection.BeginTransaction()
+                    Try
+                        kdb.tPersons.InsertOnSubmit(NewPerson)
+                        kdb.SubmitChanges()
 
-                    NewPersonSupplier = New tPersonSupplier
-                    NewPersonSupplier.PersonID = NewPerson.ID
-                    ' Stored as typed, untrimmed, even though the duplicate check compares trimmed
-                    ' names.
-                    NewPersonSupplier.sName = txtsName.Text
-                    kdb.tPersonSuppliers.InsertOnSubmit(NewPersonSupplier)
-                    kdb.SubmitChanges()
+                        NewPersonSupplier = New tPersonSupplier
+                        NewPersonSupplier.PersonID = NewPerson.ID
+                        ' Stored as typed, untrimmed, even though the duplicate check compares trimmed
+                        ' names.
+                        NewPersonSupplier.sName = txtsName.Text
+                        kdb.tPersonSuppliers.InsertOnSubmit(NewPersonSupplier)
+                        kdb.SubmitChanges()
+                        kdb.Transaction.Commit()
+                    Catch
+                        kdb.Transaction.Rollback()
+                        Throw
+                    Finally
+                        kdb.Connection.Close()
+                    End Try
                     InitTable()
                 Else
                     ' Rename targets the grid's selected row, read again here rather than taken
@@ -174,7 +184,7 @@ Public Class frmPersonSupplier
     Private Sub txtsName_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtsName.KeyPress
         Dim i As Integer = Me.txtsName.Text.Length
         Dim s As String = Me.txtsName.Text
-        If (i > 0 AndAlso s(i - 1) = " ") AndAlso Me.txtsName.SelectionStart = i AndAlso Not e.KeyChar = Chr(Keys.Back) Then
+        If (i > 0 AndAlso s(i - 1) = " ") AndAlso Me.txtsName.SelectionStart = i AndAlso Not e.KeyChar = Chr(Keys.Back) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
             Me.txtsName.Text &= e.KeyChar.ToString.ToUpper
             Me.txtsName.SelectionStart = i + 1
@@ -202,6 +212,7 @@ Public Class frmPersonSupplier
                             End If
                         End If
                     Catch ex As Exception
+                        g_ErrorMessage("deleting Supplier", ex.Message, "Attention", False)
                     End Try
                 End If
             End If
