@@ -52,7 +52,7 @@ Partial Class frmSelectCustomerContact
         Me.btnNewShippingAddress.Name = "btnNewShippingAddress"
         Me.btnNewShippingAddress.Size = New System.Drawing.Size(269, 71)
         Me.btnNewShippingAddress.TabIndex = 6
-        Me.btnNewShippingAddress.Text = "Cancel"
+        Me.btnNewShippingAddress.Text = "Create New Address"
         Me.btnNewShippingAddress.UseVisualStyleBackColor = True
         '
         'ucCustContact
