@@ -91,9 +91,9 @@ Public Class frmSelectCustomerContact
                     ucCustContact._InitList()
                 End If
             Catch ex As Exception
-
+                g_ErrorMessage("setting default contact", ex.Message, "Attention", False)
             Finally
-                btnSetAsDefault.Text = g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Set Default (*)")
+                btnSetAsDefault.Text = If(g_cLanguage Is Nothing, "Set Default (*)", g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Set Default (*)"))
                 m_SetDefaultMode = False
                 btnCancel.Enabled = True
                 btnNewShippingAddress.Enabled = True
@@ -161,7 +161,7 @@ Public Class frmSelectCustomerContact
     Dim m_SetDefaultMode As Boolean = False
     Private Sub btnSetAsDefault_Click(sender As System.Object, e As System.EventArgs) Handles btnSetAsDefault.Click
         If m_SetDefaultMode Then
-            btnSetAsDefault.Text = g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Set Default (*)")
+            btnSetAsDefault.Text = If(g_cLanguage Is Nothing, "Set Default (*)", g_cLanguage._GetStringByControlID(m_LanguageFormID, 2, "Set Default (*)"))
             m_SetDefaultMode = False
             btnCancel.Enabled = True
             btnNewShippingAddress.Enabled = True
@@ -169,7 +169,7 @@ Public Class frmSelectCustomerContact
             m_SetDefaultMode = True
             ' Reuses string 3 ("Cancel") as the caption; with Cancel disabled, this button is the
             ' only way out of the mode.
-            btnSetAsDefault.Text = g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Cancel")
+            btnSetAsDefault.Text = If(g_cLanguage Is Nothing, "Cancel", g_cLanguage._GetStringByControlID(m_LanguageFormID, 3, "Cancel"))
             btnCancel.Enabled = False
             btnNewShippingAddress.Enabled = False
         End If
