@@ -31,10 +31,10 @@ Public Class frmSelectFood
     End Sub
 
     Private Sub frmSelectFood_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        InitTableFoodBundleDetail()
-
         'Getting forms ID from constant or other solution.
         m_LanguageFormID = clsLanguageItem.s_GetParentControlIDByName(Me.GetType.FullName)
+
+        InitTableFoodBundleDetail()
 
         Call g_cLanguage._ProcessForm(Me)
         Call g_SetIcon(Me)
@@ -230,7 +230,7 @@ Public Class frmSelectFood
         Dim l_FoodVariation As clsFoodVariation
         Dim l_rReturn As List(Of clsFoodVariation) = Nothing
         Dim l_sSql As String = ""
-        Dim l_tData As clsData
+        Dim l_tData As clsData = Nothing
         Dim l_Row As DataRow
 
         Try
@@ -242,7 +242,7 @@ Public Class frmSelectFood
                         "         left join tVariation on tFoodVariation.VariationID = tVariation.ID " & _
                         "        WHERE tFoodVariation.IsDeleted=0 AND tFoodVariation.FoodID = " & FoodID.ToString & _
                         "    AND tFoodVariation.ID IN (SELECT tFoodBundleDetail.FoodVariationID FROM tFoodBundleDetail " & _
-                        "                                  WHERE tFoodBundleDetail.FoodBundleID = " & Me._BundleID & " ) " & _
+                        "                                  WHERE tFoodBundleDetail.isdeleted = 0 AND tFoodBundleDetail.FoodBundleID = " & Me._BundleID & " ) " & _
                         "     "
 
             l_tData._AddTable(l_sSql, "tFoodVariation", "ID")
@@ -255,6 +255,10 @@ Public Class frmSelectFood
             'Finished processing the food variations of this food
         Catch ex As Exception
             l_rReturn = Nothing
+        Finally
+            If l_tData IsNot Nothing Then
+                l_tData.Dispose()
+            End If
         End Try
 
         Return l_rReturn
