@@ -67,7 +67,7 @@ Public Class frmSelectGiftCard
              & "                   WHERE  tGiftCard.IsValid = 1 and tGiftCard.CustomerID =" & _CustomerID _
              & "    ORDER BY tGiftCard.dtDateIssued     "
         m_DataGiftCard._AddTable(sSql, "tGiftCard", "ID")
-        PrepareDatasetGiftCard(m_DataGiftCard._DataSet)
+        If Not PrepareDatasetGiftCard(m_DataGiftCard._DataSet) Then Exit Sub
         ' The manager created in PrepareDatasetGiftCard holds the same dataset loaded above.
         Me.grdGiftCard.DataSource = Me.m_clsDataManagerGiftCard.p_DataSet.Tables("tGiftCard")
         Me.m_clsDataManagerGiftCard.SetGridVisuals(Me.grdGiftCard)
