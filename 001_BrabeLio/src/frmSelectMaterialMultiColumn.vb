@@ -125,7 +125,7 @@ Public Class frmSelectMaterialMultiColumn
 
     Private Sub UcMaterialList1__Item_Click(ucItem As ucItemMaterial) Handles UcMaterialList1._Item_Click
         ' In every other mode the click is left to the list and the form stays open.
-        If _SelectOnlyOne AndAlso _SwapMaterial Then
+        If _SelectOnlyOne Then
             _SelectedItemMaterial = ucItem
             _OK = True
             Close()
