@@ -29,7 +29,9 @@ Public Class frmSelectOrder
 
     Private Sub grdOrder_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdOrder.RowsAdded
         ' Applies to every row, including the rows added when the grid is bound.
-        grdOrder.Rows(e.RowIndex).Height = 40
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdOrder.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
@@ -90,7 +92,7 @@ Public Class frmSelectOrder
 
         m_Data._AddTable(sSQL, "tOrder", "ID")
 
-        PrepareDataset(m_Data._DataSet)
+        If Not PrepareDataset(m_Data._DataSet) Then Exit Sub
 
 
 
