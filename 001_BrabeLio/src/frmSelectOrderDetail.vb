@@ -68,6 +68,8 @@ Public Class frmSelectOrderDetail
                     End If
                 End If
 
+                frmSelPrice.Dispose()
+
                 ' Commits the edit so the selected table holds no pending changes, matching its
                 ' state after each move.
                 _DataSelected._DataSet.AcceptChanges()
