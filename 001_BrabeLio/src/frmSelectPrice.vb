@@ -74,14 +74,14 @@ Public Class frmSelectPrice
             Try
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
                 'Win7 On-screen Touch Keyboard(only works in 32 bit apps)
-                m_Keyboard.WaitForExit()
+                m_Keyboard.WaitForInputIdle()
 
                 '  now wait for the program to be actually running
 
                 Dim l_foundit As Boolean = False
-                ' Load does not finish until a process whose name contains TABTIP is listed,
-                ' checked every 100 ms.
-                While Not l_foundit
+                ' Load does not finish until a process whose name contains TABTIP is listed
+                ' or the started process has exited, checked every 100 ms.
+                While Not l_foundit AndAlso Not m_Keyboard.HasExited
                     Dim l_processes As Process() = Process.GetProcesses()
                     For Each pCurr As Process In l_processes
                         If UCase(pCurr.ProcessName).IndexOf("TABTIP") >= 0 Then
