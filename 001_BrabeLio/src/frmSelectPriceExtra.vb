@@ -67,7 +67,7 @@ Public Class frmSelectPriceExtra
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\microsoft shared\ink\tabtip.exe")
                 ' Load blocks here until a TABTIP process shows up. Any error is swallowed, so the
                 ' form still opens without the keyboard.
-                m_Keyboard.WaitForExit()
+                m_Keyboard.WaitForInputIdle()
                 Dim bFound As Boolean = False
                 Do Until bFound
                     Dim aProcesses() As Process = Process.GetProcesses
