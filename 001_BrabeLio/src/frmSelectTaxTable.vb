@@ -51,6 +51,7 @@ Public Class frmSelectTaxTable
                 Next
             End If
         Catch Ex As Exception
+            MessageBox.Show(Ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
