@@ -119,7 +119,6 @@ Public Class frmSelectToppingMultiColumn
         Dim ScreenH = Screen.PrimaryScreen.WorkingArea.Height
         ' Manual placement stops CenterScreen from overriding the Left and Top set here.
         StartPosition = FormStartPosition.Manual
-        Me.Left = Screen.PrimaryScreen.WorkingArea.Left + (ScreenW / 2 - Me.Width / 2)
 
         If UcMaterialList1._ColumnNo > 1 Then
             ' For example, a 1040 working height gives 998.4, which is stored as 998.
@@ -128,6 +127,7 @@ Public Class frmSelectToppingMultiColumn
             Me.Width = UcMaterialList1._ListSize.Width + (UcMaterialList1.Left + 10) * 2
             lblMSG.Width = UcMaterialList1.Width
         End If
+        Me.Left = Screen.PrimaryScreen.WorkingArea.Left + (ScreenW / 2 - Me.Width / 2)
         ' Set after any height change so the vertical centring uses the final height.
         Me.Top = Screen.PrimaryScreen.WorkingArea.Top + (ScreenH / 2 - Me.Height / 2)
     End Sub
