@@ -287,7 +287,7 @@ Partial Public Class frmSetup
                 g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
             End If
         Catch ex As Exception
-
+            g_ErrorMessage("saving the minimum order action", ex.Message, "Attention", False)
         End Try
     End Sub
 
@@ -301,7 +301,7 @@ Partial Public Class frmSetup
                 g_DBParameter.SetDBParameter("WebParamDirty", "1", False, False)
             End If
         Catch ex As Exception
-
+            g_ErrorMessage("saving the delivery fee link type", ex.Message, "Attention", False)
         End Try
     End Sub
 
@@ -434,7 +434,7 @@ Partial Public Class frmSetup
             End If
 
         Catch ex As Exception
-
+            g_ErrorMessage("setting the default order type", ex.Message, "Attention", False)
         End Try
     End Sub
 
