@@ -37,9 +37,9 @@ Public Class frmSetupWebStore
         End Try
         '==============================================================================================================================
         g_DBParameter.GetDBParameter("WebPageOpenTimeOwn", sTmpString, "08:00", False, False)
-        dtWebPageOpenTimeOwn.Value = New DateTime(DateTime.ParseExact("01/01/2000 " & sTmpString, "dd/MM/yyyy HH:mm", Globalization.CultureInfo.CurrentCulture).Ticks)
+        dtWebPageOpenTimeOwn.Value = New DateTime(DateTime.ParseExact("01/01/2000 " & sTmpString, "dd/MM/yyyy HH:mm", Globalization.CultureInfo.InvariantCulture).Ticks)
         g_DBParameter.GetDBParameter("WebPageCloseTimeOwn", sTmpString, "20:00", False, False)
-        dtWebPageCloseTimeOwn.Value = New DateTime(DateTime.ParseExact("01/01/2000 " & sTmpString, "dd/MM/yyyy HH:mm", Globalization.CultureInfo.CurrentCulture).Ticks)
+        dtWebPageCloseTimeOwn.Value = New DateTime(DateTime.ParseExact("01/01/2000 " & sTmpString, "dd/MM/yyyy HH:mm", Globalization.CultureInfo.InvariantCulture).Ticks)
         '==============================================================================================================================
         g_DBParameter.GetDBParameter("CurrentStore_HasOwnOpenCloseTimes", sTmpString, "0", False, False)
         chkCurrentStore_HasOwnOpenCloseTimes.Checked = sTmpString = "1"
@@ -157,13 +157,14 @@ Public Class frmSetupWebStore
 
     Private Sub dtWebPageOpenTimeOwn_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageOpenTimeOwn.ValueChanged
         If Not m_InitControls Then
-            g_DBParameter.SetDBParameter("WebPageOpenTimeOwn", dtWebPageOpenTimeOwn.Value.ToString("HH:mm"), False, False)
+            ' Written with a colon in every culture, as Load parses it and the web shop gets it.
+            g_DBParameter.SetDBParameter("WebPageOpenTimeOwn", dtWebPageOpenTimeOwn.Value.ToString("HH:mm", Globalization.CultureInfo.InvariantCulture), False, False)
         End If
     End Sub
 
     Private Sub dtWebPageCloseTimeOwn_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtWebPageCloseTimeOwn.ValueChanged
         If Not m_InitControls Then
-            g_DBParameter.SetDBParameter("WebPageCloseTimeOwn", dtWebPageCloseTimeOwn.Value.ToString("HH:mm"), False, False)
+            g_DBParameter.SetDBParameter("WebPageCloseTimeOwn", dtWebPageCloseTimeOwn.Value.ToString("HH:mm", Globalization.CultureInfo.InvariantCulture), False, False)
         End If
     End Sub
 
@@ -307,7 +308,7 @@ Public Class frmSetupWebStore
                 End Using
             End Using
         Catch ex As Exception
-
+            g_ErrorMessage("Updateting Catalog", ex.Message, "Attention", False)
         Finally
             sh_LabelIndicatorString = ""
         End Try
@@ -352,17 +353,18 @@ Public Class frmSetupWebStore
             request.Credentials = New System.Net.NetworkCredential(txtWebStore_FTPUserName.Text, txtWebStore_FTPPassword.Text)
             request.UseBinary = True
             request.Method = System.Net.WebRequestMethods.Ftp.DownloadFile
-            Dim response As Net.FtpWebResponse = request.GetResponse
+            Using response As Net.FtpWebResponse = request.GetResponse
 
             responseStream = response.GetResponseStream()
             tempStream = New IO.FileStream(writePath, IO.FileMode.Create)
+            Using tempStream
             ReDim buffer(12047)
             SizeOfBuffer = 0
             ReadSize = 0
             Do
                 ReadSize = responseStream.Read(buffer, 0, buffer.Length)
                 tempStream.Write(buffer, 0, ReadSize)
-                SizeOfBuffer = SizeOfBuffer + 12047
+                SizeOfBuffer = SizeOfBuffer + ReadSize
 
                 sh_LabelIndicatorString = Math.Floor(SizeOfBuffer / 1000).ToString
             Loop Until ReadSize = 0
@@ -373,6 +375,8 @@ Public Class frmSetupWebStore
             tempStream.Close()
             responseStream.Close()
             response.Close()
+            End Using
+            End Using
             request = Nothing
             '--------------------------------------
             dsTmp = New DataSet()
