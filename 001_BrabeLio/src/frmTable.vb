@@ -71,7 +71,8 @@ Public Class frmTable
 
                         m_bInitControls = False
                     Catch ex As Exception
-
+                        m_bInitControls = False
+                        g_ErrorMessage("loading area", ex.Message)
                     End Try
                 End If
             End With
@@ -134,6 +135,7 @@ Public Class frmTable
                     ' copies tTableAreaInsertObj.ID as its TableAreaID.
                     dcInsert.SubmitChanges()
                     For Each dr As DataRow In m_DataDetail._DataSet.Tables(0).Rows
+                        If dr.RowState = DataRowState.Deleted Then Continue For
                         Dim tTableInstertObj As New tTable
 
                         tTableInstertObj.TableAreaID = tTableAreaInsertObj.ID
@@ -258,7 +260,7 @@ Public Class frmTable
                                 End If
                             End If
                         Catch ex As Exception
-
+                            g_ErrorMessage("deleting area", ex.Message)
                         End Try
                     End If
 
