@@ -66,7 +66,8 @@ Public Class frmTaxTable
                     InitDetailTable()
                     m_bInitControls = False
                 Catch ex As Exception
-
+                    m_bInitControls = False
+                    g_ErrorMessage("loading TaxTable row", ex.Message, "Attention", False)
                 End Try
 
 
@@ -266,6 +267,7 @@ Public Class frmTaxTable
                             End If
                         End If
                     Catch ex As Exception
+                        g_ErrorMessage("deleting TaxTable", ex.Message, "Attention", False)
                     End Try
                 End If
             End If
