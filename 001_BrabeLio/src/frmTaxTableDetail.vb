@@ -74,9 +74,9 @@ Public Class frmTaxTableDetail
     '-----------------------------------------------------------------------------------------------------
     Private Sub FillCombo()
 
-        ' Any database error is swallowed and leaves the combo empty or partly filled.
+        ' Any database error is reported and may leave the combo empty or partly filled.
         Try
-            Dim db As New BrabeLioDataContext(g_strConnectionString)
+            Using db As New BrabeLioDataContext(g_strConnectionString)
             Dim results = From oRecord In db.tTaxTypes
                           Select oRecord
             cmbTaxTypeID.Items.Add(" ")
@@ -86,13 +86,16 @@ Public Class frmTaxTableDetail
             If results IsNot Nothing Then
                 Dim oData As tTaxType
                 For Each oData In results
-                    cmbTaxTypeID.Items.Add(g_GetFieldText(oData.Descr, ""))
-                    m_TaxTypeArray.Add((g_GetFieldDecimal(oData.ID)))
+                    Dim strDescr As String = g_GetFieldText(oData.Descr, "")
+                    Dim decID As Decimal? = g_GetFieldDecimal(oData.ID)
+                    cmbTaxTypeID.Items.Add(strDescr)
+                    m_TaxTypeArray.Add(decID)
                 Next
             End If
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
 
