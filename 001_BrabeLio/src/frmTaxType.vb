@@ -153,7 +153,7 @@ Public Class frmTaxType
         End If
     End Sub
     ''' <summary>
-    ''' When the text ends in a space and the caret is at the end, the next key other than Backspace
+    ''' When the text ends in a space and the caret is at the end, the next printable key
     ''' is upper-cased and appended here. e.Handled stops the normal insert, so the character is not
     ''' added twice.
     ''' </summary>
@@ -163,7 +163,7 @@ Public Class frmTaxType
         If iTextLen > 0 Then
             If strTemp(iTextLen - 1) = " " Then
                 If txtDescr.SelectionStart = iTextLen Then
-                    If Not e.KeyChar = ControlChars.Back Then
+                    If Not Char.IsControl(e.KeyChar) Then
                         e.Handled = True
                         txtDescr.Text += e.KeyChar.ToString.ToUpper    'display pressed keyChar
                         '------set cursor to end ------
