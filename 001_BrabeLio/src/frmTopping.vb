@@ -107,7 +107,8 @@ Public Class frmTopping
                     End With
                     m_bInitControls = False
                 Catch ex As Exception
-
+                    m_bInitControls = False
+                    g_ErrorMessage("loading topping", ex.Message, "Attention", False)
                 End Try
             End If
         End If
@@ -392,7 +393,9 @@ Public Class frmTopping
 
                                                 Dim lVariationToppingID As Decimal = VarRw.Item("ID")
                                                 Dim VariationToppingOption As tToppingVariation = (From t In DC.tToppingVariations Where t.ID = lVariationToppingID).FirstOrDefault
-                                                DC.tToppingVariations.DeleteOnSubmit(VariationToppingOption)
+                                                If VariationToppingOption IsNot Nothing Then
+                                                    DC.tToppingVariations.DeleteOnSubmit(VariationToppingOption)
+                                                End If
                                             End If
                                         Next
                                     End If
@@ -407,6 +410,7 @@ Public Class frmTopping
                         End If
 
                     Catch ex As Exception
+                        g_ErrorMessage("deleting topping", ex.Message, "Attention", False)
                     End Try
 
                 End If
