@@ -169,7 +169,7 @@ Public Class frmToppingVariationWiz3
             End If
 
         Catch eError As Exception
-
+            MsgBox(eError.Message & vbCrLf & "init fail.", MsgBoxStyle.Critical, "")
         End Try
 
 
@@ -312,7 +312,7 @@ Public Class frmToppingVariationWiz3
                                                    & "    LEFT JOIN tVariation on tVariation.ID = tFoodVariation.VariationID     " _
                                                    & "                                                           " _
                                                    & "                                                           " _
-                                                   & " where  FoodID  in (select tTopping.FoodID from tTopping where MaterialID in(  " & _sMaterialID_List & ") )  " _
+                                                   & " where  FoodID  in (select tTopping.FoodID from tTopping where MaterialID in(  " & If(_sMaterialID_List.Length > 0, _sMaterialID_List, "NULL") & ") )  " _
                                                    & "  and tFoodVariation.IsDeleted  = 0                                                       " _
                                                    & " AND FoodID = " & m_FoodList(cmbSelectedFood.SelectedIndex)._ID.ToString() _
                                                    & "  and  FoodID in ( SELECT FoodID FROM tFoodVariation        " _
@@ -358,6 +358,7 @@ Public Class frmToppingVariationWiz3
             End If
         Next
 
+        dataVariation.Dispose()
     End Sub
 
     Private Sub InitTableOther()
