@@ -68,6 +68,7 @@ Partial Class frmWebFTP
         Me.txtUserPwd.Location = New System.Drawing.Point(192, 70)
         Me.txtUserPwd.MaxLength = 200
         Me.txtUserPwd.Name = "txtUserPwd"
+        Me.txtUserPwd.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtUserPwd.Size = New System.Drawing.Size(324, 26)
         Me.txtUserPwd.TabIndex = 11
         '
