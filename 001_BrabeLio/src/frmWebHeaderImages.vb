@@ -25,7 +25,12 @@ Public Class frmWebHeaderImages
         ' SelectedIndexChanged, which sets the button states.
         GetImageStatus()
 
-        cmbImage.SelectedIndex = 0
+        If m_PicExistsArray.Count > 0 Then
+            cmbImage.SelectedIndex = 0
+        Else
+            btnSetNewImage.Enabled = False
+            btnRemoveOldImage.Enabled = False
+        End If
 
         ' Set form icon
         g_SetIcon(Me)
@@ -73,6 +78,7 @@ Public Class frmWebHeaderImages
 
                 cmbImage.SelectedIndex = lImageIndex
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Set Image")
             Finally
             End Try
         End If
@@ -96,6 +102,7 @@ Public Class frmWebHeaderImages
                 cmbImage.SelectedIndex = lImageIndex
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Remove Image")
         End Try
     End Sub
 
@@ -121,7 +128,7 @@ Public Class frmWebHeaderImages
                 picwitharray = lSz.Split(","c)
                 ' There are six slots, numbered 1 to 6 in the labels.
                 For loopc = 0 To 5
-                    If picwitharray(loopc).Length > 0 Then
+                    If loopc < picwitharray.Length AndAlso picwitharray(loopc).Length > 0 Then
                         m_PicExistsArray.Add(picwitharray(loopc))
                     Else
                         m_PicExistsArray.Add("0")
@@ -135,6 +142,7 @@ Public Class frmWebHeaderImages
                 Next
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
