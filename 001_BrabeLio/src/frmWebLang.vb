@@ -120,7 +120,13 @@ Public Class frmWebLang
             Else
                 GroupBox1.Enabled = False
             End If
-        Catch
+        Catch ex As Exception
+            m_bInitControls = True
+            txtDescr.Text = ""
+            _ID = 0
+            m_bInitControls = False
+            GroupBox1.Enabled = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -135,6 +141,7 @@ Public Class frmWebLang
                 'Add a new record
                 g_DoInsertRow(_TableName, " Descr, IsDirty, LangCode, " + _LinkField, _
                           "N'" & txtDescr.Text.Replace("'", "''") & "', 1, '" & m_LangCodeArray(cmbLanguage.SelectedIndex).Replace("'", "''") & "'," & _ParentID, NewID, False)
+                _ID = NewID
             Else
                 'Update the row
                 g_DoUpdateRow(" ID = " & _ID, " IsDirty = 1, Descr = N'" & txtDescr.Text.Replace("'", "''") & "'", _TableName)
@@ -164,7 +171,7 @@ Public Class frmWebLang
 #Region " Functions "
     Private Sub FillCombo()
         Try
-            Dim db As New BrabeLioDataContext(g_strConnectionString)
+            Using db As New BrabeLioDataContext(g_strConnectionString)
             ' Ordering compares names as text, so WebLanguage10 sorts before WebLanguage2.
             Dim qry As System.Linq.IQueryable(Of tParameter) = From t In db.tParameters Where t.ParamName.StartsWith("WebLanguage") Select t Order By t.ParamName
 
@@ -191,8 +198,9 @@ Public Class frmWebLang
                 End If
 
             Next
+            End Using
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 #End Region
