@@ -377,8 +377,8 @@ Partial Public Module mainModule
     As Boolean
 
         g_WriteToFile = False
+        Dim fs As System.IO.FileStream = Nothing
         Try
-            Dim fs As System.IO.FileStream = Nothing
             ' An existing file is appended to and a missing one is created. True is returned only
             ' after the text has been written and the file closed, and any exception gives False.
             If File.Exists(sFullPathFilename) Then
@@ -404,6 +404,11 @@ Partial Public Module mainModule
 
         Catch ex As Exception
 
+        Finally
+            Try
+                If Not fs Is Nothing Then fs.Close()
+            Catch
+            End Try
         End Try
 
 
@@ -412,13 +417,15 @@ Partial Public Module mainModule
     Public Function g_FileToASCII(ByVal sFullPathFilename As String) As Boolean
 
         g_FileToASCII = False
+        Dim sr As System.IO.StreamReader = Nothing
+        Dim sw As StreamWriter = Nothing
         Try
-            Dim sr As System.IO.StreamReader = New System.IO.StreamReader(sFullPathFilename)
+            sr = New System.IO.StreamReader(sFullPathFilename)
 
             ' The copy is written next to the source with ".TXT" added and replaces any earlier
             ' copy. Code page 1253 is Windows Greek, and characters it lacks become '?' under the
             ' default fallback.
-            Dim sw As New StreamWriter(sFullPathFilename & ".TXT", False, Encoding.GetEncoding(1253))
+            sw = New StreamWriter(sFullPathFilename & ".TXT", False, Encoding.GetEncoding(1253))
             sw.Write(sr.ReadToEnd())
             sr.Close()
             sw.Flush()
@@ -427,6 +434,12 @@ Partial Public Module mainModule
             Return True
         Catch ex As Exception
 
+        Finally
+            If sr IsNot Nothing Then sr.Close()
+            Try
+                If sw IsNot Nothing Then sw.Close()
+            Catch
+            End Try
         End Try
 
 
@@ -481,10 +494,10 @@ Partial Public Module mainModule
                     If ucItem._TaxTableID > 0 Then
 
                         ' In the USA the tax goes on top of Value, not inside it. The line's old
-                        ' tOLVAT rows are deleted straight away, while the new ones are only
-                        ' stored by SubmitChanges further down.
+                        ' tOLVAT rows are deleted and the new ones stored together by
+                        ' SubmitChanges further down.
                         ucItem._VATArray = g_TaxTable_Array._GetCreateVATRows(Value, dNewTax, ucItem._TaxTableID)
-                        g_DoDeleteRow("OrderLineID = " & ucItem._ID, "tOLVAT")
+                        db.tOLVATs.DeleteAllOnSubmit(From v In db.tOLVATs Where v.OrderLineID = o_ID Select v)
 
 
                         For Each VAT_row In ucItem._VATArray
@@ -643,7 +656,7 @@ StartStep2:
 
 
         Catch ex As Exception
-
+            g_ErrorMessage("fixing topping variation links", ex.Message, "Attention", False)
         End Try
 
     End Sub
