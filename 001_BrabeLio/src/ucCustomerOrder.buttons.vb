@@ -178,6 +178,7 @@ Partial Public Class ucCustomerOrder
                         End If
 
                     Catch ex As Exception
+                        g_ErrorMessage("linking customer", ex.Message, "Attention", False)
 
                     End Try
 
@@ -445,7 +446,7 @@ Partial Public Class ucCustomerOrder
             Me.txtsPhone.Focus()
             bRet = True
         Catch ex As Exception
-            bRet = True
+            bRet = False
         End Try
 
         Return bRet
@@ -472,7 +473,7 @@ Partial Public Class ucCustomerOrder
             Me._EnableControls()
             bRet = True
         Catch ex As Exception
-            bRet = True
+            bRet = False
         End Try
 
         Return bRet
