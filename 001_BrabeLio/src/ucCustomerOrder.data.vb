@@ -6,7 +6,7 @@ Partial Public Class ucCustomerOrder
     ''' </summary>
     Public Sub _ApplyDiscount()
         Try
-            Dim cSelectDiscount As New frmSelectDiscount
+            Using cSelectDiscount As New frmSelectDiscount
             ' "##0" shows the value as a whole number with no decimals. For example, 10 gives "10%
             ' DISCOUNT" when the language lookup returns its default text.
             cSelectDiscount._SetDiscountText(Me._CustomerDiscountID.ToString("##0") & g_cLanguage._GetStringByControlID(m_LanguageFormID, 19, "% DISCOUNT"))
@@ -19,6 +19,7 @@ Partial Public Class ucCustomerOrder
                 g_MessageProcessor._MainWindow.ucOneOrderControl._dDiscount = Me._CustomerDiscountID
                 g_MessageProcessor._MainWindow.ucOneOrderControl._RecomputeDiscountOnOrderItems(0)
             End If
+            End Using
         Catch ex As Exception
         End Try
     End Sub
@@ -260,8 +261,8 @@ Partial Public Class ucCustomerOrder
         If Me.m_Data._DataSet.Tables.Count > 0 Then
             If Me.m_Data._DataSet.Tables(0).Rows.Count > 0 Then
 
-                ' Unlike GetAllData, this contact query has no IsDeleted condition, so deleted
-                ' contacts are listed too.
+                ' Like GetAllData, this contact query has an IsDeleted condition, so deleted
+                ' contacts are not listed.
                 sSelect = "" & _
                    "  SELECT tCustomerContact.ID, tCustomerContact.CustomerID, tCustomerContact.sName, tCustomerContact.sLastName, " & _
                    "         tCustomerContact.sPhone, tCustomerContact.sBell, tCustomerContact.sHouseNumber, tCustomerContact.StreetID, " & _
@@ -274,7 +275,7 @@ Partial Public Class ucCustomerOrder
                    " LEFT JOIN tPostCode on tCustomerContact.PostCodeID = tPostCode.ID " & _
                    "   LEFT JOIN tArea on tArea.ID = tCustomerContact.AreaID " & _
                    "   LEFT JOIN tStreet on tCustomerContact.StreetID = tStreet.ID  " & _
-                    "    WHERE tCustomerContact.CustomerID = " & Me._CustomerID & "  " & _
+                    "    WHERE tCustomerContact.IsDeleted = 0 AND tCustomerContact.CustomerID = " & Me._CustomerID & "  " & _
                     " ORDER BY tCustomerContact.ID  "
                 Me.m_Data._AddTable(sSelect, "tCustomerContact", "ID")
 
