@@ -35,7 +35,7 @@ Partial Public Class ucCustomerOrder
                             PostCode = (From t In .tPostCodes Where t.ID = _PostCodeID Select t).FirstOrDefault
                             ' Under Option Compare Text this check ignores case, so retyping only
                             ' the case keeps the selected postcode.
-                            If PostCode.Descr <> _PostCodeDescr Then
+                            If PostCode Is Nothing OrElse PostCode.Descr <> _PostCodeDescr Then
                                 'PostCode table was modified?
                                 PostCode = Nothing
                                 _PostCodeID = 0
@@ -73,7 +73,7 @@ Partial Public Class ucCustomerOrder
                         If _StreetDescr.Length > 1 Then
                             If _StreetID > 0 Then
                                 Street = (From t In .tStreets Where t.ID = _StreetID Select t).FirstOrDefault
-                                If Street.Descr <> _StreetDescr Then
+                                If Street Is Nothing OrElse Street.Descr <> _StreetDescr Then
                                     'Street table was modified?
                                     Street = Nothing
                                     _StreetID = 0
@@ -128,7 +128,7 @@ Partial Public Class ucCustomerOrder
                         _AreaDescr = txtAreaID.Text
                         If _AreaID > 0 Then
                             Area = (From t In .tAreas Where t.ID = _AreaID Select t).FirstOrDefault
-                            If Area.Descr <> _AreaDescr Then
+                            If Area Is Nothing OrElse Area.Descr <> _AreaDescr Then
                                 'Area table was modified?
                                 Area = Nothing
                                 _AreaID = 0
