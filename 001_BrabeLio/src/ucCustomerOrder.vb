@@ -162,9 +162,9 @@ Partial Public Class ucCustomerOrder
         Set(value As Decimal)
             Try
                 g_MessageProcessor._MainWindow.ucOneOrderControl._OrderTypeID = value
-                ' The lookup reads _OrderTypeID back through the getter. It therefore uses the new
-                ' value only while an order with _OrderID above 0 is open, and uses 0 otherwise.
-                _OrderTypeItem = g_OrderType_Array._GetOrderType(_OrderTypeID)
+                ' The lookup uses the value just assigned, whether or not an order with _OrderID
+                ' above 0 is open.
+                _OrderTypeItem = g_OrderType_Array._GetOrderType(value)
             Catch ex As Exception
                 Dim i As Integer = 0
             End Try
@@ -207,7 +207,7 @@ Partial Public Class ucCustomerOrder
 
                 Return ""
             Catch ex As Exception
-                Return 0
+                Return ""
             End Try
         End Get
         Set(value As String)
@@ -551,9 +551,9 @@ Partial Public Class ucCustomerOrder
 
 
         ' A character typed at the end right after a space is uppercased, e.g. "main " plus "s"
-        ' gives "main S". Backspace is excluded so deleting still works.
+        ' gives "main S". Backspace and other control characters are excluded so deleting still works.
         If iLen > 0 AndAlso sText(iLen - 1) = " " AndAlso txtStreetID.SelectionStart = iLen AndAlso
-           Not e.KeyChar = CChar(ChrW(Keys.Back)) Then
+           Not Char.IsControl(e.KeyChar) Then
 
             ' Marking the key handled stops the lowercase character from being inserted as well.
             e.Handled = True
