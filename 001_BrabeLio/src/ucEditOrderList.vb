@@ -1,4 +1,5 @@
 Imports System.Drawing
+Imports System.Linq
 Public Class ucEditOrderList
 
     Public _Children As List(Of ucItemOrder) = Nothing
@@ -77,11 +78,13 @@ Public Class ucEditOrderList
     Private Sub btnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp.Click
         _StartingPositionChildren.Y += _StartingSizeCildren.Height / 2
         _RefreshList()
+        _EnableControls()
     End Sub
 
     Private Sub btnDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown.Click
         _StartingPositionChildren.Y -= _StartingSizeCildren.Height / 2
         _RefreshList()
+        _EnableControls()
     End Sub
 
     Public Sub _AddClickHandler(ByVal ucItem As ucItemOrder)
@@ -153,9 +156,9 @@ Public Class ucEditOrderList
             Try
                 Dim db As New BrabeLioDataContext(g_strConnectionString)
                 For Each ucItem As ucItemOrder In _Children
-                    Dim tL = (From l In db.tOrderLines Where l.OrderID = ucItem._ID Select l).FirstOrDefault
+                    For Each tL In (From l In db.tOrderLines Where l.OrderID = ucItem._ID Select l).ToList()
                     If tL IsNot Nothing Then
-                        Dim t = (From l In db.tOLFoodLines Where l.OrderLineID = tL.ID Select l)
+                        Dim t = (From l In db.tOLFoodLines Where l.OrderLineID = tL.ID Select l).ToList()
                         If t IsNot Nothing Then
                             For Each ot In t
                                 ot.dPrice = 0
@@ -175,7 +178,7 @@ Public Class ucEditOrderList
                             Next
                             db.SubmitChanges()
                         End If
-                        Dim tT = (From vT In db.tOLToppings Where vT.OrderLineID = tL.ID Select vT)
+                        Dim tT = (From vT In db.tOLToppings Where vT.OrderLineID = tL.ID Select vT).ToList()
                         If tT IsNot Nothing Then
                             For Each ot In tT
                                 ot.dPrice = 0
@@ -199,6 +202,7 @@ Public Class ucEditOrderList
                         db.tOrderLines.DeleteOnSubmit(tL)
                     End If
                     db.SubmitChanges()
+                    Next
                     Dim [tO] = (From o In db.tOrders Where o.ID = ucItem._ID Select o).FirstOrDefault
                     If Not [tO] Is Nothing Then
                         [tO].CustomerContactID = Nothing
