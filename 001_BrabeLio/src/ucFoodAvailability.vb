@@ -200,6 +200,7 @@ Public Class ucFoodAvailability
                     ' same row by hand.
                     If _Children(indx)._btnIsDishOfDay IsNot Nothing Then
                         _Children(indx)._btnIsDishOfDay.Top = curY
+                        _Children(indx)._btnIsDishOfDay.Left = _StartingPositionChildren.X + _Children(indx).Width + _ControlDistance
                     End If
                     _Children(indx).Refresh()
                     iCount += 1
@@ -311,8 +312,12 @@ Public Class ucFoodAvailability
                 For Each itFood As ucItemFoodAvailability In Me._Children
                     If itFood._btnIsDishOfDay IsNot Nothing Then
                         Me.Controls.Remove(itFood._btnIsDishOfDay)
+                        itFood._btnIsDishOfDay.Dispose()
                     End If
                     Me.Controls.Remove(itFood)
+                    Dim itFont As Font = itFood.Font
+                    itFood.Dispose()
+                    itFont.Dispose()
                 Next
                 _Children.Clear()
                 Me.Refresh()
