@@ -22,6 +22,9 @@ Public Class ucFoodQtyAvailability
 	Public _sQueryFilter As String = ""
 	Public _TextAlign As ContentAlignment = ContentAlignment.MiddleLeft
 	Dim m_Data As New clsData
+	Private Shared ReadOnly m_ItemFont As New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+	Private Shared ReadOnly m_ButtonFont As New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+	Private Shared ReadOnly m_LabelFont As New System.Drawing.Font("Arial Black", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 
 	''' <summary>
 	''' Returns 0 when _Children is Nothing.
@@ -130,6 +133,7 @@ Public Class ucFoodQtyAvailability
 					uc._bDirty = True
 					RaiseEvent _Item_FoodClick(uc)
 				End If
+				frm.Dispose()
 			End If
 		Catch ex As System.Exception
 
@@ -319,7 +323,7 @@ Public Class ucFoodQtyAvailability
 			End If
 
 
-			uciNew.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+			uciNew.Font = m_ItemFont
 
 			uciNew._MetricID = MetricID
 			uciNew._Descr = sDescr
@@ -418,7 +422,7 @@ Public Class ucFoodQtyAvailability
 	Private Function CreateGetAddButton(ByVal uciNew As ucItemFoodQtyAvailability) As Button
 		Dim btnAdd As Button = New Button
 
-		btnAdd.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		btnAdd.Font = m_ButtonFont
 		btnAdd.ImageIndex = 0
 		btnAdd.ImageList = Me.ImageList1
 		btnAdd.Location = New System.Drawing.Point(uciNew.Right + _ControlDistance, uciNew.Top)
@@ -435,7 +439,7 @@ Public Class ucFoodQtyAvailability
 
 	Private Function CreateGetRemoveButton(ByVal uciNew As ucItemFoodQtyAvailability) As Button
 		Dim btnRemove As Button = New Button
-		btnRemove.Font = New System.Drawing.Font("Arial Black", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		btnRemove.Font = m_ButtonFont
 		btnRemove.ImageIndex = 1
 		btnRemove.ImageList = Me.ImageList1
 		btnRemove.Location = New System.Drawing.Point(uciNew.Right + (_ControlDistance * 2) + _AddButtonWidth, uciNew.Top)
@@ -452,7 +456,7 @@ Public Class ucFoodQtyAvailability
 
 	Private Function CreateGetLabel(ByVal uciNew As ucItemFoodQtyAvailability) As Label
 		Dim lblQty As Label = New Label
-		lblQty.Font = New System.Drawing.Font("Arial Black", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		lblQty.Font = m_LabelFont
 		lblQty.Location = New System.Drawing.Point(uciNew.Right + (_ControlDistance * 3) + (_AddButtonWidth * 2), uciNew.Top)
 		lblQty.Name = "Button1"
 		lblQty.Size = New System.Drawing.Size(_LabelWidth, uciNew.Height)
