@@ -80,19 +80,19 @@ Public Class ucGoogleMap
             ' the zip is followed by ",+". For example, "12 High St" adds "12+High+St,+".
             sbCombined.Append(sURL_1)
             If _Street.Length > 0 Then
-                sbCombined.Append(_Street.Replace(" ", "+") + ",+")
+                sbCombined.Append(Uri.EscapeDataString(_Street).Replace("%20", "+") + ",+")
             End If
             If _City.Length > 0 Then
-                sbCombined.Append(_City.Replace(" ", "+") + ",+")
+                sbCombined.Append(Uri.EscapeDataString(_City).Replace("%20", "+") + ",+")
             End If
             If _Area.Length > 0 Then
-                sbCombined.Append(_Area.Replace(" ", "+") + ",+")
+                sbCombined.Append(Uri.EscapeDataString(_Area).Replace("%20", "+") + ",+")
             End If
             If _State.Length > 0 Then
-                sbCombined.Append(_State.Replace(" ", "+") + ",+")
+                sbCombined.Append(Uri.EscapeDataString(_State).Replace("%20", "+") + ",+")
             End If
             If _Zip.Length > 0 Then
-                sbCombined.Append(_Zip)
+                sbCombined.Append(Uri.EscapeDataString(_Zip).Replace("%20", "+"))
             End If
 
             ' Opens the URL in the system's default browser, not in WebBrowser1.
