@@ -50,6 +50,7 @@ Public Class ucMaterialList
     Public Sub _LoadMaterials(ByVal sQuery As String)
         _StartingSizeCildren.Width = Me.Width - (btnDown.Width + 4)
         _StartingPositionChildren.X = 0
+        _StartingPositionChildren.Y = 0
         _InitList(sQuery)
     End Sub
 
