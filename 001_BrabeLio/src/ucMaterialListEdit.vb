@@ -179,7 +179,8 @@ Public Class ucMaterialListEdit
                 ' Lays the children out top to bottom in list order, each placed _ControlDistance
                 ' below the previous one.
                 For Each ucItem In _Children
-                    ucItem._Size = New Size(_StartingSizeCildren.Width, _StartingSizeCildren.Height)
+                    ' Room is left for the swap button beside each item; display-only items have none.
+                    ucItem._Size = New Size(_StartingSizeCildren.Width - If(_DisplayOnly, 0, _SwapButtonWidth), _StartingSizeCildren.Height)
                     If nIndex > 0 Then
                         ucPrevious = _Children.Item(nIndex - 1)
                         nNextTop = ucPrevious.Bottom + _ControlDistance
