@@ -106,6 +106,7 @@ Public Class ucMaterialListMultiColumn
             m_Data._AddTable(sQuery, "tMaterial", "ID")
             ' Reset before adding, so the first item lands in column 1.
             _ColumnNo = 1
+            _ListSize = New Size(0, 0)
             If m_Data._DataSet.Tables.Count > 0 AndAlso m_Data._DataSet.Tables(0).Rows.Count > 0 Then
                 For Each rowMaterial As DataRow In m_Data._DataSet.Tables(0).Rows
                     Call _AddItem(g_GetFieldDecimal(rowMaterial("ID")), g_GetFieldText(rowMaterial("Descr"), ""), _
