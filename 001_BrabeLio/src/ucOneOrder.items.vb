@@ -62,6 +62,7 @@ Partial Public Class ucOneOrder
 
                 oOrderLine.dPiece = dQuantity
                 oOrderLine.dPrice = Math.Round(decPrice, 2)
+                oOrderLine.dVAT = Math.Round(CDec(oOrderLine.dVAT * dQuantity), 2)
 
                 oOrderLine.IsMultiQty = True
                 If dFreeEvery < 1 Then
