@@ -174,14 +174,14 @@ Partial Public Class ucOneOrder
                     _dForceDiscount = -1
                     ' update dDiscount
                     If g_GetFieldDecimal(dsData._DataSet.Tables("tOrder").Rows(0).Item("dDiscount")) <> _dDiscount Then
-                        g_DoUpdateRow("tOrder.ID = " & _OrderID.ToString(), "dDiscount=" & _dDiscount.ToString, "tOrder")
+                        g_DoUpdateRow("tOrder.ID = " & _OrderID.ToString(), "dDiscount=" & _dDiscount.ToString(System.Globalization.CultureInfo.InvariantCulture), "tOrder")
                     End If
                 End If
 
                 _EnableControls()
             End If
         Catch ex As Exception
-
+            g_ErrorMessage("loading order", ex.Message, "Attention", False)
         End Try
 
     End Sub
