@@ -157,9 +157,9 @@ Partial Public Class ucOneOrder
                 Case enumPaymentType.Cash
                     sReceipt += "CR/" + CashTransaction.ToString("#####0.00").Replace(".", ",") + "/1" + vbNewLine
                 Case enumPaymentType.CreditCard, enumPaymentType.DebitCard
-                    sReceipt += "CR/0.00/2" + vbNewLine
+                    sReceipt += "CR/0,00/2" + vbNewLine
                 Case enumPaymentType.Check
-                    sReceipt += "CR/0.00/3" + vbNewLine
+                    sReceipt += "CR/0,00/3" + vbNewLine
             End Select
             _GetOrderAsReceiptForGreece_Official_DPS = sReceipt
             Exit Function
