@@ -293,9 +293,9 @@ Partial Public Class ucOneOrder
             chkGroupMode.Left = btnSelectWithNumber.Left - (chkGroupMode.Width + 2)
             chkGroupMode.Top = btnCalculation.Top
 
-            ' The total label fills the space left between btnLeft and chkGroupMode, less a 4
+            ' The total label fills the space from its left edge to chkGroupMode, less a 4
             ' pixel gap.
-            lblTotal.Width = chkGroupMode.Left - btnLeft.Right - 4
+            lblTotal.Width = chkGroupMode.Left - lblTotal.Left - 4
 
             ' The list is refreshed only after the buttons are placed.
             _ItemPurchasedList._RefreshList(_OrderID, False)
