@@ -364,11 +364,14 @@ Public Class ucToppingList
                 (m_Data._DataSet.Tables.Count > 0) AndAlso
                 m_Data._DataSet.Tables(0).Rows.Count > 0 Then
 
-                ' Every control is detached first. The second loop then disposes them after none
-                ' of them is still in Controls.
+                ' Every control is detached first, and delete buttons and their fonts are disposed.
+                ' The second loop then disposes the rows after none of them is still in Controls.
                 For Each ucChild In Me._Children
                     If (ucChild._DeleteButton IsNot Nothing) Then
                         Me.Controls.Remove(ucChild._DeleteButton)
+                        Dim fntDelete As Font = ucChild._DeleteButton.Font
+                        ucChild._DeleteButton.Dispose()
+                        fntDelete.Dispose()
                     End If
 
                     Me.Controls.Remove(ucChild)
