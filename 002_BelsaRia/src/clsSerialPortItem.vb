@@ -39,6 +39,7 @@ Public Class clsSerialPortItem
         Catch ex As Exception
 
 
+            g_LogErrorToFile(" ***_ProcessNextCommandFromStack [" & _sComPortName & "]  -- WriteLine failed: " & ex.ToString)
         Finally
             ' Cleared even when the write throws, so later calls can send again.
             _bModemIsProcessing = False
