@@ -8,6 +8,7 @@ Module mainModule
     Dim g_sLogFileName As String = ""
     Dim g_LogFileLocation As String = "c:\tmp"
     Dim g_LogFile As System.IO.FileStream = Nothing
+    Dim g_bLogRetryActive As Boolean = False
     Public g_MainWindow As frmMain = Nothing
 
 
@@ -47,15 +48,22 @@ Module mainModule
             End If
 
         Catch exx As Exception
-            Try
-                ' Clearing the name makes the retry create a fresh timestamped file.
-                g_sLogFileName = ""
-                Call g_LogErrorToFile("----------------------------LOG CRASH-----------" & exx.ToString)
-                Call g_LogErrorToFile("----------------------------LOG CRASH-----------")
-                Call g_LogErrorToFile(sError)
-            Catch ex As Exception
+            ' One retry only: when the log cannot be written at all, a retry that retried again
+            ' would recurse until the stack overflows.
+            If Not g_bLogRetryActive Then
+                Try
+                    g_bLogRetryActive = True
+                    ' Clearing the name makes the retry create a fresh timestamped file.
+                    g_sLogFileName = ""
+                    Call g_LogErrorToFile("----------------------------LOG CRASH-----------" & exx.ToString)
+                    Call g_LogErrorToFile("----------------------------LOG CRASH-----------")
+                    Call g_LogErrorToFile(sError)
+                Catch ex As Exception
 
-            End Try
+                Finally
+                    g_bLogRetryActive = False
+                End Try
+            End If
         End Try
     End Sub
     Public Sub g_CloseLog()
