@@ -253,6 +253,7 @@ Public Class frmMain
             cmd.Connection = conn
             cmd.CommandType = CommandType.Text
             cmd.CommandText = sQuery
+            cmd.CommandTimeout = 0
             conn.Open()
             cmd.ExecuteNonQuery()
             lRtn = True
