@@ -1,9 +1,10 @@
 Module MainModule
     Public Function GetStrFromFile(ByVal sFileName As String) As String
         Try
-            Dim sr As New IO.StreamReader(sFileName, System.Text.Encoding.Default)
-            sr.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
-            GetStrFromFile = sr.ReadToEnd
+            Using sr As New IO.StreamReader(sFileName, System.Text.Encoding.Default)
+                sr.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
+                GetStrFromFile = sr.ReadToEnd
+            End Using
         Catch ex As Exception
             ' Any read error yields an empty string, same as an empty file.
             GetStrFromFile = ""
