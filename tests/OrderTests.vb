@@ -237,6 +237,57 @@ Public Class OrderTests
     End Sub
 
     ''' <summary>
+    ''' A second swap is charged against the line's original material: Tomato (1.00) to Pesto
+    ''' (2.00), then to Cheese (3.00), costs 2.00.
+    ''' </summary>
+    <Fact>
+    Public Sub EditLine_SwapTwice_ChargesFromTheOriginal()
+        Using s As BrabeLioSession = StartShop()
+            Dim dTomato As Decimal = CDec(s.Scalar("INSERT INTO tMaterial (Descr) VALUES ('Tomato'); SELECT SCOPE_IDENTITY()"))
+            s.Execute("INSERT INTO tMaterial (Descr) VALUES ('Pesto'); INSERT INTO tMaterial (Descr) VALUES ('Cheese')")
+            s.Execute("INSERT INTO tFoodLine (FoodID, MaterialID, dQty) SELECT ID, @p0, 1 FROM tFood WHERE Descr = 'Napoli'", dTomato)
+            s.Execute("INSERT INTO tTopping (FoodID, MaterialID, dPrice) SELECT f.ID, m.ID, CASE m.Descr WHEN 'Tomato' THEN 1 WHEN 'Pesto' THEN 2 ELSE 3 END FROM tFood f CROSS JOIN tMaterial m WHERE f.Descr = 'Napoli'")
+            NewOrder(s, "Take Away")
+            s.Answer(Of frmSelectVariation)(Sub(frm) ClickText(frm, "Small (8.00)"))
+            Food(s, "Napoli").PerformClick()
+
+            For Each sMaterial As String In {"Pesto", "Cheese"}
+                s.Answer(Of frmSelectMaterialMultiColumn)(Sub(frm) frm.UcMaterialList1._Children.First(Function(c) c._Descr.StartsWith(sMaterial)).PerformClick())
+            Next
+            s.Answer(Of frmItemPurchased)(Sub(frm) Later(frm, Sub()
+                                                                  frm.ucMaterials._Children(0)._SwapButton.PerformClick()
+                                                                  frm.ucMaterials._Children(0)._SwapButton.PerformClick()
+                                                                  frm.btnClose.PerformClick()
+                                                              End Sub))
+            s.Main.ucOneOrderControl._ItemPurchasedList._Children(0).PerformClick()
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal(2D, CDec(s.Scalar("SELECT dPrice FROM tOLFoodLine")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A food sold by quantity, 3 of the Water at 2.00: the line's VAT is that of all three.
+    ''' </summary>
+    <Fact>
+    Public Sub AddFood_ByQuantity_VATCoversEveryUnit()
+        Using s As BrabeLioSession = StartShop()
+            s.Execute("UPDATE tFood SET iType = 2, dQuantity = 1, Descr = 'Water' WHERE Descr = 'Cola'")
+            s.Main._LoadTables()
+            NewOrder(s, "Take Away")
+            s.Answer(Of frmSelectPriceExtra)(Sub(frm)
+                                                 frm.txtdPrice.Value = 3
+                                                 frm.btnReturnSelected.PerformClick()
+                                             End Sub)
+            Food(s, "Water").PerformClick()
+
+            Assert.Equal("", String.Join(";", s.Messages))
+            Assert.Equal("6.00|0.99|Can|0", Lines(s))
+            Assert.Equal(0.99D, CDec(s.Scalar("SELECT dVAT FROM tOrder")))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A topping added in the line editor is deleted there again: the line costs the pizza alone,
     ''' and the editor opens again on the rebuilt line.
     ''' </summary>
