@@ -188,11 +188,15 @@ Public Class frmOrderHistory
                                     newBundleNo = g_GetFieldInteger(cData._DataSet.Tables(0).Rows(0)("cnt"))
                                 End If
 
+                                ' A line joined to several variation or bundle-link rows is
+                                ' copied once, from its first row.
+                                Dim lstCopiedIDs As New List(Of Decimal)
                                 For Each dr As DataRow In m_Data._DataSet.Tables("tOrderLine").Rows
                                     ' Rows are matched by BundleID and OrderID, not by BundleNo.
                                     ' Every line of that bundle food in the source order is
                                     ' therefore copied under the single new BundleNo.
-                                    If (dr("BundleID") = orderHistoryItem._ID) AndAlso dr("OrderID") = orderHistoryItem._OrderID Then
+                                    If (dr("BundleID") = orderHistoryItem._ID) AndAlso dr("OrderID") = orderHistoryItem._OrderID AndAlso Not lstCopiedIDs.Contains(CDec(dr("ID"))) Then
+                                        lstCopiedIDs.Add(CDec(dr("ID")))
 
                                         OrderLine = DuplicateOrderLine(dc, dr("ID"), dOrderID, newBundleNo, parentOrderLine Is Nothing)
                                         If parentOrderLine Is Nothing Then
