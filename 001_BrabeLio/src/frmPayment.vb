@@ -143,8 +143,9 @@ Public Class frmPayment
                     pnlCreditCard.Top = UcPaymentConsole1.Bottom + 4
                     pnlCreditCard.Visible = True
                     txtRemainAmountCreditCard.Value = _RemainingAmount
-                    txtAmountToCharge.Value = _RemainingAmount
+                    ' Maximum first: a Value above the old Maximum would throw.
                     txtAmountToCharge.Maximum = _RemainingAmount
+                    txtAmountToCharge.Value = _RemainingAmount
                     Label5.Visible = False
                     txtsCreditCardNo.Visible = False
                     txtsCreditCardNo.Text = ""
