@@ -26,7 +26,12 @@ Public Class frmGiftCard
         ' The same string variable is reused to read the point worth.
         g_DBParameter.GetDBParameter("GiftCardOnePointWorth", strGiftCardOnePointEveryX, "0", False, False)
         Try
-            txtGiftCardOnePointWorth.Value = Decimal.Parse(strGiftCardOnePointEveryX)
+            ' As above, a stored value above the control's maximum raises the maximum to fit.
+            Dim decGiftCardOnePointWorth As Decimal = Decimal.Parse(strGiftCardOnePointEveryX)
+            If decGiftCardOnePointWorth > txtGiftCardOnePointWorth.Maximum Then
+                txtGiftCardOnePointWorth.Maximum = decGiftCardOnePointWorth
+            End If
+            txtGiftCardOnePointWorth.Value = decGiftCardOnePointWorth
         Catch ex As Exception
             txtGiftCardOnePointWorth.Value = 0.0
         End Try
