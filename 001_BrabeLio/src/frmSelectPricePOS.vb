@@ -98,15 +98,12 @@ Public Class frmSelectPricePOS
             Try
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\Microsoft Shared\ink\TabTip.exe")
 
-
-                ' This blocks the load until the started TabTip process exits.
-                m_Keyboard.WaitForExit()
-
                 Dim bFound As Boolean = False
 
-                ' This polls every 100 ms until a process whose name contains TABTIP is running; the form
-                ' does not finish loading until one is found.
-                While Not bFound
+                ' This polls every 100 ms until a process whose name contains TABTIP is running or the
+                ' started one has exited; waiting for its exit instead kept the form from opening while
+                ' the keyboard ran.
+                While Not bFound AndAlso Not m_Keyboard.HasExited
                     For Each proc As Process In Process.GetProcesses
                         If UCase(proc.ProcessName).IndexOf("TABTIP") >= 0 Then
                             bFound = True
