@@ -93,11 +93,17 @@ Public Class frmTable
 
     Private Sub grdTableArea_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTableArea.RowsAdded
         ' Rows are set 40 pixels high as they are added.
-        grdTableArea.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdTableArea.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub grdTable_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTable.RowsAdded
-        grdTable.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdTable.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub txtDescr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDescr.TextChanged
