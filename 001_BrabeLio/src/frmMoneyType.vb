@@ -72,7 +72,10 @@ Public Class frmMoneyType
     End Sub
 
     Private Sub grdMoneyType_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdMoneyType.RowsAdded
-        grdMoneyType.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdMoneyType.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
