@@ -115,10 +115,16 @@ Public Class frmOrderType
 
     Private Sub grdOrderType_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdOrderType.RowsAdded
         ' A fixed row height of 40 pixels makes rows easier to pick on touch screens.
-        grdOrderType.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdOrderType.Rows(i).Height = 40
+        Next
     End Sub
     Private Sub grdOrderTypeDetail_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdOrderTypeForceField.RowsAdded
-        grdOrderTypeForceField.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdOrderTypeForceField.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub txtDescr_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDescr.TextChanged
