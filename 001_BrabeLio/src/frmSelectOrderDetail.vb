@@ -32,7 +32,10 @@ Public Class frmSelectOrderDetail
                                          ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) _
                                          Handles grdOrderDetail.RowsAdded
         ' Rows are 40 pixels tall.
-        grdOrderDetail.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdOrderDetail.Rows(i).Height = 40
+        Next
     End Sub
     '-------------------------------------------------------------------------
     Private Sub grdOrderDetailSelected_CellClick(ByVal sender As System.Object,
@@ -90,7 +93,10 @@ Public Class frmSelectOrderDetail
     End Sub
 
     Private Sub grdOrderDetailSelected_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdOrderDetailSelected.RowsAdded
-        grdOrderDetailSelected.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdOrderDetailSelected.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub btnAdd_Click(sender As System.Object, e As System.EventArgs) Handles btnAdd.Click
