@@ -227,7 +227,10 @@ Public Class frmPayment
         End If
     End Sub
     Private Sub grdGiftCard_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdGiftCard.RowsAdded
-        grdGiftCard.Rows(e.RowIndex).Height = 32
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdGiftCard.Rows(i).Height = 32
+        Next
     End Sub
     Private Sub UcCashConsole1__Cash_Click(ByVal dAmount As Decimal) Handles UcCashConsole1._Cash_Click
         ' The console sends negative amounts to take cash back off. A step that would take the
