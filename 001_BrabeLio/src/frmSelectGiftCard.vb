@@ -24,7 +24,10 @@ Public Class frmSelectGiftCard
     End Sub
     Private Sub grdGiftCard_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdGiftCard.RowsAdded
         ' Each bound row gets a fixed height of 32 pixels as it is added.
-        Me.grdGiftCard.Rows(e.RowIndex).Height = 32
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            Me.grdGiftCard.Rows(i).Height = 32
+        Next
     End Sub
 
     Private Sub btnReturnSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReturnSelected.Click
