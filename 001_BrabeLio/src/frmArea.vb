@@ -99,7 +99,10 @@ Public Class frmArea
     End Sub
 
     Private Sub grdArea_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdArea.RowsAdded
-        grdArea.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdArea.Rows(i).Height = 40
+        Next
     End Sub
 
 #End Region
