@@ -348,7 +348,10 @@ Public Class frmBundle
 
     Private Sub grdFood_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdFood.RowsAdded
 
-        grdFood.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdFood.Rows(i).Height = 40
+        Next
 
     End Sub
 
