@@ -56,7 +56,10 @@ Public Class frmBundleDetail
     End Sub
 
     Private Sub grd_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdFood.RowsAdded, grdRange.RowsAdded
-        CType(sender, DataGridView).Rows(e.RowIndex).Height = 36
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            CType(sender, DataGridView).Rows(i).Height = 36
+        Next
     End Sub
 
     ''' <summary>
