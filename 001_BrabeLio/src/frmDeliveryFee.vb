@@ -68,7 +68,10 @@ Public Class frmDeliveryFee
     End Sub
 
     Private Sub grdDeliveryFee_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdDeliveryFee.RowsAdded
-        grdDeliveryFee.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdDeliveryFee.Rows(i).Height = 40
+        Next
     End Sub
 
 #End Region
