@@ -59,7 +59,10 @@ Public Class frmMaterial
 
     Private Sub grdMaterial_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdMaterial.RowsAdded
         ' Taller rows to match the 12-point cell font.
-        Me.grdMaterial.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            Me.grdMaterial.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub lstMetric_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstMetric.SelectedIndexChanged
