@@ -39,7 +39,10 @@ Public Class frmMetric
         End If
     End Sub
     Private Sub grdMetric_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdMetric.RowsAdded
-        grdMetric.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdMetric.Rows(i).Height = 40
+        Next
     End Sub
 
 
