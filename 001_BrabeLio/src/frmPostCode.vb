@@ -99,7 +99,10 @@ Public Class frmPostCode
     End Sub
 
     Private Sub grdPostCode_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdPostCode.RowsAdded
-        grdPostCode.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdPostCode.Rows(i).Height = 40
+        Next
     End Sub
 
 #End Region
