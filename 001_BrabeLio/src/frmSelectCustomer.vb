@@ -38,7 +38,10 @@ Public Class frmSelectCustomer
     End Sub
 
     Private Sub grdCustomer_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdCustomer.RowsAdded
-        grdCustomer.Rows(e.RowIndex).Height = 38
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdCustomer.Rows(i).Height = 38
+        Next
     End Sub
 
     Private Sub grdCustomer_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdCustomer.CellDoubleClick
