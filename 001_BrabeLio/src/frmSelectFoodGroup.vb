@@ -22,7 +22,10 @@ Public Class frmSelectFoodGroup
     End Sub
 
     Private Sub grdFoodGroup_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdFoodGroup.RowsAdded
-        grdFoodGroup.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdFoodGroup.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub grdFoodGroup_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdFoodGroup.CellDoubleClick
