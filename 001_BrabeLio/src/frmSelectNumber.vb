@@ -54,7 +54,10 @@ Public Class frmSelectNumber
     End Sub
 
     Private Sub grdFood_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdFood.RowsAdded
-        Me.grdFood.Rows(e.RowIndex).Height = 38
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            Me.grdFood.Rows(i).Height = 38
+        Next
     End Sub
 
     ''' <summary>
