@@ -98,7 +98,10 @@ Public Class frmStreet
     End Sub
 
     Private Sub grdStreet_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdStreet.RowsAdded
-        grdStreet.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdStreet.Rows(i).Height = 40
+        Next
     End Sub
 
 #End Region
