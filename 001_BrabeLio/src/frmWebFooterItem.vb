@@ -107,7 +107,10 @@ Public Class frmWebFooterItem
 
     Private Sub grdWebFooterItem_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdWebFooterItem.RowsAdded
         'fix row height
-        grdWebFooterItem.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdWebFooterItem.Rows(i).Height = 40
+        Next
     End Sub
 
 
