@@ -42,7 +42,10 @@ Public Class frmWebOrderSearchCustomer
     End Sub
 
     Private Sub grdCustomer_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdCustomer.RowsAdded
-        grdCustomer.Rows(e.RowIndex).Height = 36
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdCustomer.Rows(i).Height = 36
+        Next
     End Sub
 
     Private Sub btnLinkToCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLinkToCustomer.Click
