@@ -39,7 +39,10 @@ Public Class frmWebVerifyNewArea
     End Sub
 
     Private Sub grdArea_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdArea.RowsAdded
-        grdArea.Rows(e.RowIndex).Height = 36
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdArea.Rows(i).Height = 36
+        Next
     End Sub
 
     ''' <summary>
