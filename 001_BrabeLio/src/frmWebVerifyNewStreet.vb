@@ -40,7 +40,10 @@ Public Class frmWebVerifyNewStreet
     End Sub
 
     Private Sub grdStreet_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdStreet.RowsAdded
-        grdStreet.Rows(e.RowIndex).Height = 36
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdStreet.Rows(i).Height = 36
+        Next
     End Sub
 
     ''' <summary>
