@@ -707,6 +707,34 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
+    ''' Tables: a new area keeps the tables left in it when one was deleted before its first save.
+    ''' </summary>
+    <Fact>
+    Public Sub TableAreas_NewAreaWithADeletedTable_KeepsTheOthers()
+        Using s As New BrabeLioSession()
+            Dim frm As frmSetup = OpenSetup(s)
+            AnswerNested(Of frmTable)(Sub(t)
+                                          t.btnAdd.PerformClick()
+                                          t.txtDescr.Text = "Garden"
+                                          For Each sTable As String In {"G1", "G2"}
+                                              AnswerNested(Of frmTableDetail)(Sub(d)
+                                                                                  d.txtDescr.Text = sTable
+                                                                                  d.btnReturnSelected.PerformClick()
+                                                                              End Sub)
+                                              t.btnAddDetail.PerformClick()
+                                          Next
+                                          SelectRow(t.grdTable, "Descr", "G2")
+                                          t.btnDeleteDetail.PerformClick()
+                                          t.btnSave.PerformClick()
+                                          t.btnClose.PerformClick()
+                                      End Sub)
+            Click(frm.btnTable)
+            frm.Close()
+            Assert.Equal("G1/1", s.Scalar("SELECT ISNULL(MIN(t.Descr), '') + '/' + CAST(COUNT(*) AS VARCHAR(5)) FROM tTable t JOIN tTableArea a ON a.ID = t.TableAreaID WHERE a.Descr = 'Garden'"))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Users (the admin's button): a new user with its log-on code gets the admin's catalogue
     ''' layout and the setup right; the same name again is refused.
     ''' </summary>
