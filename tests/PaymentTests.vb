@@ -61,6 +61,66 @@ Public Class PaymentTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Reset after a part paid by card owes the whole total again, and the card takes all of it.
+    ''' </summary>
+    <Fact>
+    Public Sub Payment_CardAfterAReset_TakesTheWholeTotal()
+        Using s As BrabeLioSession = StartShop("PaymentAllowCreditCard", "1")
+            Dim OrderID As Decimal = AddOrder(s, "Gyros", 30D)
+            OpenOrder(s, OrderID)
+
+            Dim dCharge As Decimal = 0
+            s.Answer(Of frmPayment)(Sub(frm)
+                                        frm.UcPaymentConsole1.btnCrediCard.PerformClick()
+                                        frm.txtAmountToCharge.Value = 10D
+                                        frm.btnFinalizeCreditCard.PerformClick()
+                                        frm.UcPaymentConsole1.btnCrediCard.PerformClick()
+                                        frm.btnReset.PerformClick()
+                                        frm.UcPaymentConsole1.btnCrediCard.PerformClick()
+                                        dCharge = frm.txtAmountToCharge.Value
+                                        frm.btnFinalizeCreditCard.PerformClick()
+                                    End Sub)
+            s.Main.btnPayment.PerformClick()
+
+            Assert.Equal(30D, dCharge)
+            Assert.Equal("1|30.00|0.00|1", MoneyMoveDetails(s, OrderID))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Reset after a gift card paid part gives the card its balance back for this payment.
+    ''' </summary>
+    <Fact>
+    Public Sub Payment_GiftCardAfterAReset_HasItsBalanceBack()
+        Using s As BrabeLioSession = StartShop("PaymentAllowGiftCard", "1")
+            s.Execute("INSERT INTO tGiftCard (sNo, IsValid, dtDateIssued) VALUES ('GC1001', 1, @p0)", Today)
+            s.Execute("INSERT INTO tGiftCardDetail (GiftCardID, dOriginalAmount, dCurrentAmount, dtDateIssued) SELECT MAX(ID), 10, 10, @p0 FROM tGiftCard", Today)
+            Dim OrderID As Decimal = AddOrder(s, "Pita", 12.5D)
+            OpenOrder(s, OrderID)
+
+            Dim dCharge As Decimal = 0
+            s.Answer(Of frmPayment)(Sub(frm)
+                                        frm.UcPaymentConsole1.btnGiftCard.PerformClick()
+                                        frm.txtGiftCardNo.Text = "GC1001"
+                                        frm.btnApproveGiftCard.PerformClick()
+                                        frm.btnReset.PerformClick()
+                                        frm.UcPaymentConsole1.btnGiftCard.PerformClick()
+                                        frm.txtGiftCardNo.Text = "GC1001"
+                                        dCharge = frm.txtAmountToChargeGiftCard.Value
+                                        frm.btnApproveGiftCard.PerformClick()
+                                        frm.UcPaymentConsole1.btnCash.PerformClick()
+                                        frm.txtCash.Value = 2.5D
+                                        frm.btnFinilizeCash.PerformClick()
+                                    End Sub)
+            s.Main.btnPayment.PerformClick()
+
+            Assert.Equal(10D, dCharge)
+            Assert.Equal("4|10.00|0.00|1" & vbLf & "0|2.50|0.00|1", MoneyMoveDetails(s, OrderID))
+            Assert.Equal(0D, CDec(s.Scalar("SELECT dCurrentAmount FROM tGiftCardDetail")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Payment_GiftCard_DrawsTheCardDown()
         Using s As BrabeLioSession = StartShop("PaymentAllowGiftCard", "1")
