@@ -369,6 +369,26 @@ Public Class CustomerTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A past line with two variations is put into the current order once.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderHistory_ReorderCopiesALineWithTwoVariationsOnce()
+        Using s As BrabeLioSession = StartShop()
+            Dim dContact As Decimal = AddCustomer(s, "John", "Smith", "5551234", "High Street", 0D)
+            AddPastOrder(s, dContact)
+            ' The history's query gives the line one row per variation row.
+            s.Execute("INSERT INTO tOLVariation (OrderLineID, FoodVariationID) SELECT OrderLineID, FoodVariationID FROM tOLVariation")
+            NewOrder(s, "Take Away")
+            Dim uc As ucCustomerOrder = s.Main.ucCustomerOrderControl
+            TypeIn(uc.txtsPhone, "5551234")
+            Pick(s, uc.lstsPhone, "5551234  John Smith")
+
+            Reorder(s)
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tOrderLine WHERE iType = 0 AND OrderID = (SELECT MAX(ID) FROM tOrder)")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CustomerDetails_PointsBecomeAGiftCard()
         Using s As BrabeLioSession = StartShop("GiftCardOnePointWorth", "2")
