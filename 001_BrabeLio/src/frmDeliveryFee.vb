@@ -153,6 +153,7 @@ Public Class frmDeliveryFee
                             End If
                         End If
                     Catch ex As Exception
+                        g_ErrorMessage("deleting Delivery Fee", ex.Message, "Attention", False)
                     End Try
                 End If
             End If
