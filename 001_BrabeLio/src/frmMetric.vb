@@ -122,7 +122,7 @@ Public Class frmMetric
                             End If
                         End If
                     Catch ex As Exception
-
+                        g_ErrorMessage("deleting Metric", ex.Message, "Attention", False)
                     End Try
                 End If
             End If
