@@ -166,6 +166,7 @@ Public Class frmVariation
                         End If
 
                     Catch ex As Exception
+                        g_ErrorMessage("deleting Variation", ex.Message, "Attention", False)
                     End Try
                 End If
             End If
