@@ -320,7 +320,7 @@ Public Class frmWebFooterItem
                         End If
 
                     Catch ex As Exception
-
+                        g_ErrorMessage("deleting Item", ex.Message, "Attention", False)
                     End Try
                 End If
             End If
