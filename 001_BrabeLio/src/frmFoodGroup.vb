@@ -474,6 +474,7 @@ Public Class frmFoodGroup
                 End If
             End If
         Catch ex As Exception
+            g_ErrorMessage("deleting Group", ex.Message, "Attention", False)
         End Try
     End Sub
 
