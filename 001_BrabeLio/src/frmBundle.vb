@@ -418,6 +418,7 @@ Public Class frmBundle
                 End If
 
             Catch ex As Exception
+                g_ErrorMessage("deleting image", ex.Message, "Attention", False)
             End Try
 
         End If
