@@ -382,6 +382,8 @@ Public Class frmBundle
 
                 End If
             End If
+            ' Cancelled or without an image the dialog was never released; a second Dispose does nothing.
+            fp.Dispose()
 
         Catch ex As Exception
             g_ErrorMessage("saving image", ex.Message, "Attention", False)
@@ -570,6 +572,8 @@ Public Class frmBundle
             End If
 
         Catch ex As Exception
+            ' A failed load left the combo half filled with no word.
+            g_ErrorMessage("loading lists", ex.Message, "Attention", False)
         End Try
 
     End Sub
@@ -839,6 +843,13 @@ Public Class frmBundle
 
 
         Catch ex As Exception
+            ' A failed load kept the previous picture and its ID on screen with no word.
+            If pbFoodPicture.Image IsNot Nothing Then
+                pbFoodPicture.Image.Dispose()
+                pbFoodPicture.Image = Nothing
+            End If
+            m_FoodPictureID = 0
+            g_ErrorMessage("loading image", ex.Message, "Attention", False)
         End Try
     End Sub
 
@@ -946,27 +957,30 @@ Public Class frmBundle
             pict.FoodID = decFoodID
             pict.sName = IO.Path.GetFileName(sFileName)
 
-            Dim objFile As New IO.StreamReader(sFileName)
+            ' The reader is closed also when the submit throws, and the buffer holds the file's bytes
+            ' with no extra zero byte at the end.
+            Using objFile As New IO.StreamReader(sFileName)
 
-            Dim bBuffer() As Byte = New Byte(objFile.BaseStream.Length) {}
+                Dim bBuffer() As Byte = New Byte(CInt(objFile.BaseStream.Length) - 1) {}
 
-            objFile.BaseStream.Seek(0, IO.SeekOrigin.Begin)
-            Dim iBytesRead As Integer = objFile.BaseStream.Read(bBuffer, 0, objFile.BaseStream.Length)
+                objFile.BaseStream.Seek(0, IO.SeekOrigin.Begin)
+                Dim iBytesRead As Integer = objFile.BaseStream.Read(bBuffer, 0, objFile.BaseStream.Length)
 
-            pict.sData = bBuffer
+                pict.sData = bBuffer
 
-            dc.tFoodPictures.InsertOnSubmit(pict)
+                dc.tFoodPictures.InsertOnSubmit(pict)
 
-            Dim dtFood = (From t In dc.tFoods Where t.ID = _FoodID).FirstOrDefault
+                Dim dtFood = (From t In dc.tFoods Where t.ID = _FoodID).FirstOrDefault
 
-            If dtFood IsNot Nothing Then
-                dtFood.IsDirty = True
-            End If
+                If dtFood IsNot Nothing Then
+                    dtFood.IsDirty = True
+                End If
 
-            dc.SubmitChanges()
+                dc.SubmitChanges()
 
-            objFile.Close()
-            objFile.Dispose()
+                objFile.Close()
+                objFile.Dispose()
+            End Using
 
             GC.Collect()
             ' The picked file is removed once its bytes are stored.
