@@ -448,6 +448,31 @@ Public Class CatalogueTests
     End Sub
 
     ''' <summary>
+    ''' A picture is stored as its file holds it: the JPEG's end marker FF D9 is its last bytes,
+    ''' with no zero byte after it.
+    ''' </summary>
+    <Fact>
+    Public Sub Food_PictureStoredWithoutAnExtraByte()
+        Using s As New BrabeLioSession, dlg As New CommonDialogAnswers
+            AddGroup(s, "Pizzas", "Margherita")
+            Dim ID As Decimal = FoodID(s, "Margherita")
+            dlg.FileName = Path.Combine(Path.GetTempPath(), "catalogue_pizza_bytes.jpg")
+            Using bmp As New Bitmap(300, 200)
+                bmp.Save(dlg.FileName, Imaging.ImageFormat.Jpeg)
+            End Using
+            Using frm As frmFood = Open(New frmFood(ID, 0, Nothing))
+                Answer(Of frmFoodPicture)(Sub(f)
+                                              f.btnFileOpen.PerformClick()
+                                              f.btnReturnSelected.PerformClick()
+                                          End Sub)
+                frm.btnPicture.PerformClick()
+            End Using
+            Dim aData As Byte() = CType(s.Scalar("SELECT sData FROM tFoodPicture WHERE FoodID = @p0", ID), Byte())
+            Assert.Equal(New Byte() {&HFF, &HD9}, aData.Skip(aData.Length - 2).ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' frmFood's Discount tab (frmFoodDiscount): a discount per order type; a type that already
     ''' has one is not offered again; no type chosen is refused; delete removes it.
     ''' </summary>
@@ -564,6 +589,45 @@ Public Class CatalogueTests
                 Assert.False(item._IsAvailable)
                 Assert.True(item._IsDishOfDay)
                 Assert.True(item._bDirty)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Quantities, Availability tab: after the control is widened, each dish button still sits one
+    ''' distance right of its food.
+    ''' </summary>
+    <Fact>
+    Public Sub TodaysAvailability_DishButtonsFollowAWiderList()
+        Using s As New BrabeLioSession
+            Dim GroupID As Decimal = AddGroup(s, "Pizzas", "Margherita")
+            s.Execute("UPDATE tFoodGroup SET IsForWeb = 1 WHERE ID = @p0", GroupID)
+            Using frm As frmFoodAvailable = Open(New frmFoodAvailable())
+                frm.TabControl1.SelectedIndex = 1
+                frm.cmbFoodGroup.SelectedItem = "Pizzas"
+                frm.Width += 100
+                Application.DoEvents()
+                Dim item As ucItemFoodAvailability = frm.UcFoodAvailability1._Children.Single()
+                Assert.Equal(item.Right + frm.UcFoodAvailability1._ControlDistance, item._btnIsDishOfDay.Left)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Quantities opens again after the group last chosen left the web (the combo then has fewer
+    ''' groups), on the Availability tab as with no quantity items.
+    ''' </summary>
+    <Fact>
+    Public Sub TodaysAvailability_OpensAfterTheLastGroupLeftTheWeb()
+        Using s As New BrabeLioSession
+            Dim GroupID As Decimal = AddGroup(s, "Pizzas", "Margherita")
+            s.Execute("UPDATE tFoodGroup SET IsForWeb = 1 WHERE ID = @p0", GroupID)
+            Using frm As frmFoodAvailable = Open(New frmFoodAvailable())
+                frm.cmbFoodGroup.SelectedItem = "Pizzas"
+            End Using
+            s.Execute("UPDATE tFoodGroup SET IsForWeb = 0 WHERE ID = @p0", GroupID)
+            Using frm As frmFoodAvailable = Open(New frmFoodAvailable())
+                Assert.Equal(1, frm.TabControl1.SelectedIndex)
             End Using
         End Using
     End Sub
