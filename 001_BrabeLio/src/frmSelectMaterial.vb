@@ -81,8 +81,9 @@ Public Class frmSelectMaterial
         End If
     End Sub
     Private Sub UcMaterialList1__Item_Click(ucItem As ucItemMaterial) Handles UcMaterialList1._Item_Click
-        ' Only single-select swap mode closes on a click.
-        If _SelectOnlyOne AndAlso Me._SwapMaterial Then
+        ' Single-select mode closes on a click, with or without swap, as its return button is
+        ' hidden.
+        If _SelectOnlyOne Then
             _SelectedItemMaterial = ucItem
             _OK = True
             Me.Close()
