@@ -65,11 +65,11 @@ Public Class frmSelectPriceExtra
         If (g_OnTextBoxesPopKeyboard) Then
             Try
                 m_Keyboard = Process.Start("C:\Program Files\Common Files\microsoft shared\ink\tabtip.exe")
-                ' Load blocks here until a TABTIP process shows up. Any error is swallowed, so the
-                ' form still opens without the keyboard.
+                ' Load blocks here until a TABTIP process shows up or the started one has exited.
+                ' Any error is swallowed, so the form still opens without the keyboard.
                 m_Keyboard.WaitForInputIdle()
                 Dim bFound As Boolean = False
-                Do Until bFound
+                Do Until bFound OrElse m_Keyboard.HasExited
                     Dim aProcesses() As Process = Process.GetProcesses
                     For Each p As Process In aProcesses
                         If UCase(p.ProcessName).IndexOf("TABTIP") >= 0 Then
