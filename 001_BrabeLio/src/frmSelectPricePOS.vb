@@ -101,8 +101,7 @@ Public Class frmSelectPricePOS
                 Dim bFound As Boolean = False
 
                 ' This polls every 100 ms until a process whose name contains TABTIP is running or the
-                ' started one has exited; waiting for its exit instead kept the form from opening while
-                ' the keyboard ran.
+                ' started one has exited.
                 While Not bFound AndAlso Not m_Keyboard.HasExited
                     For Each proc As Process In Process.GetProcesses
                         If UCase(proc.ProcessName).IndexOf("TABTIP") >= 0 Then
