@@ -212,7 +212,7 @@ Public Class frmToppingVariationWiz3
                                     & " left join tToppingVariation on tToppingVariation.ToppingID = tTopping.ID and tToppingVariation.VariationID = q1.VariationID    " _
                                     & "                                                           " _
                                     & "                                                           " _
-                                    & "            where tTopping.FoodID in (  " & _sFoodID_List & ")             " _
+                                    & "            where tTopping.FoodID in (  " & If(_sFoodID_List.Length > 0, _sFoodID_List, "NULL") & ")             " _
                                     & "                    and tTopping.IsDeleted = 0                          " _
                                     & "                    and tToppingVariation.ID is null    " _
                                     & "                    AND q1.VariationID = " & _VariationItem._ID.ToString() & "  " _
@@ -240,7 +240,8 @@ Public Class frmToppingVariationWiz3
                                     & "            "
 
         ' _sFoodID_List is placed inside IN ( ) exactly as given, so it must be a comma-separated
-        ' list of numeric IDs.
+        ' list of numeric IDs. An empty list (All Foods over no food) becomes NULL, which matches
+        ' none, as an empty IN ( ) is not valid SQL.
         _Data._AddTable(sSQL, "tTopping", "ID")
 
         PrepareDataset(_Data._DataSet)
