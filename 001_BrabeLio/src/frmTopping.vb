@@ -201,6 +201,8 @@ Public Class frmTopping
                             m_bInitControls = False
                             EnableControlsForEditMode(True)
                         End If
+                        ' A dialog opens on each row picked, so each one is disposed here.
+                        frmPrice.Dispose()
 
                     Catch ex As Exception
                     End Try
