@@ -737,6 +737,29 @@ Public Class CatalogueTests
     End Sub
 
     ''' <summary>
+    ''' frmFoodVariation over a food with no price row: Add, Cancel, then Delete with nothing to
+    ''' delete leave the form working.
+    ''' </summary>
+    <Fact>
+    Public Sub FoodVariation_DeleteWithNoRow_DoesNothing()
+        Using s As New BrabeLioSession
+            AddGroup(s, "Pizzas", "Margherita")
+            Dim ID As Decimal = FoodID(s, "Margherita")
+            s.Execute("DELETE FROM tFoodVariation WHERE FoodID = @p0", ID)
+
+            Using frm As frmFood = Open(New frmFood(ID, 0, Nothing))
+                Answer(Of frmFoodVariation)(Sub(f)
+                                                 For Each btn As Button In {f.btnAdd, f.btnCancel, f.btnDelete, f.btnClose}
+                                                     btn.PerformClick()
+                                                 Next
+                                             End Sub)
+                Press(frm.btnEditVariation)
+            End Using
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM tFoodVariation WHERE FoodID = @p0", ID)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' frmFoodGroup's Add Bundle Item: a new bundle food opens in frmBundle (name and price saved);
     ''' Add Food Range opens frmBundleDetail, where a group's food variation joins the range once
     ''' (adding it again changes nothing).
