@@ -101,6 +101,31 @@ Public Class OrderTests
     End Sub
 
     ''' <summary>
+    ''' A variation taken out of a bundle part is not offered when that part's food is picked.
+    ''' </summary>
+    <Fact>
+    Public Sub AddBundle_VariationTakenOutOfThePart_IsNotOffered()
+        Using s As BrabeLioSession = StartShop()
+            Dim dPart As Decimal = CDec(s.Scalar("SELECT d.FoodBundleID FROM tFoodBundleDetail d JOIN tFoodVariation v ON v.ID = d.FoodVariationID WHERE v.Descr = 'Large'"))
+            Dim dMedium As Decimal = CDec(s.Scalar("INSERT INTO tVariation (Descr) VALUES ('Medium'); SELECT SCOPE_IDENTITY()"))
+            s.Execute("INSERT INTO tFoodVariation (Descr, FoodID, VariationID, dPrice, iPiece) SELECT 'Medium', FoodID, @p0, 10, 1 FROM tFoodVariation WHERE Descr = 'Small'", dMedium)
+            s.Execute("INSERT INTO tFoodBundleDetail (FoodBundleID, FoodVariationID, IsDeleted) SELECT @p0, ID, CASE WHEN Descr = 'Medium' THEN 1 ELSE 0 END FROM tFoodVariation WHERE Descr IN ('Small', 'Medium')", dPart)
+            Dim bOffered As Boolean = True
+            NewOrder(s, "Take Away")
+            s.Answer(Of frmSelectFood)(Sub(frm) PickFirstRow(frm))
+            s.Answer(Of frmSelectVariation)(Sub(frm)
+                                                bOffered = FindText(frm, "Medium (10.00)") IsNot Nothing
+                                                ClickText(frm, "Large (12.00)")
+                                            End Sub)
+            s.Answer(Of frmSelectFood)(Sub(frm) PickFirstRow(frm))
+            Food(s, "Menu").PerformClick()
+
+            Assert.False(bOffered)
+            Assert.Equal("13.00|2.17|Large|0" & vbLf & "0.00|0.00|Can|0", Lines(s))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A pizza and a drink added one by one make up the menu: the bundle deal is found on adding
     ''' and the two lines cost the menu price.
     ''' </summary>
