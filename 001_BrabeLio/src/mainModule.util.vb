@@ -29,6 +29,8 @@ Partial Public Module mainModule
         End If
     End Sub
 
+    Private g_bLogRetryActive As Boolean = False
+
     ''' <summary>
     ''' Echoes each message to the main window when one is set, and appends it to a file only in
     ''' modem log mode.
@@ -66,16 +68,23 @@ Partial Public Module mainModule
             End If
 
         Catch exx As Exception
-            Try
-                ' Clearing the name makes the retry create a fresh timestamped file.
-                g_sLogFileName = ""
-                g_LogFile = Nothing
-                Call g_LogErrorToFile("----------------------------LOG CRASH-----------" & exx.ToString)
-                Call g_LogErrorToFile("----------------------------LOG CRASH-----------")
-                Call g_LogErrorToFile(sError)
-            Catch ex As Exception
+            ' One retry only: when the log cannot be written at all, a retry that retried again
+            ' would recurse until the stack overflows.
+            If Not g_bLogRetryActive Then
+                Try
+                    g_bLogRetryActive = True
+                    ' Clearing the name makes the retry create a fresh timestamped file.
+                    g_sLogFileName = ""
+                    g_LogFile = Nothing
+                    Call g_LogErrorToFile("----------------------------LOG CRASH-----------" & exx.ToString)
+                    Call g_LogErrorToFile("----------------------------LOG CRASH-----------")
+                    Call g_LogErrorToFile(sError)
+                Catch ex As Exception
 
-            End Try
+                Finally
+                    g_bLogRetryActive = False
+                End Try
+            End If
         End Try
     End Sub
 
