@@ -109,13 +109,14 @@ Public Class frmWebFooterImage
                 ReDim binaryData(CInt(stream.BaseStream.Length) - 1)
                 stream.BaseStream.Seek(0, IO.SeekOrigin.Begin)
                 Bytes = stream.BaseStream.Read(binaryData, 0, CInt(stream.BaseStream.Length))
+                ' Closed once read, so a failed save below does not leave the file open.
+                stream.Close()
+                stream.Dispose()
             End If
             If oitem IsNot Nothing Then oitem.sData = binaryData
             _sData = binaryData
             dcDataContext.SubmitChanges()
             If sFileName.Length > 0 AndAlso Not stream Is Nothing Then
-                stream.Close()
-                stream.Dispose()
                 GC.Collect()
             End If
             bRetVal = True
