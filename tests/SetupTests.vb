@@ -848,6 +848,66 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
+    ''' Wizard Customer Duplication: a search that finds no duplicates ends, so Next and New
+    ''' Duplicate can be pressed again.
+    ''' </summary>
+    <Fact>
+    Public Sub DuplicateCustomers_NoneFound_TheWizardGoesOn()
+        Using s As New BrabeLioSession()
+            s.Execute("INSERT INTO tCustomer (Descr, sEmail) VALUES ('Nick', ''), ('Anna', '')")
+            Dim frm As frmSetup = OpenSetup(s)
+            Dim bDone As Boolean = False
+            AnswerNested(Of frmDuplicateCustWiz1)(Sub(w)
+                                                      w.btnStart.PerformClick()
+                                                      WaitFor(Function() w.btnNext.Enabled)
+                                                      bDone = w.btnNext.Enabled AndAlso w.btnNewDuplicate.Enabled AndAlso w.gridDuplicates.Rows.Count = 0
+                                                      w.Close()
+                                                  End Sub)
+            Click(frm.btnDuplicateCustomers)
+            frm.Close()
+            Assert.True(bDone)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Wizard Customer Duplication: Back from the second step gives the customers back with their
+    ''' addresses, so the same group picked again still merges them.
+    ''' </summary>
+    <Fact>
+    Public Sub DuplicateCustomers_BackThenMergeAgain_MovesTheAddress()
+        Using s As New BrabeLioSession()
+            Dim KeepID As Decimal = CDec(s.Scalar("INSERT INTO tCustomer (Descr, sEmail) VALUES ('Nick', ''); SELECT SCOPE_IDENTITY()"))
+            Dim DropID As Decimal = CDec(s.Scalar("INSERT INTO tCustomer (Descr, sEmail) VALUES ('Nikos', ''); SELECT SCOPE_IDENTITY()"))
+            s.Execute("INSERT INTO tCustomerContact (CustomerID, sName, sPhone, IsDefault) VALUES (@p0, 'Nick', '2101234567', 1)", KeepID)
+            Dim ContactID As Decimal = CDec(s.Scalar("INSERT INTO tCustomerContact (CustomerID, sName, sPhone, IsDefault) VALUES (@p0, 'Nikos', '2101234567', 1); SELECT SCOPE_IDENTITY()", DropID))
+            Dim frm As frmSetup = OpenSetup(s)
+            Dim PickGroup As Action(Of frmDuplicateCustWiz1) =
+                Sub(w)
+                    w.btnStart.PerformClick()
+                    WaitFor(Function() w.btnNext.Enabled AndAlso w.gridDuplicates.Rows.Count > 0)
+                    SelectRow(w.gridDuplicates, "CustomerID", KeepID)
+                    w.btnNext.PerformClick()
+                End Sub
+            AnswerNested(Of frmDuplicateCustWiz1)(PickGroup)
+            AnswerNested(Of frmDuplicateCustWiz2)(Sub(w)
+                                                      ' The second round is answered once this step has closed.
+                                                      AnswerNested(Of frmDuplicateCustWiz1)(PickGroup)
+                                                      AnswerNested(Of frmDuplicateCustWiz2)(Sub(w2) w2.btnNext.PerformClick())
+                                                      w.btnBack.PerformClick()
+                                                  End Sub)
+            AnswerNested(Of frmDuplicateCustWiz3)(Sub(w)
+                                                      SelectRow(w.gridDuplicates, "ID", KeepID)
+                                                      w.btnNext.PerformClick()
+                                                  End Sub)
+            AnswerNested(Of frmDuplicateCustWiz4)(Sub(w) w.btnFinish.PerformClick())
+            Click(frm.btnDuplicateCustomers)
+            frm.Close()
+            Assert.True(CBool(s.Scalar("SELECT isdeleted FROM tCustomer WHERE ID = @p0", DropID)))
+            Assert.Equal(KeepID, CDec(s.Scalar("SELECT CustomerID FROM tCustomerContact WHERE ID = @p0", ContactID)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The day close's hidden FTP settings: a press on the backup path held over 5 s asks the admin
     ''' password and opens them; a press let go sooner opens nothing.
     ''' </summary>
