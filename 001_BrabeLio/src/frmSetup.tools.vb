@@ -681,9 +681,13 @@ Partial Public Class frmSetup
             Else
                 Try
                     Dim sqlCommand As New SqlCommand
-                    ' The connection is made to master. The database to back up is named by
-                    ' parameter, taken from InitialCatalog of the original connection string.
-                    sqlConnection.ConnectionString = g_strConnectionString.Replace(sqlConnection.Database, "master")
+                    ' The connection is made to master, set as the initial catalog, since replacing the
+                    ' database name in the text would also change it in the server or user name. The
+                    ' database to back up is named by parameter, taken from InitialCatalog of the
+                    ' original connection string.
+                    Dim oMasterString As New SqlClient.SqlConnectionStringBuilder(g_strConnectionString)
+                    oMasterString.InitialCatalog = "master"
+                    sqlConnection.ConnectionString = oMasterString.ConnectionString
                     sqlCommand.Connection = sqlConnection
                     sqlCommand.CommandType = System.Data.CommandType.Text
                     ' T-SQL BACKUP accepts variables for both the database name and the disk
@@ -701,6 +705,9 @@ Partial Public Class frmSetup
                     ' The command text here is rebuilt for the error message only; the executed
                     ' command uses parameters.
                     g_ErrorMessage("backing up --> BACKUP DATABASE " & oSQLString.InitialCatalog & " TO DISK = '" & sBackupPath & "\" & sFilename & ".bak' <--", ex.Message, "Attention", False)
+                Finally
+                    ' The connection is closed whether the backup succeeds or fails.
+                    sqlConnection.Dispose()
                 End Try
             End If
         End If
