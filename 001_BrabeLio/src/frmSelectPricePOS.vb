@@ -252,6 +252,7 @@ Public Class frmSelectPricePOS
     Private Sub btn_BackSpace_Click(sender As System.Object, e As System.EventArgs) Handles btn_BackSpace.Click
 
         Dim iSelStart As Integer = txtdPrice._SelectionStart
+        Dim iSelLength As Integer = txtdPrice._SelectionLength
 
         ' With a selection, only the selected text is removed; with none, the character before the
         ' caret is removed.
@@ -276,7 +277,10 @@ Public Class frmSelectPricePOS
             End If
         End If
 
-        If iSelStart > 0 Then
+        If iSelLength > 0 Then
+            ' After a selection is removed, the caret stays where the selection began.
+            txtdPrice._SelectionStart = iSelStart
+        ElseIf iSelStart > 0 Then
             ' The caret moves one place left but never below zero.
             txtdPrice._SelectionStart = iSelStart - 1
         Else
