@@ -142,6 +142,44 @@ Public Class DayCloseTests
     End Sub
 
     ''' <summary>
+    ''' A bundle of two priced lines counts each line once in the statistics: 24.00 in all.
+    ''' </summary>
+    <Fact>
+    Public Sub Statistics_BundleOfTwoPricedLines_CountsEachLineOnce()
+        Using s As BrabeLioSession = PaymentTests.StartShop()
+            Dim OrderID As Decimal = PaymentTests.AddPaidOrder(s, "Souvlaki", 12D)
+            s.Execute("UPDATE tOrderLine SET BundleNo = 1, IsMultiQty = 0 WHERE OrderID = @p0", OrderID)
+            s.Execute("INSERT INTO tOrderLine (OrderID, FoodID, dPiece, dPrice, dVAT, dTotal, dItemPrice, iOrder, sNote, BundleNo, IsMultiQty) SELECT OrderID, FoodID, 1, 12, 0, 12, 12, 2, '', 1, 0 FROM tOrderLine WHERE OrderID = @p0", OrderID)
+            s.Execute("INSERT INTO tOLFoodLine (OrderLineID, bInclude, dPrice) SELECT ID, 1, 6 FROM tOrderLine WHERE OrderID = @p0", OrderID)
+            Dim dtStart As Date = Now
+            Using frm As New frmDayClose
+                frm.Show()
+                frm.btnPrintStat.PerformClick()
+                frm.btnClose.PerformClick()
+            End Using
+            Assert.Matches("Tax Tota\S* +24\.00 +0\.00 +24\.00", PaymentTests.Printed(dtStart, "Pickup Items", 1).Single())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The POS report by order type ends with the day's payments by kind: the 12.00 in cash of an
+    ''' order without a receipt shows under iCANCEL TOTAL.
+    ''' </summary>
+    <Fact>
+    Public Sub ByOrderType_InPosMode_EndsWithTheDaysPaymentsByKind()
+        Using s As BrabeLioSession = PaymentTests.StartShop()
+            PaymentTests.AddPaidOrder(s, "Moussaka", 12D)
+            Dim dtStart As Date = Now
+            Using frm As New frmDayClose
+                frm.Show()
+                frm.btnByOrderType.PerformClick()
+                frm.btnClose.PerformClick()
+            End Using
+            Assert.Matches("iCANCEL TOTAL\s+Cash = 12\.00", PaymentTests.Printed(dtStart, "ORDER LIST", 1).Single())
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Empties the backup folder on the FTP stand-in.
     ''' </summary>
     Private Shared Sub ClearFtpFolder()
