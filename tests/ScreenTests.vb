@@ -150,6 +150,30 @@ Public Class ScreenTests
     End Sub
 
     ''' <summary>
+    ''' Backspace over a selected digit leaves the caret where the selection began: in 123 with the 2
+    ''' selected, Backspace then 9 give 193.
+    ''' </summary>
+    <Fact>
+    Public Sub Keypad_BackspaceOverASelection_KeepsTheCaretThere()
+        Using s As New BrabeLioSession()
+            s.Answer(Of frmSelectPricePOS)(Sub(p)
+                                               Dim kb As frmFloatKeyboard = p.OwnedForms.OfType(Of frmFloatKeyboard)().Single()
+                                               kb.txtdPrice.Text = "123"
+                                               kb.txtdPrice._SelectionStart = 1
+                                               kb.txtdPrice._SelectionLength = 1
+                                               kb.btn_BackSpace.PerformClick()
+                                               kb.btn_9.PerformClick()
+                                               p.btnReturnSelected.PerformClick()
+                                           End Sub)
+            Using frm As New frmSelectPricePOS("Select Value")
+                frm._Digits = 0
+                frm.ShowDialog()
+                Assert.Equal(193D, frm._Price)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' SQL Select's close leaves Setup usable.
     ''' </summary>
     <Fact>
