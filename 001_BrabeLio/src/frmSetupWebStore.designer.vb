@@ -236,6 +236,7 @@ Partial Class frmSetupWebStore
         Me.txtWebStore_FTPPassword.Location = New System.Drawing.Point(192, 88)
         Me.txtWebStore_FTPPassword.MaxLength = 200
         Me.txtWebStore_FTPPassword.Name = "txtWebStore_FTPPassword"
+        Me.txtWebStore_FTPPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtWebStore_FTPPassword.Size = New System.Drawing.Size(324, 26)
         Me.txtWebStore_FTPPassword.TabIndex = 5
         '
