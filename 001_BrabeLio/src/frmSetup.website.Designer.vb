@@ -305,6 +305,7 @@ Partial Class frmSetup
         Me.txtWebSMTPPassword.Location = New System.Drawing.Point(156, 90)
         Me.txtWebSMTPPassword.MaxLength = 200
         Me.txtWebSMTPPassword.Name = "txtWebSMTPPassword"
+        Me.txtWebSMTPPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtWebSMTPPassword.Size = New System.Drawing.Size(259, 26)
         Me.txtWebSMTPPassword.TabIndex = 5
         '
