@@ -170,9 +170,10 @@ Partial Public Class ucCustomerOrder
         With txtFullName
             ' When the caret sits right after a trailing space, the typed character is inserted
             ' here in upper case and the default insertion is suppressed, so each new word starts
-            ' with a capital. Backspace, ChrW(8), goes through unchanged.
+            ' with a capital. Backspace and the other control keys (Enter, Escape) go through
+            ' unchanged, so none of them is added to the name.
             If iPos > 0 AndAlso .Text.Chars(iPos - 1) = " " AndAlso .SelectionStart = iPos Then
-                If e.KeyChar <> ChrW(8) Then
+                If Not Char.IsControl(e.KeyChar) Then
                     e.Handled = True
                     ' A box holding only a space is replaced, so a space followed by "a" becomes
                     ' "A" with no leading space.
