@@ -394,6 +394,30 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
+    ''' With the web shop out of reach Header Image still opens: the error is shown and nothing can
+    ''' be set or removed.
+    ''' </summary>
+    <Fact>
+    Public Sub HeaderImage_ShopUnreachable_OpensWithTheError()
+        Using s As BrabeLioSession = StartWeb()
+            Dim bButtons As Boolean = True
+            s.Answer(Of frmWebHeaderImages)(Sub(frm) frm.BeginInvoke(New Action(Sub()
+                                                                                      bButtons = frm.btnSetNewImage.Enabled OrElse frm.btnRemoveOldImage.Enabled
+                                                                                      frm.btnClose.PerformClick()
+                                                                                  End Sub)))
+            Dim sUrl As String = ShopUrl("http://127.0.0.1:9/km_server.php")
+            Try
+                ClickInSetup(s, Sub(frmS) Press(frmS.btnHeaderImg))
+            Finally
+                ShopUrl(sUrl)
+            End Try
+
+            Assert.False(bButtons)
+            Assert.Single(s.Messages)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A metric translated for the web (Metrics, Translate; materials and variations use the same
     ''' form, frmWebLang) is kept changed and Synch sends it.
     ''' </summary>
@@ -418,6 +442,32 @@ Public Class WebTests
 
             Dim dRow As Decimal = CDec(s.Scalar("SELECT ID FROM tMetricWebLang WHERE MetricID = @p0 AND LangCode = 'de' AND Descr = @p1 AND IsDirty = 0", dMetric, sWord))
             Assert.Equal(sWord, ShopRow("metricweblang", dRow.ToString("0")).@str4)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A translation saved, changed and saved again without picking the language anew stays one
+    ''' row, holding the second text.
+    ''' </summary>
+    <Fact>
+    Public Sub Translation_SavedTwice_StaysOneRow()
+        Using s As BrabeLioSession = StartWeb("WebLanguage1", "de")
+            Dim dMetric As Decimal = CDec(s.Scalar("INSERT INTO tMetric (Descr) VALUES ('Slice'); SELECT SCOPE_IDENTITY()"))
+            s.Answer(Of frmMetric)(Sub(frm) frm.BeginInvoke(New Action(Sub()
+                                                                         s.Answer(Of frmWebLang)(Sub(w)
+                                                                                                     w.txtDescr.Text = "Stueck"
+                                                                                                     w.btnSave.PerformClick()
+                                                                                                     w.txtDescr.Text = "Scheibe"
+                                                                                                     w.btnSave.PerformClick()
+                                                                                                     w.btnClose.PerformClick()
+                                                                                                 End Sub)
+                                                                         frm.btnTranslate.PerformClick()
+                                                                         frm.btnClose.PerformClick()
+                                                                     End Sub)))
+            ClickInSetup(s, Sub(frmS) Press(frmS.btnMetric))
+
+            Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tMetricWebLang WHERE MetricID = @p0", dMetric)))
+            Assert.Equal("Scheibe", CStr(s.Scalar("SELECT Descr FROM tMetricWebLang WHERE MetricID = @p0 AND LangCode = 'de'", dMetric)))
         End Using
     End Sub
 
