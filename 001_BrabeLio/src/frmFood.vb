@@ -355,7 +355,10 @@ Public Class frmFood
 
     Private Sub grdMaterial_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdMaterial.RowsAdded
 
-        grdMaterial.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdMaterial.Rows(i).Height = 40
+        Next
 
     End Sub
 
@@ -374,7 +377,10 @@ Public Class frmFood
     End Sub
 
     Private Sub grdFoodVariation_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdFoodVariation.RowsAdded
-        grdFoodVariation.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdFoodVariation.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub btnEditTopping_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditTopping.Click
@@ -389,7 +395,10 @@ Public Class frmFood
     End Sub
 
     Private Sub grdTopping_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTopping.RowsAdded
-        grdTopping.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdTopping.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub btnPicture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPicture.Click
