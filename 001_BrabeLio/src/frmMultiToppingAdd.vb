@@ -161,7 +161,9 @@ Public Class frmMultiToppingAdd
     End Sub
     Private Sub grdToppingVariation_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdToppingVariation.RowsAdded
         ' Rows are made taller for touch use; other row properties are left as they are.
-        Me.grdToppingVariation.Rows.Item(e.RowIndex).Height = 40
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            Me.grdToppingVariation.Rows.Item(i).Height = 40
+        Next
     End Sub
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
 
