@@ -64,7 +64,10 @@ Public Class frmPersonSupplier
     End Sub
 
     Private Sub grdPersonSupplier_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdPersonSupplier.RowsAdded
-        grdPersonSupplier.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdPersonSupplier.Rows(i).Height = 40
+        Next
     End Sub
 
 
