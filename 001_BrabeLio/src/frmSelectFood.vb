@@ -41,7 +41,10 @@ Public Class frmSelectFood
     End Sub
 
     Private Sub grdBundleDetail_RowsAdded(sender As Object, e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdBundleDetail.RowsAdded
-        grdBundleDetail.Rows(e.RowIndex).Height = 32
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdBundleDetail.Rows(i).Height = 32
+        Next
     End Sub
 
     Private Sub grdBundleDetail_SelectionChanged(sender As Object, e As EventArgs) Handles grdBundleDetail.SelectionChanged
