@@ -20,7 +20,10 @@ Public Class frmSelectPersonSupplier
     End Sub
 
     Private Sub grdPersonSupplier_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdPersonSupplier.RowsAdded
-        grdPersonSupplier.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdPersonSupplier.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub btnReturnSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReturnSelected.Click
