@@ -90,11 +90,17 @@ Public Class frmTaxTable
 
     End Sub
     Private Sub grdTaxTable_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdTaxTable.RowsAdded
-        grdTaxTable.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdTaxTable.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub grdTaxTableDetail_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdTaxTableDetail.RowsAdded
-        grdTaxTableDetail.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdTaxTableDetail.Rows(i).Height = 40
+        Next
 
     End Sub
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
