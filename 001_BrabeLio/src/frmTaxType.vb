@@ -75,7 +75,9 @@ Public Class frmTaxType
     End Sub
     Private Sub grdTaxType_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles grdTaxType.RowsAdded
         ' Every added row, including rows from a rebind, is given a height of 40.
-        grdTaxType.Rows(e.RowIndex).Height = 40
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdTaxType.Rows(i).Height = 40
+        Next
     End Sub
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
