@@ -116,7 +116,9 @@ Public Class frmTopping
 
     Private Sub grdTopping_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdTopping.RowsAdded
         ' Binding re-adds all rows on every reload, so the height is set as each row arrives.
-        grdTopping.Rows(e.RowIndex).Height = 40
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdTopping.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub lstMaterialID_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstMaterialID.SelectedIndexChanged
@@ -220,7 +222,10 @@ Public Class frmTopping
     End Sub
 
     Private Sub grdToppingVariation_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles grdToppingVariation.RowsAdded
-        grdToppingVariation.Rows(e.RowIndex).Height = 40
+        ' Binding adds all its rows in one event, so each added row gets the height.
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            grdToppingVariation.Rows(i).Height = 40
+        Next
     End Sub
 
     Private Sub btnSetVariationValues_Click(sender As Object, e As EventArgs) Handles btnSetVariationValues.Click
