@@ -316,68 +316,68 @@ Partial Public Class frmDayClose
                         ' depend on that.
                         request.Method = System.Net.WebRequestMethods.Ftp.ListDirectory
                         Using response As System.Net.FtpWebResponse = CType(request.GetResponse(), System.Net.FtpWebResponse)
-                        Using responseStream As System.IO.Stream = response.GetResponseStream()
-                        Using reader As System.IO.StreamReader = New System.IO.StreamReader(responseStream)
-                        While Not reader.EndOfStream
-                            Dim actualLine As String = reader.ReadLine()
+                            Using responseStream As System.IO.Stream = response.GetResponseStream()
+                                Using reader As System.IO.StreamReader = New System.IO.StreamReader(responseStream)
+                                    While Not reader.EndOfStream
+                                        Dim actualLine As String = reader.ReadLine()
 
-                            ' "back_day_fl" is 11 characters, so the rest is the day copy's
-                            ' number. Names whose rest doesn't parse are skipped and not counted.
-                            If (actualLine.Length > 11 AndAlso actualLine.IndexOf("back_day_fl") = 0) Then
+                                        ' "back_day_fl" is 11 characters, so the rest is the day copy's
+                                        ' number. Names whose rest doesn't parse are skipped and not counted.
+                                        If (actualLine.Length > 11 AndAlso actualLine.IndexOf("back_day_fl") = 0) Then
 
-                                Dim monthNoActual As Integer = 0
-                                Try
-                                    monthNoActual = Integer.Parse(actualLine.Substring(11))
-                                    intFTPDaysCount = intFTPDaysCount + 1
-                                    ' Tracks the highest day number, to number the next copy, and
-                                    ' the lowest one, as the candidate for deletion.
-                                    If (monthNoActual > intFTPDay) Then
-                                        intFTPDay = monthNoActual
-                                    End If
-                                    If (monthNoActual < intFTPOldestDay) Then
-                                        intFTPOldestDay = monthNoActual
-                                    End If
-                                Catch ex As Exception
+                                            Dim monthNoActual As Integer = 0
+                                            Try
+                                                monthNoActual = Integer.Parse(actualLine.Substring(11))
+                                                intFTPDaysCount = intFTPDaysCount + 1
+                                                ' Tracks the highest day number, to number the next copy, and
+                                                ' the lowest one, as the candidate for deletion.
+                                                If (monthNoActual > intFTPDay) Then
+                                                    intFTPDay = monthNoActual
+                                                End If
+                                                If (monthNoActual < intFTPOldestDay) Then
+                                                    intFTPOldestDay = monthNoActual
+                                                End If
+                                            Catch ex As Exception
 
-                                End Try
-                            End If
+                                            End Try
+                                        End If
 
-                            ' "back_month_fl" is 13 characters, and the rest is a month 1 to 12.
-                            If (actualLine.Length > 12 AndAlso actualLine.IndexOf("back_month_fl") = 0) Then
+                                        ' "back_month_fl" is 13 characters, and the rest is a month 1 to 12.
+                                        If (actualLine.Length > 12 AndAlso actualLine.IndexOf("back_month_fl") = 0) Then
 
-                                Dim monthNoActual As Integer = 0
-                                Try
-                                    monthNoActual = Integer.Parse(actualLine.Substring(13))
-                                    ' A folder for the current month means this month already has
-                                    ' its monthly copy, so a daily copy is taken instead.
-                                    If (monthNoActual = currentMonth) Then
-                                        bBackupDay = True
-                                    End If
+                                            Dim monthNoActual As Integer = 0
+                                            Try
+                                                monthNoActual = Integer.Parse(actualLine.Substring(13))
+                                                ' A folder for the current month means this month already has
+                                                ' its monthly copy, so a daily copy is taken instead.
+                                                If (monthNoActual = currentMonth) Then
+                                                    bBackupDay = True
+                                                End If
 
-                                    Dim monthRealIndex As Integer = sYearSequence.IndexOf("," & monthNoActual.ToString() & ",")
+                                                Dim monthRealIndex As Integer = sYearSequence.IndexOf("," & monthNoActual.ToString() & ",")
 
-                                    ' Keeps the oldest existing month as the deletion candidate
-                                    ' and the newest one found.
-                                    If (monthRealIndex < intFTPOldestMonthPos) Then
-                                        intFTPOldestMonthPos = monthRealIndex
-                                        intFTPOldestMonth = monthNoActual
-                                    End If
+                                                ' Keeps the oldest existing month as the deletion candidate
+                                                ' and the newest one found.
+                                                If (monthRealIndex < intFTPOldestMonthPos) Then
+                                                    intFTPOldestMonthPos = monthRealIndex
+                                                    intFTPOldestMonth = monthNoActual
+                                                End If
 
-                                    If (monthRealIndex > intFTPNewestMonthPos) Then
-                                        intFTPNewestMonthPos = monthRealIndex
-                                        intFTPNewestMonth = monthNoActual
-                                    End If
+                                                If (monthRealIndex > intFTPNewestMonthPos) Then
+                                                    intFTPNewestMonthPos = monthRealIndex
+                                                    intFTPNewestMonth = monthNoActual
+                                                End If
 
-                                    countMonth = countMonth + 1
+                                                countMonth = countMonth + 1
 
-                                Catch ex As Exception
+                                            Catch ex As Exception
 
-                                End Try
+                                            End Try
 
-                            End If
-                        End While
-                        End Using
-                        End Using
+                                        End If
+                                    End While
+                                End Using
+                            End Using
                         End Using
 
 
@@ -579,34 +579,34 @@ Partial Public Class frmDayClose
             ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile
 
             Using fileStream As IO.Stream = IO.File.OpenRead(sh_FileName)
-            Using ftpstream As IO.Stream = ftpRequest.GetRequestStream()
-            sh_LabelIndicatorString = "0 / " & fileStream.Length.ToString()
+                Using ftpstream As IO.Stream = ftpRequest.GetRequestStream()
+                    sh_LabelIndicatorString = "0 / " & fileStream.Length.ToString()
 
-            ' The buffer is 100000 bytes, because a VB array bound of 99999 gives indexes 0 to
-            ' 99999.
-            Dim buff(99999) As Byte
-            Dim contentLen As Integer
+                    ' The buffer is 100000 bytes, because a VB array bound of 99999 gives indexes 0 to
+                    ' 99999.
+                    Dim buff(99999) As Byte
+                    Dim contentLen As Integer
 
-            Do
-                contentLen = fileStream.Read(buff, 0, buff.Length)
-                If (contentLen > 0) Then
-                    ftpstream.Write(buff, 0, contentLen)
-                    ' Progress is shown in thousands of bytes. At position 250000 of 1234567 it
-                    ' reads "250 / 1234".
-                    sh_LabelIndicatorString = Math.Floor(fileStream.Position / 1000).ToString() & " / " & Math.Floor(fileStream.Length / 1000).ToString()
-                End If
+                    Do
+                        contentLen = fileStream.Read(buff, 0, buff.Length)
+                        If (contentLen > 0) Then
+                            ftpstream.Write(buff, 0, contentLen)
+                            ' Progress is shown in thousands of bytes. At position 250000 of 1234567 it
+                            ' reads "250 / 1234".
+                            sh_LabelIndicatorString = Math.Floor(fileStream.Position / 1000).ToString() & " / " & Math.Floor(fileStream.Length / 1000).ToString()
+                        End If
 
-                ' A cancel takes effect after the current chunk. The partial upload is then closed
-                ' and the local file is still deleted.
-                If sh_bCancelProcess Then
-                    Exit Do
-                End If
-            Loop While contentLen > 0
+                        ' A cancel takes effect after the current chunk. The partial upload is then closed
+                        ' and the local file is still deleted.
+                        If sh_bCancelProcess Then
+                            Exit Do
+                        End If
+                    Loop While contentLen > 0
 
-            fileStream.Flush()
-            fileStream.Close()
-            ftpstream.Close()
-            End Using
+                    fileStream.Flush()
+                    fileStream.Close()
+                    ftpstream.Close()
+                End Using
             End Using
 
             If File.Exists(sh_FileName) Then

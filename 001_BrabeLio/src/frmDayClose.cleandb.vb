@@ -216,20 +216,20 @@ Partial Public Class frmDayClose
     'Backup BrabeLio database
     Try
       Using sqlCmd As New SqlClient.SqlCommand
-      ' Runs from master rather than from the database being backed up, by setting the initial
-      ' catalog of the connection string to master.
-      Dim sqlMasterConnString As New SqlClient.SqlConnectionStringBuilder(g_strConnectionString)
-      sqlMasterConnString.InitialCatalog = "master"
-      sqlConn.ConnectionString = sqlMasterConnString.ConnectionString
-      sqlCmd.Connection = sqlConn
-      sqlCmd.CommandType = CommandType.Text
-      sqlCmd.CommandText = " BACKUP DATABASE @DatabaseName TO DISK = @DiskPath "
-      sqlCmd.Parameters.AddWithValue("@DatabaseName", sqlBulConnString.InitialCatalog)
-      ' BACKUP writes on the SQL Server machine, so this path is resolved there, not on the
-      ' client, unless both are the same machine.
-      sqlCmd.Parameters.AddWithValue("@DiskPath", sPath & "\" & sFinalFileName)
-      sqlConn.Open()
-      sqlCmd.ExecuteNonQuery()
+          ' Runs from master rather than from the database being backed up, by setting the initial
+          ' catalog of the connection string to master.
+          Dim sqlMasterConnString As New SqlClient.SqlConnectionStringBuilder(g_strConnectionString)
+          sqlMasterConnString.InitialCatalog = "master"
+          sqlConn.ConnectionString = sqlMasterConnString.ConnectionString
+          sqlCmd.Connection = sqlConn
+          sqlCmd.CommandType = CommandType.Text
+          sqlCmd.CommandText = " BACKUP DATABASE @DatabaseName TO DISK = @DiskPath "
+          sqlCmd.Parameters.AddWithValue("@DatabaseName", sqlBulConnString.InitialCatalog)
+          ' BACKUP writes on the SQL Server machine, so this path is resolved there, not on the
+          ' client, unless both are the same machine.
+          sqlCmd.Parameters.AddWithValue("@DiskPath", sPath & "\" & sFinalFileName)
+          sqlConn.Open()
+          sqlCmd.ExecuteNonQuery()
       End Using
     Catch ex As System.Exception
       ' This command text is for display only; the executed command passes the name and path as

@@ -355,27 +355,27 @@ Public Class frmSetupWebStore
             request.Method = System.Net.WebRequestMethods.Ftp.DownloadFile
             Using response As Net.FtpWebResponse = request.GetResponse
 
-            responseStream = response.GetResponseStream()
-            tempStream = New IO.FileStream(writePath, IO.FileMode.Create)
-            Using tempStream
-            ReDim buffer(12047)
-            SizeOfBuffer = 0
-            ReadSize = 0
-            Do
-                ReadSize = responseStream.Read(buffer, 0, buffer.Length)
-                tempStream.Write(buffer, 0, ReadSize)
-                SizeOfBuffer = SizeOfBuffer + ReadSize
+                responseStream = response.GetResponseStream()
+                tempStream = New IO.FileStream(writePath, IO.FileMode.Create)
+                Using tempStream
+                    ReDim buffer(12047)
+                    SizeOfBuffer = 0
+                    ReadSize = 0
+                    Do
+                        ReadSize = responseStream.Read(buffer, 0, buffer.Length)
+                        tempStream.Write(buffer, 0, ReadSize)
+                        SizeOfBuffer = SizeOfBuffer + ReadSize
 
-                sh_LabelIndicatorString = Math.Floor(SizeOfBuffer / 1000).ToString
-            Loop Until ReadSize = 0
+                        sh_LabelIndicatorString = Math.Floor(SizeOfBuffer / 1000).ToString
+                    Loop Until ReadSize = 0
 
-            responseStream.Close()
+                    responseStream.Close()
 
-            tempStream.Flush()
-            tempStream.Close()
-            responseStream.Close()
-            response.Close()
-            End Using
+                    tempStream.Flush()
+                    tempStream.Close()
+                    responseStream.Close()
+                    response.Close()
+                End Using
             End Using
             request = Nothing
             '--------------------------------------

@@ -77,21 +77,21 @@ Public Class frmTaxTableDetail
         ' Any database error is reported and may leave the combo empty or partly filled.
         Try
             Using db As New BrabeLioDataContext(g_strConnectionString)
-            Dim results = From oRecord In db.tTaxTypes
-                          Select oRecord
-            cmbTaxTypeID.Items.Add(" ")
-            ' The blank entry at index 0 pairs with a Nothing ID, so both lists must always grow
-            ' together to keep combo indexes and IDs aligned.
-            m_TaxTypeArray.Add(Nothing)
-            If results IsNot Nothing Then
-                Dim oData As tTaxType
-                For Each oData In results
-                    Dim strDescr As String = g_GetFieldText(oData.Descr, "")
-                    Dim decID As Decimal? = g_GetFieldDecimal(oData.ID)
-                    cmbTaxTypeID.Items.Add(strDescr)
-                    m_TaxTypeArray.Add(decID)
-                Next
-            End If
+                Dim results = From oRecord In db.tTaxTypes
+                              Select oRecord
+                cmbTaxTypeID.Items.Add(" ")
+                ' The blank entry at index 0 pairs with a Nothing ID, so both lists must always grow
+                ' together to keep combo indexes and IDs aligned.
+                m_TaxTypeArray.Add(Nothing)
+                If results IsNot Nothing Then
+                    Dim oData As tTaxType
+                    For Each oData In results
+                        Dim strDescr As String = g_GetFieldText(oData.Descr, "")
+                        Dim decID As Decimal? = g_GetFieldDecimal(oData.ID)
+                        cmbTaxTypeID.Items.Add(strDescr)
+                        m_TaxTypeArray.Add(decID)
+                    Next
+                End If
             End Using
 
         Catch ex As Exception

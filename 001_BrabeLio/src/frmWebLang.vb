@@ -172,32 +172,32 @@ Public Class frmWebLang
     Private Sub FillCombo()
         Try
             Using db As New BrabeLioDataContext(g_strConnectionString)
-            ' Ordering compares names as text, so WebLanguage10 sorts before WebLanguage2.
-            Dim qry As System.Linq.IQueryable(Of tParameter) = From t In db.tParameters Where t.ParamName.StartsWith("WebLanguage") Select t Order By t.ParamName
+                ' Ordering compares names as text, so WebLanguage10 sorts before WebLanguage2.
+                Dim qry As System.Linq.IQueryable(Of tParameter) = From t In db.tParameters Where t.ParamName.StartsWith("WebLanguage") Select t Order By t.ParamName
 
-            ' Both lists get a placeholder at index 0 so that combo indices and m_LangCodeArray
-            ' indices stay aligned.
-            cmbLanguage.Items.Add("  ")
+                ' Both lists get a placeholder at index 0 so that combo indices and m_LangCodeArray
+                ' indices stay aligned.
+                cmbLanguage.Items.Add("  ")
 
-            m_LangCodeArray.Add(" ")
+                m_LangCodeArray.Add(" ")
 
-            If qry Is Nothing Then Exit Sub
+                If qry Is Nothing Then Exit Sub
 
-            For Each oParam As tParameter In qry
+                For Each oParam As tParameter In qry
 
-                Dim strLanguageCode As String = g_GetFieldText(oParam.ParamValue, "").Trim
+                    Dim strLanguageCode As String = g_GetFieldText(oParam.ParamValue, "").Trim
 
-                ' Blank values are skipped in both lists at once, which keeps them aligned.
-                If strLanguageCode.Length > 0 Then
+                    ' Blank values are skipped in both lists at once, which keeps them aligned.
+                    If strLanguageCode.Length > 0 Then
 
-                    m_LangCodeArray.Add(strLanguageCode)
+                        m_LangCodeArray.Add(strLanguageCode)
 
-                    cmbLanguage.Items.Add(g_cLanguage._GetLanguageName_From_2CharStringCountryName(strLanguageCode))
+                        cmbLanguage.Items.Add(g_cLanguage._GetLanguageName_From_2CharStringCountryName(strLanguageCode))
 
 
-                End If
+                    End If
 
-            Next
+                Next
             End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -7,18 +7,18 @@ Partial Public Class ucCustomerOrder
     Public Sub _ApplyDiscount()
         Try
             Using cSelectDiscount As New frmSelectDiscount
-            ' "##0" shows the value as a whole number with no decimals. For example, 10 gives "10%
-            ' DISCOUNT" when the language lookup returns its default text.
-            cSelectDiscount._SetDiscountText(Me._CustomerDiscountID.ToString("##0") & g_cLanguage._GetStringByControlID(m_LanguageFormID, 19, "% DISCOUNT"))
-            cSelectDiscount._SetNoDiscountText(g_cLanguage._GetStringByControlID(m_LanguageFormID, 20, "NO DISCOUNT"))
-            cSelectDiscount.ShowDialog()
-            If cSelectDiscount._bOK Then
-                ' Both discount fields are set before the recompute, so the recompute sees the
-                ' customer's value.
-                g_MessageProcessor._MainWindow.ucOneOrderControl._dForceDiscount = Me._CustomerDiscountID
-                g_MessageProcessor._MainWindow.ucOneOrderControl._dDiscount = Me._CustomerDiscountID
-                g_MessageProcessor._MainWindow.ucOneOrderControl._RecomputeDiscountOnOrderItems(0)
-            End If
+                ' "##0" shows the value as a whole number with no decimals. For example, 10 gives "10%
+                ' DISCOUNT" when the language lookup returns its default text.
+                cSelectDiscount._SetDiscountText(Me._CustomerDiscountID.ToString("##0") & g_cLanguage._GetStringByControlID(m_LanguageFormID, 19, "% DISCOUNT"))
+                cSelectDiscount._SetNoDiscountText(g_cLanguage._GetStringByControlID(m_LanguageFormID, 20, "NO DISCOUNT"))
+                cSelectDiscount.ShowDialog()
+                If cSelectDiscount._bOK Then
+                    ' Both discount fields are set before the recompute, so the recompute sees the
+                    ' customer's value.
+                    g_MessageProcessor._MainWindow.ucOneOrderControl._dForceDiscount = Me._CustomerDiscountID
+                    g_MessageProcessor._MainWindow.ucOneOrderControl._dDiscount = Me._CustomerDiscountID
+                    g_MessageProcessor._MainWindow.ucOneOrderControl._RecomputeDiscountOnOrderItems(0)
+                End If
             End Using
         Catch ex As Exception
         End Try

@@ -157,51 +157,51 @@ Public Class ucEditOrderList
                 Dim db As New BrabeLioDataContext(g_strConnectionString)
                 For Each ucItem As ucItemOrder In _Children
                     For Each tL In (From l In db.tOrderLines Where l.OrderID = ucItem._ID Select l).ToList()
-                    If tL IsNot Nothing Then
-                        Dim t = (From l In db.tOLFoodLines Where l.OrderLineID = tL.ID Select l).ToList()
-                        If t IsNot Nothing Then
-                            For Each ot In t
-                                ot.dPrice = 0
-                                ot.OrderLineID = Nothing
-                                ot.iTimes = 0
-                            Next
-                            db.SubmitChanges()
-                            For Each ot In t
-                                db.tOLFoodLines.DeleteOnSubmit(ot)
-                            Next
-                            db.SubmitChanges()
+                        If tL IsNot Nothing Then
+                            Dim t = (From l In db.tOLFoodLines Where l.OrderLineID = tL.ID Select l).ToList()
+                            If t IsNot Nothing Then
+                                For Each ot In t
+                                    ot.dPrice = 0
+                                    ot.OrderLineID = Nothing
+                                    ot.iTimes = 0
+                                Next
+                                db.SubmitChanges()
+                                For Each ot In t
+                                    db.tOLFoodLines.DeleteOnSubmit(ot)
+                                Next
+                                db.SubmitChanges()
+                            End If
+                            Dim tv = (From v In db.tOLVariations Where v.OrderLineID = tL.ID Select v)
+                            If tv IsNot Nothing Then
+                                For Each ot In tv
+                                    db.tOLVariations.DeleteOnSubmit(ot)
+                                Next
+                                db.SubmitChanges()
+                            End If
+                            Dim tT = (From vT In db.tOLToppings Where vT.OrderLineID = tL.ID Select vT).ToList()
+                            If tT IsNot Nothing Then
+                                For Each ot In tT
+                                    ot.dPrice = 0
+                                    ot.OrderLineID = Nothing
+                                Next
+                                db.SubmitChanges()
+                                For Each ot In tT
+                                    db.tOLToppings.DeleteOnSubmit(ot)
+                                Next
+                                db.SubmitChanges()
+                            End If
+                            tL.dPiece = 0
+                            tL.dPrice = 0
+                            tL.dTotal = 0
+                            tL.dVAT = 0
+                            tL.OrderID = Nothing
+                            tL.FoodID = 0
                         End If
-                        Dim tv = (From v In db.tOLVariations Where v.OrderLineID = tL.ID Select v)
-                        If tv IsNot Nothing Then
-                            For Each ot In tv
-                                db.tOLVariations.DeleteOnSubmit(ot)
-                            Next
-                            db.SubmitChanges()
+                        db.SubmitChanges()
+                        If tL IsNot Nothing Then
+                            db.tOrderLines.DeleteOnSubmit(tL)
                         End If
-                        Dim tT = (From vT In db.tOLToppings Where vT.OrderLineID = tL.ID Select vT).ToList()
-                        If tT IsNot Nothing Then
-                            For Each ot In tT
-                                ot.dPrice = 0
-                                ot.OrderLineID = Nothing
-                            Next
-                            db.SubmitChanges()
-                            For Each ot In tT
-                                db.tOLToppings.DeleteOnSubmit(ot)
-                            Next
-                            db.SubmitChanges()
-                        End If
-                        tL.dPiece = 0
-                        tL.dPrice = 0
-                        tL.dTotal = 0
-                        tL.dVAT = 0
-                        tL.OrderID = Nothing
-                        tL.FoodID = 0
-                    End If
-                    db.SubmitChanges()
-                    If tL IsNot Nothing Then
-                        db.tOrderLines.DeleteOnSubmit(tL)
-                    End If
-                    db.SubmitChanges()
+                        db.SubmitChanges()
                     Next
                     Dim [tO] = (From o In db.tOrders Where o.ID = ucItem._ID Select o).FirstOrDefault
                     If Not [tO] Is Nothing Then
