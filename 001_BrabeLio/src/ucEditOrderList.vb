@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Linq
 Public Class ucEditOrderList
 
     Public _Children As List(Of ucItemOrder) = Nothing
