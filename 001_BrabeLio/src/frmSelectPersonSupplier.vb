@@ -93,7 +93,7 @@ Public Class frmSelectPersonSupplier
             m_clsDataManager = clsManageData.GetNewManager(sMainTable)
             If m_clsDataManager IsNot Nothing Then
                 m_clsDataManager.p_DataSet = ds
-                '              (sCaption, nCaptionMode, sDBColName, bCanEdit, nWidth, sFormat, nFromTable, nAlign )
+                '              (sDBColName, nCaptionMode, sCaption, bCanEdit, nWidth, sFormat, nFromTable, nAlign )
                 'sCaption = Caption column header
                 'nCaptionMode = 0 or 1. 0 = add column right away, 1 = add using tableName and column name
                 'sDBColName = database column name
