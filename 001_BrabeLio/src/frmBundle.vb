@@ -382,7 +382,6 @@ Public Class frmBundle
 
                 End If
             End If
-            ' Cancelled or without an image the dialog was never released; a second Dispose does nothing.
             fp.Dispose()
 
         Catch ex As Exception
@@ -572,7 +571,6 @@ Public Class frmBundle
             End If
 
         Catch ex As Exception
-            ' A failed load left the combo half filled with no word.
             g_ErrorMessage("loading lists", ex.Message, "Attention", False)
         End Try
 
@@ -843,7 +841,6 @@ Public Class frmBundle
 
 
         Catch ex As Exception
-            ' A failed load kept the previous picture and its ID on screen with no word.
             If pbFoodPicture.Image IsNot Nothing Then
                 pbFoodPicture.Image.Dispose()
                 pbFoodPicture.Image = Nothing

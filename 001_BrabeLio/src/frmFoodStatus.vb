@@ -27,7 +27,6 @@ Public Class frmFoodStatus
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
-            ' One context, disposed when done; an unused second one was made here and neither was disposed.
             Using db1 As New BrabeLioDataContext(g_strConnectionString)
                 Dim foodEntity = (From t In db1.tFoods
                   Where t.ID = _FoodID
