@@ -182,12 +182,12 @@ Public Class frmPersonSupplier
     ''' <summary>
     ''' When the caret is at the end just after a space, the typed key is appended upper-cased and
     ''' the default insert is suppressed. For example, "fresh " plus "f" gives "fresh F". Backspace
-    ''' is excluded so deleting still works.
+    ''' and the other control keys are excluded, so deleting still works.
     ''' </summary>
     Private Sub txtsName_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtsName.KeyPress
         Dim i As Integer = Me.txtsName.Text.Length
         Dim s As String = Me.txtsName.Text
-        If (i > 0 AndAlso s(i - 1) = " ") AndAlso Me.txtsName.SelectionStart = i AndAlso Not e.KeyChar = Chr(Keys.Back) AndAlso Not Char.IsControl(e.KeyChar) Then
+        If (i > 0 AndAlso s(i - 1) = " ") AndAlso Me.txtsName.SelectionStart = i AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
             Me.txtsName.Text &= e.KeyChar.ToString.ToUpper
             Me.txtsName.SelectionStart = i + 1
