@@ -90,23 +90,15 @@ Public Class frmDuplicateCustWiz1
     Private Sub InnerTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles InnerTimer.Tick
         ' Results are shown only once the search succeeded, found at least one row, and the shared
         ' counter has reached two below the customer row count. With 500 customers the counter
-        ' must reach 498.
-        If m_LoadSuccess AndAlso m_Data._DataSet.Tables.Count > 0 AndAlso m_Data._DataSet.Tables(0).Rows.Count > 0 AndAlso clsDuplicateCustomers.CurrentCustomerCount >= m_CustomersDataSet.Tables(0).Rows.Count - 2 Then
-            PrepareDataset(m_Data._DataSet)
-            gridDuplicates.DataSource = m_clsDataManager.p_DataSet.Tables(0)
-            m_clsDataManager.SetGridVisuals(gridDuplicates)
+        ' must reach 498. A search that ended with nothing to show gives the buttons back too.
+        Dim bShowResults As Boolean = m_LoadSuccess AndAlso m_Data._DataSet.Tables.Count > 0 AndAlso m_Data._DataSet.Tables(0).Rows.Count > 0 AndAlso clsDuplicateCustomers.CurrentCustomerCount >= m_CustomersDataSet.Tables(0).Rows.Count - 2
+        If bShowResults OrElse m_SearchDone Then
+            If bShowResults Then
+                PrepareDataset(m_Data._DataSet)
+                gridDuplicates.DataSource = m_clsDataManager.p_DataSet.Tables(0)
+                m_clsDataManager.SetGridVisuals(gridDuplicates)
+            End If
 
-
-            Me.lblMessage.Text = m_LabelMessage
-            Me.lblMessage.Refresh()
-
-            Me.InnerTimer.Stop()
-            btnNewDuplicate.Enabled = True
-            btnNext.Enabled = True
-            btnCancel.Enabled = True
-            Me.btnStop.Visible = False
-
-        ElseIf m_SearchDone Then
             Me.lblMessage.Text = m_LabelMessage
             Me.lblMessage.Refresh()
 
