@@ -198,9 +198,9 @@ Partial Public Class frmDayClose
             If OneUser IsNot Nothing Then
                 Dim frm As New frmPasswordSelectUser
 
-                ' The default user's stored password is preselected only when its length equals
-                ' the admin password length. Otherwise the fixed fallback is used.
-                If g_GetFieldText(OneUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                ' The default user's stored password is preselected; with none stored yet, the fixed
+                ' first-time code that frmUser shows is used.
+                If g_GetFieldText(OneUser.sPassword, "").Length > 0 Then
                     frm._PreselectPassword = g_GetFieldText(OneUser.sPassword, "")
                 Else
                     frm._PreselectPassword = "9559"

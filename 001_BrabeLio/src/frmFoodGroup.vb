@@ -422,14 +422,13 @@ Public Class frmFoodGroup
                                 "Attention", MessageBoxButtons.OK)
             Else
                 ' The password form is preset from the user with ID 1. The stored password is used
-                ' only when its length equals g_iAdminPasswordLength. Otherwise a fixed text is
-                ' preset.
+                ' whenever one is stored. Otherwise a fixed text is preset.
                 Dim objUser = (From t In dataContext.tUsers
                                Where t.ID = 1).FirstOrDefault
 
                 If objUser IsNot Nothing Then
                     Dim frmPass As frmPasswordSelectUser = New frmPasswordSelectUser()
-                    If g_GetFieldText(objUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                    If g_GetFieldText(objUser.sPassword, "").Length > 0 Then
                         frmPass._PreselectPassword = g_GetFieldText(objUser.sPassword, "")
                     Else
                         frmPass._PreselectPassword = "ADMIN_PASSWORD"

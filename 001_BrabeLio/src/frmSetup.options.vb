@@ -40,7 +40,7 @@ Partial Public Class frmSetup
 
                 Dim oFrmPassword As New frmPasswordSelectUser
 
-                If g_GetFieldText(oUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                If g_GetFieldText(oUser.sPassword, "").Length > 0 Then
                     oFrmPassword._PreselectPassword = g_GetFieldText(oUser.sPassword, "")
                 Else
                     oFrmPassword._PreselectPassword = "9559"
@@ -362,7 +362,7 @@ Partial Public Class frmSetup
                 If (oUser Is Nothing = False) Then
                     Dim oFrmPassword As New frmPasswordSelectUser
 
-                    If g_GetFieldText(oUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                    If g_GetFieldText(oUser.sPassword, "").Length > 0 Then
                         oFrmPassword._PreselectPassword = g_GetFieldText(oUser.sPassword, "")
                     Else
                         oFrmPassword._PreselectPassword = "9559"

@@ -95,7 +95,7 @@ Partial Public Class frmSetup
                     If AdminUser IsNot Nothing Then
                         Dim frmPW As New frmPasswordSelectUser
 
-                        If g_GetFieldText(AdminUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                        If g_GetFieldText(AdminUser.sPassword, "").Length > 0 Then
                             frmPW._PreselectPassword = g_GetFieldText(AdminUser.sPassword, "")
                         Else
                             frmPW._PreselectPassword = "9559"
@@ -128,7 +128,7 @@ Partial Public Class frmSetup
             If AdminUser IsNot Nothing Then
                 Dim frmPW As New frmPasswordSelectUser
 
-                If g_GetFieldText(AdminUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                If g_GetFieldText(AdminUser.sPassword, "").Length > 0 Then
                     frmPW._PreselectPassword = g_GetFieldText(AdminUser.sPassword, "")
                 Else
                     frmPW._PreselectPassword = "9559"
@@ -345,7 +345,7 @@ Partial Public Class frmSetup
             If AdminUser IsNot Nothing Then
                 Dim frmPW As New frmPasswordSelectUser
 
-                If g_GetFieldText(AdminUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                If g_GetFieldText(AdminUser.sPassword, "").Length > 0 Then
                     frmPW._PreselectPassword = g_GetFieldText(AdminUser.sPassword, "")
                 Else
                     frmPW._PreselectPassword = "9559"
@@ -487,7 +487,7 @@ Partial Public Class frmSetup
             If AdminUser IsNot Nothing Then
                 Dim frmPW As New frmPasswordSelectUser
 
-                If g_GetFieldText(AdminUser.sPassword, "").Length = g_iAdminPasswordLength Then
+                If g_GetFieldText(AdminUser.sPassword, "").Length > 0 Then
                     frmPW._PreselectPassword = g_GetFieldText(AdminUser.sPassword, "")
                 Else
                     frmPW._PreselectPassword = "9559"
