@@ -15,6 +15,11 @@ Public Class SQLSelectTXT
     Shared m_DS As DataSet
     Public thrFillText As Thread = Nothing
     Private Shared sPendingText As String = ""
+    ''' <summary>
+    ''' Held while the worker adds to sPendingText and while the timer takes it, so no rows are lost
+    ''' or shown twice.
+    ''' </summary>
+    Private Shared ReadOnly oPendingLock As New Object
     Private Shared bAllowEnter As Boolean = False
     Private Shared bAllowFullField As Boolean = False
     Private Shared bAllowFullLine As Boolean = False
@@ -100,11 +105,15 @@ Public Class SQLSelectTXT
             ' 5000 characters. Rows not yet moved when the thread is aborted never reach the
             ' window, because the final flush below does not run.
             If sChunk.Length > 5000 Then
-                sPendingText &= sChunk
+                SyncLock oPendingLock
+                    sPendingText &= sChunk
+                End SyncLock
                 sChunk = ""
             End If
         Next
-        sPendingText &= sChunk
+        SyncLock oPendingLock
+            sPendingText &= sChunk
+        End SyncLock
     End Sub
 
     Private Sub btn_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cancel.Click
@@ -286,10 +295,12 @@ Public Class SQLSelectTXT
     ''' shows the rows formatted so far.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If sPendingText.Length > 0 Then
-            TextBox2.Text &= sPendingText
-            sPendingText = ""
-            Label1.Text = iCounter.ToString
-        End If
+        SyncLock oPendingLock
+            If sPendingText.Length > 0 Then
+                TextBox2.Text &= sPendingText
+                sPendingText = ""
+                Label1.Text = iCounter.ToString
+            End If
+        End SyncLock
     End Sub
 End Class
