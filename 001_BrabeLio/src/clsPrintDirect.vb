@@ -50,6 +50,9 @@ Public Class clsPrintDirect
 
         MyBase.OnBeginPrint(e)
 
+        ' Each print starts at the top of the page.
+        m_yCurr = 0
+
         'if no font has been choosen, choose one now
         If _font Is Nothing Then
             ' Body lines always use Courier New at their own size. This font is only used to work
