@@ -150,6 +150,8 @@ Public Class frmCrossCheckToppingVariation
         Me.grdMaterial.DataSource = Nothing
         If Me.m_Data IsNot Nothing Then Me.m_Data.Dispose()
         Me.m_Data = New clsData
+        ' The materials are read again, so the selected one loads its details again too.
+        Me.m_PrevSelectedMaterialID = 0
 
         ' This lists each material once (GROUP BY) for which some topping on a food with at least
         ' two variations has no tToppingVariation row for one of them. The q1 subquery counts only
