@@ -226,6 +226,7 @@ Public Class frmFoodPicture
             'free previous image
             If pbBox.Image IsNot Nothing Then
                 pbBox.Image.Dispose()
+                pbBox.Image = Nothing
             End If
 
             'Load image direct from patch..
