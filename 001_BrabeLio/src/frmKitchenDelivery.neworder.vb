@@ -469,6 +469,7 @@ Partial Public Class frmKitchenDelivery
                         End If
                     End If
                 Catch ex As Exception
+                    g_ErrorMessage("creating order", ex.Message, "Attention", False)
                 Finally
                     m_bProcessingOrder = False
                 End Try
