@@ -413,10 +413,10 @@ Public Class frmMoneyMove
             End If
 
         Catch ex As Exception
-
+            g_ErrorMessage("creating refund", ex.Message, "Attention", False)
         End Try
 
-        ' Any exception ends here with no message. Each SubmitChanges above has already written
+        ' Any exception ends here after its message. Each SubmitChanges above has already written
         ' its rows.
         Return False
     End Function
