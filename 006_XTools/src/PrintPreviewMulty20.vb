@@ -268,6 +268,8 @@ Public Class PrintPreviewMulty20
 
 
     Private Sub PrintPage(ByVal sender As Object, ByVal ev As Drawing.Printing.PrintPageEventArgs)
+        ' A key pressed on the form calls this with no page: nothing is drawn and the counters stay.
+        If ev Is Nothing Then Exit Sub
         Dim iYLineStartPosition As Single = 0
         Dim iLineCount As Integer = 0
         Dim iToTalPrice As Single = 0
