@@ -198,6 +198,29 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
+    ''' An admin password stored shorter than the admin length is asked for itself; the fixed
+    ''' first-time code no longer opens it.
+    ''' </summary>
+    <Fact>
+    Public Sub ForbitOrderEditingMinutes_ShorterAdminPassword_IsAskedNotTheFixedCode()
+        Using s As New BrabeLioSession()
+            s.Execute("UPDATE tUser SET sPassword = '123' WHERE ID = 1")
+            Dim frm As frmSetup = OpenSetup(s)
+            For Each sCode As String In {"9559", "123"}
+                s.Answer(Of frmPasswordSelectUser)(Sub(p)
+                                                       BrabeLioSession.TypeCode(p, sCode)
+                                                       If Not p._OK Then p.btnCancel.PerformClick()
+                                                   End Sub)
+                frm.txtForbitOrderEditingMinutes.Value = 30
+                Leave(frm.txtForbitOrderEditingMinutes)
+                If sCode = "9559" Then Assert.Equal(-1D, frm.txtForbitOrderEditingMinutes.Value)
+            Next
+            frm.Close()
+            Assert.Equal("30", Param(s, "ForbitOrderEditingMinutes"))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The post-code country sets the language of the next start: Greece Greek, USA US English, UK
     ''' English.
     ''' </summary>
