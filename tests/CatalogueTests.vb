@@ -473,6 +473,29 @@ Public Class CatalogueTests
     End Sub
 
     ''' <summary>
+    ''' A file that is no picture, chosen after a picture, leaves the box empty: it paints.
+    ''' </summary>
+    <Fact>
+    Public Sub FoodPicture_FileNotAPictureAfterAPicture_BoxEmpty()
+        Using s As New BrabeLioSession, dlg As New CommonDialogAnswers
+            dlg.FileName = Path.Combine(Path.GetTempPath(), "catalogue_pizza_first.jpg")
+            Using bmp As New Bitmap(300, 200)
+                bmp.Save(dlg.FileName, Imaging.ImageFormat.Jpeg)
+            End Using
+            Using frm As frmFoodPicture = Open(New frmFoodPicture())
+                frm.btnFileOpen.PerformClick()
+                Assert.NotNull(frm.pbBox.Image)
+                dlg.FileName = Path.Combine(Path.GetTempPath(), "catalogue_not_a_picture.jpg")
+                File.WriteAllText(dlg.FileName, "not a picture")
+                frm.btnFileOpen.PerformClick()
+                Assert.Equal(2, dlg.Answered)
+                frm.pbBox.DrawToBitmap(New Bitmap(frm.pbBox.Width, frm.pbBox.Height), New Rectangle(0, 0, frm.pbBox.Width, frm.pbBox.Height))
+                Assert.Null(frm.pbBox.Image)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' frmFood's Discount tab (frmFoodDiscount): a discount per order type; a type that already
     ''' has one is not offered again; no type chosen is refused; delete removes it.
     ''' </summary>
@@ -823,6 +846,10 @@ Public Class CatalogueTests
                 Answer(Of frmCrossCheckToppingVariation)(Sub(f)
                                                              bCrossCheck = True
                                                              SelectRow(f.grdMaterial, "Descr", "Cheese")
+                                                             ' The wizard, left at once, lists Cheese's lacking variation again.
+                                                             Answer(Of frmToppingVariationWiz1)(Sub(w) w.btnCancel.PerformClick())
+                                                             f.btnWizard.PerformClick()
+                                                             Assert.Equal(1, f.grdMaterialDetail.Rows.Count)
                                                              f.txtdPrice.Value = 0.7D
                                                              f.btnProcess.PerformClick()
                                                              f.btnClose.PerformClick()
