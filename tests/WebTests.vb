@@ -93,6 +93,20 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
+    ''' The web shop out of reach when a fetched web order is accepted: the error is shown, not
+    ''' dropped with the order.
+    ''' </summary>
+    <Fact>
+    Public Sub WebOrder_ShopUnreachableOnAccept_ErrorShown()
+        Using s As BrabeLioSession = StartWeb()
+            Dim wOrder As Long = AcceptWebOrder(s, 20, "http://127.0.0.1:9/km_server.php")
+
+            Assert.Contains(s.Messages, Function(m) m.StartsWith("Error creating order"))
+            Assert.Equal(0, CInt(s.Scalar("SELECT COUNT(*) FROM tOrder WHERE wID = @p0", wOrder)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Setup's web order viewer shows an order the shop holds, in short and as its records.
     ''' </summary>
     <Fact>
@@ -790,8 +804,9 @@ Public Class WebTests
     ''' <summary>
     ''' A new customer's web order (PlaceOrder) fetched by the timer and accepted on the main screen:
     ''' new customer, the street and area created as they came, the minutes given. Returns its web ID.
+    ''' sShopOnAccept, when given, is the shop's address while it is accepted.
     ''' </summary>
-    Private Shared Function AcceptWebOrder(ByVal s As BrabeLioSession, ByVal iMinutes As Integer) As Long
+    Private Shared Function AcceptWebOrder(ByVal s As BrabeLioSession, ByVal iMinutes As Integer, Optional ByVal sShopOnAccept As String = Nothing) As Long
         Dim dFood As Decimal = CDec(s.Scalar("INSERT INTO tFood (Descr, bActive, iOrder, dVAT, IsAvailable) VALUES ('Margherita', 1, 1, 0.2, 1); SELECT SCOPE_IDENTITY()"))
         Dim wOrder As Long = PlaceOrder(dFood)
         s.Main.tmrWebOrder.Interval = 100
@@ -812,7 +827,12 @@ Public Class WebTests
                                           frm.txtdMinutes.Value = iMinutes
                                           frm.Button5.PerformClick()
                                       End Sub)
-        s.Main.btnNewModemOrder.PerformClick()
+        Dim sUrl As String = If(sShopOnAccept Is Nothing, Nothing, ShopUrl(sShopOnAccept))
+        Try
+            s.Main.btnNewModemOrder.PerformClick()
+        Finally
+            If sUrl IsNot Nothing Then ShopUrl(sUrl)
+        End Try
         Return wOrder
     End Function
 
