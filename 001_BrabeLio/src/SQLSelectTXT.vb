@@ -42,6 +42,16 @@ Public Class SQLSelectTXT
     End Sub
 
     Private Sub XpButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XpButton6.Click
+        ' A run still formatting rows is stopped, and its rows not yet shown are dropped,
+        ' before its dataset is cleared.
+        If thrFillText IsNot Nothing Then
+            thrFillText.Abort()
+            thrFillText.Join()
+            thrFillText = Nothing
+        End If
+        SyncLock oPendingLock
+            sPendingText = ""
+        End SyncLock
         iCounter = 0
 
         Try
@@ -81,7 +91,9 @@ Public Class SQLSelectTXT
             Dim itemArray As Object() = itemrow.ItemArray
             For Each obj As Object In itemArray
                 If Not (TypeOf obj Is DBNull) Then
-                    Dim sVal As String = CType(obj, String)
+                    ' A uniqueidentifier or binary value has no String conversion and shows its
+                    ' ToString.
+                    Dim sVal As String = If(TypeOf obj Is IConvertible, CType(obj, String), obj.ToString())
                     If Not bAllowFullField AndAlso sVal.Length > 250 Then sVal = sVal.Substring(0, 250)
                     If Not bAllowEnter Then
                         ' CRLF is replaced first, so one line break becomes one comma rather than
