@@ -117,6 +117,7 @@ Public Class frmDeliveryFee
                                 InitTable()
                             End If
                         Catch ex As Exception
+                            MsgBox(ex.Message)
                         End Try
                     End If
                 End If

@@ -218,7 +218,7 @@ Partial Public Class frmKitchenDelivery
             dc.SubmitChanges()
 
         Catch ex As Exception
-
+            g_ErrorMessage("saving food group layout", ex.Message, "Attention", False)
         End Try
 
     End Sub

@@ -108,6 +108,7 @@ Public Class frmVariation
                                     InitTable()
                                 End If
                             Catch ex As Exception
+                                MsgBox(ex.Message)
                             End Try
                         End If
                     End If
