@@ -49,7 +49,8 @@ Public Class frmMain
 
             Me.MinimizeBox = True
         Catch ex As Exception
-            ' Any failure during Load leaves the timers stopped. Only log mode is reset here.
+            ' Any failure during Load leaves the timers stopped. It is logged, then log mode is reset.
+            g_LogErrorToFile(" frmMain_Load=" & ex.ToString)
             g_bModemLogMode = False
         End Try
     End Sub
