@@ -195,6 +195,8 @@ Public Class frmBundle
                 dtFood.IsDirty = True
 
                 dc.SubmitChanges()
+                ' m_Data is read again, so a later Cancel restores the saved values.
+                InitTableFood()
 
                 _Descr = txtDescr.Text
 
@@ -211,8 +213,8 @@ Public Class frmBundle
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
 
-        ' This restores the values held in m_Data, which InitTableFood filled. The database is not
-        ' queried again here.
+        ' This restores the values held in m_Data, which InitTableFood filled at load and after each
+        ' save. The database is not queried again here.
         InitControls()
         EnableControlsForEditMode(False)
 

@@ -184,6 +184,8 @@ Public Class frmFood
                         dc.iType = ucItemFood.enumFoodType.Simple
                     End If
                     .SubmitChanges()
+                    ' m_Data is read again, so a later Cancel restores the saved values.
+                    InitTableFood()
 
                     ' Pushes the new description to the list tile and refreshes the main window's
                     ' food number string so that both match the saved row.
@@ -262,8 +264,8 @@ Public Class frmFood
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
 
-        ' InitControls restores the values from m_Data, which only InitTableFood fills. btnSave
-        ' does not refresh it.
+        ' InitControls restores the values from m_Data, which only InitTableFood fills, at load and
+        ' after each save.
         InitControls()
         EnableControlsForEditMode(False)
 
