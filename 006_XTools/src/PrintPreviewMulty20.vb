@@ -1065,6 +1065,9 @@ ExitF:
                                     iStart = sLine.Length - 1
                                     While prntAttr.iStaticWidth < szMessureString.Width
                                         iSpaceIndex = sLine.LastIndexOf(" ", iStart)
+                                        ' With no space left to break at, the word is cut one
+                                        ' character at a time.
+                                        If iSpaceIndex < 0 Then iSpaceIndex = sLine.Length - 1
                                         sLine = sLine.Substring(0, iSpaceIndex)
                                         szMessureString = MyMeasureString(grphs, sLine, prntAttr.PrntFont)
                                         iStart = iSpaceIndex
@@ -1076,9 +1079,9 @@ ExitF:
                                 iCellLine = iCellLine + 1
                             Loop While iCellLine < prntAttr.iMultiLines AndAlso prntAttr.iStaticWidth < szWholeText.Width AndAlso sRemainingText.Trim.Length <> 0
 
-                            ' The row grows by one detail line height per wrapped line. Example:
-                            ' three lines of 14 make the row 42 high.
-                            iNewY = iWrappedY
+                            ' The row grows by one detail line height per wrapped line, to the
+                            ' tallest wrapped cell. Example: three lines of 14 make the row 42 high.
+                            If iWrappedY > iNewY Then iNewY = iWrappedY
                         Else
                             szTheDots = MyMeasureString(grphs, "..", prntAttr.PrntFont)
                             While prntAttr.iStaticWidth < szMessureString.Width + szTheDots.Width
@@ -1951,6 +1954,9 @@ ExitF:
                 Next
 ExitExcepting:
                 If m_bPrintSummaryPerSubHeader AndAlso Not m_IsDetailSubSumPrinted Then PrintLineSubTotal_Excel(NewSheet, iExcelLine)
+                ' The page and report totals the export added up are cleared, so the next preview
+                ' or print does not count the exported amounts again.
+                m_dPageSum = 0 : m_dTotalSum = 0
 
                 ' The existing file is deleted first so SaveAs does not stop on a replace prompt.
                 If System.IO.File.Exists(saveLocation.FileName) Then
