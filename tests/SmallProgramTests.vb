@@ -120,7 +120,9 @@ Public Class BelsaRiaTests
                 Dim objItem As BelsaRia.clsSerialPortItem = lstPorts.Single()
                 Assert.Equal("COM7", objItem._objSerialPort.PortName)
                 ' Under Mono, InitPorts stops at ParityReplace (not implemented), so no port opens and no
-                ' timer runs; the modem is put on the port itself.
+                ' timer runs; the window shows why, with no dialog, and the modem is put on the port itself.
+                Assert.Contains(" frmMain_Load=System.NotImplementedException", frm.Controls("TextBox1").Text)
+                Assert.Same(frm, Application.OpenForms.Cast(Of Form)().Single())
                 Dim objModem As New SmallModem(objItem._objSerialPort)
                 Dim sCall As String = vbCrLf & "DATE = 0321" & vbCrLf & "TIME = 1405" & vbCrLf & "NMBR = +15551234" & vbCrLf & "NAME = JOHN" & vbCrLf
                 Dim aReads() As String = {vbCrLf & "RING" & vbCrLf, sCall, vbCrLf & "RING" & vbCrLf & sCall, vbCrLf & "DATE = 0321" & vbCrLf & "TIME = 1406" & vbCrLf & "NMBR = P" & vbCrLf & "NAME = P" & vbCrLf}
