@@ -257,9 +257,9 @@ Public Class CatalogueTests
 
     ''' <summary>
     ''' An edit-mode click on a food opens frmFood: name, number, metric, tax table, web flag
-    ''' and front page are saved to tFood, and the tile shows the new name. Its
-    ''' variations: the DEFAULT row must be edited before another is added; then a second
-    ''' variation with its own price.
+    ''' and front page are saved to tFood, and the tile shows the new name; a later edit
+    ''' cancelled shows the saved name again. Its variations: the DEFAULT row must be edited
+    ''' before another is added; then a second variation with its own price.
     ''' </summary>
     <Fact>
     Public Sub Food_EditMainDataAndVariations()
@@ -270,6 +270,7 @@ Public Class CatalogueTests
             s.Execute("INSERT INTO tVariation (Descr) VALUES ('Small'); INSERT INTO tVariation (Descr) VALUES ('Large')")
             Dim ID As Decimal = FoodID(s, "Margherita")
             Dim tile As ucItemFood = EditModeTile(s, "Margherita")
+            Dim sAfterCancel As String = Nothing
 
             Answer(Of frmFood)(Sub(f)
                                      f.txtDescr.Text = "Margherita Special"
@@ -279,6 +280,9 @@ Public Class CatalogueTests
                                      f.chkIsForWeb.Checked = True
                                      f.cmbiFrontPageNo.Text = "3"
                                      f.btnSave.PerformClick()
+                                     f.txtDescr.Text = "Margherita Royal"
+                                     f.btnCancel.PerformClick()
+                                     sAfterCancel = f.txtDescr.Text
                                      Press(f.btnEditVariation)
                                      f.Close()
                                  End Sub)
@@ -299,6 +303,7 @@ Public Class CatalogueTests
             GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
 
             Assert.Equal("Margherita Special", s.Scalar("SELECT Descr FROM tFood WHERE ID = @p0", ID))
+            Assert.Equal("Margherita Special", sAfterCancel)
             Assert.Equal("12", s.Scalar("SELECT sNo FROM tFood WHERE ID = @p0", ID))
             Assert.Equal(MetricID, CDec(s.Scalar("SELECT MetricID FROM tFood WHERE ID = @p0", ID)))
             Assert.Equal(TaxID, CDec(s.Scalar("SELECT TaxTableID FROM tFood WHERE ID = @p0", ID)))
@@ -694,7 +699,7 @@ Public Class CatalogueTests
 
     ''' <summary>
     ''' The catalogue tables (frmDB): a new metric, a name already there refused, a used metric not
-    ''' deleted; a new variation.
+    ''' deleted; a new variation, and an edit of its name too long for the column shows the error.
     ''' </summary>
     <Fact>
     Public Sub CatalogueTables_MetricsAndVariations()
@@ -717,6 +722,9 @@ Public Class CatalogueTests
                                             f.btnAdd.PerformClick()
                                             f.txtDescr.Text = "Family"
                                             f.btnSave.PerformClick()
+                                            SelectRow(f.grdVariation, "Descr", "Family")
+                                            f.txtDescr.Text = New String("F"c, 201)
+                                            f.btnSave.PerformClick()
                                             f.btnClose.PerformClick()
                                         End Sub)
                 frm.btnVariation.PerformClick()
@@ -724,6 +732,7 @@ Public Class CatalogueTests
             Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tMetric WHERE UPPER(Descr) = 'KILO' AND IsDeleted = 0")))
             Assert.Equal(False, s.Scalar("SELECT IsDeleted FROM tMetric WHERE Descr = 'Portion'"))
             Assert.Equal(1, CInt(s.Scalar("SELECT COUNT(*) FROM tVariation WHERE Descr = 'Family' AND IsDeleted = 0")))
+            Assert.Contains(s.Messages, Function(m) m.StartsWith("value too long for type character varying(200)"))
         End Using
     End Sub
 
@@ -783,20 +792,24 @@ Public Class CatalogueTests
     End Sub
 
     ''' <summary>
-    ''' frmFoodGroup's Add Bundle Item: a new bundle food opens in frmBundle (name and price saved);
-    ''' Add Food Range opens frmBundleDetail, where a group's food variation joins the range once
-    ''' (adding it again changes nothing).
+    ''' frmFoodGroup's Add Bundle Item: a new bundle food opens in frmBundle (name and price saved; a
+    ''' later edit cancelled shows the saved name again); Add Food Range opens frmBundleDetail,
+    ''' where a group's food variation joins the range once (adding it again changes nothing).
     ''' </summary>
     <Fact>
     Public Sub Bundle_WithItsRange()
         Using s As New BrabeLioSession
             Dim GroupID As Decimal = AddGroup(s, "Pizzas", "Margherita")
             Dim VariationID As Decimal = CDec(s.Scalar("SELECT ID FROM tFoodVariation WHERE FoodID = @p0", FoodID(s, "Margherita")))
+            Dim sAfterCancel As String = Nothing
             Using frm As frmFoodGroup = Open(New frmFoodGroup(GroupID, 1))
                 Answer(Of frmBundle)(Sub(f)
                                          f.txtDescr.Text = "Pizza Menu"
                                          f.txtdPrice.Value = 12
                                          f.btnSave.PerformClick()
+                                         f.txtDescr.Text = "Pasta Menu"
+                                         f.btnCancel.PerformClick()
+                                         sAfterCancel = f.txtDescr.Text
                                          Press(f.btnAddMaterial)
                                          f.Close()
                                      End Sub)
@@ -810,6 +823,7 @@ Public Class CatalogueTests
                                            End Sub)
                 frm.btnAddBundle.PerformClick()
             End Using
+            Assert.Equal("Pizza Menu", sAfterCancel)
             Dim BundleID As Decimal = FoodID(s, "Pizza Menu")
             Assert.Equal(CInt(ucItemFood.enumFoodType.Bundle), CInt(s.Scalar("SELECT iType FROM tFood WHERE ID = @p0", BundleID)))
             Assert.Equal(12D, CDec(s.Scalar("SELECT dPrice FROM tFoodVariation WHERE FoodID = @p0", BundleID)))
