@@ -137,6 +137,7 @@ Public Class PrintPreviewMulty20Tests
     <Fact>
     Public Sub ExcelButton_WritesTheReportCellsToTheChosenFile()
         Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+        Dim dtStart As Date
         Try
             Using frm As PrintPreviewMulty20 = g_NewSalesReport("Custom", False, 969, 710)
                 ShowRendered(frm)
@@ -154,6 +155,10 @@ Public Class PrintPreviewMulty20Tests
                 tmr.Start()
                 btnExcel.PerformClick()
                 tmr.Dispose()
+
+                ' The next print counts the amounts once: the export left its totals at zero.
+                dtStart = Now
+                PrintNow(frm)
             End Using
 
             Dim ns As XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
@@ -161,9 +166,33 @@ Public Class PrintPreviewMulty20Tests
             Assert.Equal({" Pizzas", "Item|Qty|Amount", "Margherita|12|96.00", "Salami|8|76.00", "Four cheeses|5|52.50", "25|224.50",
                           " Salads", "Item|Qty|Amount", "Greek salad|7|45.50", "Caesar salad|4|30.00", "11|75.50",
                           " Drinks", "Item|Qty|Amount", "Cola|20|40.00", "Orange juice|6|15.00", "Water|15|15.00", "41|70.00"}, rows)
+            Dim sPdf As String = PrintedPdf(dtStart)
+            Dim sText As String = Regex.Replace(PdfText(sPdf), " +", " ")
+            File.Delete(sPdf)
+            Assert.Equal("Total : 370.00", Regex.Match(sText, "Total : \S+").Value)
         Finally
             File.Delete(sFile)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Cells of three and two lines (Q3, Q2): the row is as tall as its tallest cell, and a word too
+    ''' wide for its column is cut by characters onto the next line.
+    ''' </summary>
+    <Fact>
+    Public Sub WrappedCells_RowAsTallAsItsTallestCell_LongWordCut()
+        Dim sStream As String = "!HEADER,Item,W0100Q3,Note,W0100Q2,Qty,W0080A2N~" &
+            "Pizza with ham and olives|Thin crust please|2~Water|Still|1~Quattrostagioni|Large|1~"
+        Dim dtStart As Date = Now
+        Using answers As New SmallModalAnswers, frm As New PrintPreviewMulty20(sStream, "@@Wrapped cells~", "", 500, "", "Custom", False, 969, 710)
+            ShowRendered(frm)
+            PrintNow(frm)
+            Dim sPdf As String = PrintedPdf(dtStart, "Wrapped cells")
+            Dim sText As String = Regex.Replace(PdfText(sPdf), " +", " ")
+            File.Delete(sPdf)
+            Assert.Empty(answers.Messages)
+            Assert.Contains("Pizza with Thin crust 2" & vbLf & "ham and please" & vbLf & "olives" & vbLf & "Water Still 1" & vbLf & "Quattrostagi Large 1" & vbLf & "oni", sText)
+        End Using
     End Sub
 
     ''' <summary>
@@ -210,15 +239,16 @@ Public Class PrintPreviewMulty20Tests
     End Sub
 
     ''' <summary>
-    ''' The PDF of the example report that the CUPS PDF queue wrote since dtStart (waits up to 60 s).
+    ''' The PDF of the report titled sTitle (the example report's title unless given) that the CUPS PDF
+    ''' queue wrote since dtStart (waits up to 60 s).
     ''' </summary>
-    Private Shared Function PrintedPdf(ByVal dtStart As Date) As String
+    Private Shared Function PrintedPdf(ByVal dtStart As Date, Optional ByVal sTitle As String = "Sales by food group") As String
         Dim aFolders() As String = {Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}
         Dim sw As Stopwatch = Stopwatch.StartNew()
         Do
             For Each sFolder As String In aFolders.Where(Function(f) Directory.Exists(f))
                 For Each sPdf As String In Directory.GetFiles(sFolder, "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= dtStart.AddSeconds(-1))
-                    If PdfText(sPdf).Contains("Sales by food group") Then Return sPdf
+                    If PdfText(sPdf).Contains(sTitle) Then Return sPdf
                 Next
             Next
             Assert.True(sw.Elapsed.TotalSeconds < 60, "no PDF of the report")
