@@ -5,8 +5,8 @@ Imports Xunit
 ''' <summary>
 ''' The screens as a user meets them under Mono: list rows with their text, the Util bar's
 ''' buttons, numbers typed into spin boxes, the floating keypad, dialogs left to the garbage collector,
-''' SQL Select's close and the Util bar's rights. Clicks and keys go through the X server (xdotool) where
-''' the fault lies in how they arrive.
+''' SQL Select's close and results, and the Util bar's rights. Clicks and keys go through the X server
+''' (xdotool) where the fault lies in how they arrive.
 ''' </summary>
 <Collection("Forms")>
 Public Class ScreenTests
@@ -179,8 +179,12 @@ Public Class ScreenTests
     <Fact>
     Public Sub SqlSelect_CloseLeavesSetupEnabled()
         Using s As New BrabeLioSession()
+            Dim frmSql As SQLSelectTXT = Nothing
             s.Answer(Of frmPasswordSelectUser)(Sub(p) BrabeLioSession.TypeCode(p, "013579"))
-            s.Answer(Of SQLSelectTXT)(Sub(q) q.btn_Cancel.PerformClick())
+            s.Answer(Of SQLSelectTXT)(Sub(q)
+                                          frmSql = q
+                                          q.btn_Cancel.PerformClick()
+                                      End Sub)
             Using frm As New frmSetup(s.Main)
                 frm.Show()
                 Click(frm.btnSQLSelect)
@@ -188,7 +192,68 @@ Public Class ScreenTests
                 Assert.Equal(0, s.PendingAnswers)
                 Assert.True(frm.Enabled)
             End Using
+            frmSql?.Dispose()
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' SQL Select shows a uniqueidentifier value as its text in the result box.
+    ''' </summary>
+    <Fact>
+    Public Sub SqlSelect_ShowsAUniqueidentifier()
+        Using s As New BrabeLioSession()
+            Dim sResult As String = ""
+            RunSqlSelect(s, Sub(q)
+                                q.TextBox1.Text = "SELECT CAST('6f9619ff-8b86-d011-b42d-00c04fd430c8' AS uniqueidentifier) AS g"
+                                q.XpButton6.PerformClick()
+                                Pump(2500)
+                                sResult = q.TextBox2.Text
+                            End Sub)
+            Assert.Contains("6f9619ff-8b86-d011-b42d-00c04fd430c8", sResult)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A run started while the last one still formats its rows (216000 of them, some already passed
+    ''' on to the window) shows its own rows alone.
+    ''' </summary>
+    <Fact>
+    Public Sub SqlSelect_NewRunShowsOnlyItsRows()
+        Using s As New BrabeLioSession()
+            s.Execute("INSERT INTO tMetric (Descr) VALUES " & String.Join(", ", Enumerable.Repeat("('Old')", 60)))
+            Dim sResult As String = "", bFormatting As Boolean = False
+            RunSqlSelect(s, Sub(q)
+                                q.TextBox1.Text = "SELECT a.Descr FROM tMetric a, tMetric b, tMetric c"
+                                q.XpButton6.PerformClick()
+                                Pump(200)
+                                bFormatting = q.thrFillText.IsAlive
+                                q.TextBox1.Text = "SELECT 'New' AS n"
+                                q.XpButton6.PerformClick()
+                                Pump(2500)
+                                sResult = q.TextBox2.Text
+                            End Sub)
+            Assert.True(bFormatting)
+            Assert.Equal("n" & vbTab & vbTab & vbCrLf & "New" & vbTab & vbTab & vbCrLf, sResult)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Opens Setup's SQL Select behind its code, lets act work in it and closes it. The closed window
+    ''' is disposed: its timer would go on taking the rows of a later window.
+    ''' </summary>
+    Private Shared Sub RunSqlSelect(ByVal s As BrabeLioSession, ByVal act As Action(Of SQLSelectTXT))
+        Dim frmSql As SQLSelectTXT = Nothing
+        s.Answer(Of frmPasswordSelectUser)(Sub(p) BrabeLioSession.TypeCode(p, "013579"))
+        s.Answer(Of SQLSelectTXT)(Sub(q)
+                                      frmSql = q
+                                      act(q)
+                                      q.btn_Cancel.PerformClick()
+                                  End Sub)
+        Using frm As New frmSetup(s.Main)
+            frm.Show()
+            Click(frm.btnSQLSelect)
+        End Using
+        frmSql?.Dispose()
     End Sub
 
     ''' <summary>
