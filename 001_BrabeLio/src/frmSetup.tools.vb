@@ -18,6 +18,8 @@ Partial Public Class frmSetup
             If frmPW._OK Then
                 Dim frmSql As New SQLSelectTXT(False)
                 frmSql.ShowDialog()
+                ' Disposed on close, so its timer stops and no longer takes the rows of a later window.
+                frmSql.Dispose()
             End If
         Catch ex As Exception
             g_ErrorMessage("sql select", ex.Message, "Attention", False)
