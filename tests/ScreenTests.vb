@@ -179,12 +179,8 @@ Public Class ScreenTests
     <Fact>
     Public Sub SqlSelect_CloseLeavesSetupEnabled()
         Using s As New BrabeLioSession()
-            Dim frmSql As SQLSelectTXT = Nothing
             s.Answer(Of frmPasswordSelectUser)(Sub(p) BrabeLioSession.TypeCode(p, "013579"))
-            s.Answer(Of SQLSelectTXT)(Sub(q)
-                                          frmSql = q
-                                          q.btn_Cancel.PerformClick()
-                                      End Sub)
+            s.Answer(Of SQLSelectTXT)(Sub(q) q.btn_Cancel.PerformClick())
             Using frm As New frmSetup(s.Main)
                 frm.Show()
                 Click(frm.btnSQLSelect)
@@ -192,7 +188,6 @@ Public Class ScreenTests
                 Assert.Equal(0, s.PendingAnswers)
                 Assert.True(frm.Enabled)
             End Using
-            frmSql?.Dispose()
         End Using
     End Sub
 
@@ -238,14 +233,11 @@ Public Class ScreenTests
     End Sub
 
     ''' <summary>
-    ''' Opens Setup's SQL Select behind its code, lets act work in it and closes it. The closed window
-    ''' is disposed: its timer would go on taking the rows of a later window.
+    ''' Opens Setup's SQL Select behind its code, lets act work in it and closes it.
     ''' </summary>
     Private Shared Sub RunSqlSelect(ByVal s As BrabeLioSession, ByVal act As Action(Of SQLSelectTXT))
-        Dim frmSql As SQLSelectTXT = Nothing
         s.Answer(Of frmPasswordSelectUser)(Sub(p) BrabeLioSession.TypeCode(p, "013579"))
         s.Answer(Of SQLSelectTXT)(Sub(q)
-                                      frmSql = q
                                       act(q)
                                       q.btn_Cancel.PerformClick()
                                   End Sub)
@@ -253,7 +245,6 @@ Public Class ScreenTests
             frm.Show()
             Click(frm.btnSQLSelect)
         End Using
-        frmSql?.Dispose()
     End Sub
 
     ''' <summary>
